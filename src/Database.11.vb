@@ -106,7 +106,7 @@ Partial Module Database
 
             Next
 
-            For Each Year In {7, 8, 9, 10, 11}
+            For Each Year As Integer In {7, 8, 9, 10, 11}
                 If dgvKA.Columns.Contains("Y" & Year) Then
                     ' Appending "" turns Nothing or DBNull into a string, so this is a non-empty
                     ' test.

@@ -68,7 +68,7 @@ Partial Module Database
     Public Function CreateKAAverage(l As List(Of String), y As Integer) As String
         If l.Count = 0 Then Return ""
         Dim Total As Single, n As Integer
-        For Each a In l
+        For Each a As String In l
             If Trim(a & "") > "" Then
                 Total += ConvertKA(a)
                 n += 1

@@ -420,6 +420,11 @@ Partial Module Database
         End If
     End Function
 
+    Function FillListControl(ByVal Control As System.Windows.Forms.Control, ByVal SQL As String, ByVal dc As OleDbConnection) As Boolean
+        'Fills from the first field.
+        Return FillListControl(Control, SQL, dc, 0)
+    End Function
+
     Function FillListControl(ByVal Control As System.Windows.Forms.Control, ByVal SQL As String, ByVal dc As OleDbConnection, ByVal FieldIndex As Integer, ByVal ParamArray ExtraItems() As String) As Boolean
         'Call database table
         Dim dt As DataTable = GetDatabaseTable(SQL, dc)
@@ -500,6 +505,13 @@ Partial Module Database
         Dim dt As DataTable = GetDatabaseTable(SQL, dc)
         ' Both bounds are checked in one test here. FieldIndex is a column name, and a name not in
         ' the table makes Item throw.
+        If dc Is Nothing Or dt Is Nothing Or RowIndex < 0 OrElse dt.Rows.Count <= RowIndex Then Return Nothing
+        Return dt.Rows(RowIndex).Item(FieldIndex)
+    End Function
+
+    Function LookUpInfo(ByVal SQL As String, ByVal FieldIndex As String, ByVal RowIndex As Integer, ByVal dc As OleDbConnection) As Object
+        'Attempts to the the information in the given field / location.
+        Dim dt As DataTable = GetDatabaseTable(SQL, dc)
         If dc Is Nothing Or dt Is Nothing Or RowIndex < 0 OrElse dt.Rows.Count <= RowIndex Then Return Nothing
         Return dt.Rows(RowIndex).Item(FieldIndex)
     End Function

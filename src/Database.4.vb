@@ -13,7 +13,6 @@ Partial Module Database
 
     Private Const WM_SETREDRAW As Integer = 11
 
-    Private Declare Auto Function SendMessage Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
 
 
     ''' <summary>
@@ -32,7 +31,6 @@ Partial Module Database
     End Function
 
 
-    Public Maxlessons As Integer
 
     ''' <summary>
     ''' Palettes are used from index 1 to 5 only, and index 0 is left unset. The styles below are

@@ -3,7 +3,6 @@ Partial Module Database
     ''' <summary>
     ''' Win32 message that turns a window's redrawing off with 0 and on with a non-zero value.
     ''' </summary>
-    Private Const WM_SETREDRAW As Int32 = &HB
 
     ''' <summary>
     ''' T draws r as a Student view. S, R and B draw code as Staff, Room and Booking views. BL and

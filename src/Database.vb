@@ -88,6 +88,9 @@ Partial Module Database
             If dcSchool.State <> 1 Then
                 Return False
             End If
+            ' The admissions database is named on the second line of DatabaseLocation.txt.
+            dcAdmissions = New System.Data.OleDb.OleDbConnection(" Provider=Microsoft.ACE.OLEDB.12.0;Data Source=""" & AppPath() & "\" & S2 & """")
+            dcAdmissions.Open()
         Catch ex As Exception
             MsgBox(Err.Description)
             Err.Clear()

@@ -122,7 +122,7 @@ Public Class DialogWord
         ' The layout is chosen by the type name of MainForm's active MDI child, so one must be
         ' open. Only frmRoomBooking gets a drawn grid. Any other form prints a picture loaded from
         ' a path relative to the current working directory.
-        Select Case MainForm.ActiveMdiChild.GetType.Name
+        Select Case frmSource
             Case "frmRoomBooking"
                 ' The first column lists the lessons of pattern 1 in lesson order, one 100 x 50
                 ' cell each.
@@ -168,6 +168,8 @@ Public Class DialogWord
                     cd = DateAdd(DateInterval.Day, 1, cd)
                 Loop
 
+            Case "frmPastoralCFC", "frmStaffReviews", "frmStaffTimetable", "frmRoomTimetable", "frmStaffReports", "frmStaffUCAS", "frmStudentsShow", "frmAdmissionsSeatingPlans", "frmClassesStudents", "frmAdmissionsRoomTemplates", "frmStaffKAs", "frmStaffKASetup", "frmTimetablingSummary"
+                DrawRows(gr, n)
             Case Else
                 img = System.Drawing.Image.FromFile(".\pictures\map.png")
         End Select
@@ -192,7 +194,7 @@ Public Class DialogWord
     ''' combo has been set.
     ''' </summary>
     Public Sub ChangeStartDate(ByVal sender As System.Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles cmbDateFrom.SelectedIndexChanged, cmbDateTo.SelectedIndexChanged
         Select Case sender.name
             Case "cmbDateFrom"
                 d1 = CDate(CType(sender, ListControl).Text)

@@ -75,6 +75,25 @@ Public Class dlgChange
                         ' CBool throws on text that is neither True/False nor numeric.
                         q(i).CheckBox1.Checked = CBool(t(i).InitialValue)
                         q(i).CheckBox1.Text = t(i).QuestionLabel
+                    Case "L" ' list
+                        q(i).ComboBox1.Visible = True
+                        For j = 0 To t(i).OptionList.Count - 1
+                            q(i).ComboBox1.Items.Add(t(i).OptionList(j))
+                        Next
+                        q(i).ComboBox1.SelectedIndex = t(i).OptionList.IndexOf(t(i).InitialValue & "")
+                        .Label1.Text = t(i).QuestionLabel
+                        .Label1.Visible = True
+                    Case "D" ' date
+                        q(i).DateTimePicker1.Visible = True
+                        If IsDate(t(i).InitialValue) Then q(i).DateTimePicker1.Value = CDate(t(i).InitialValue)
+                        .Label1.Text = t(i).QuestionLabel
+                        .Label1.Visible = True
+                    Case "F" ' file
+                        q(i).TextBox1.Visible = True
+                        q(i).TextBox1.Text = t(i).InitialValue & ""
+                        q(i).butBrowse.Visible = True
+                        .Label1.Text = t(i).QuestionLabel
+                        .Label1.Visible = True
 
                 End Select
                 .Parent = Me
@@ -93,5 +112,25 @@ Public Class dlgChange
         st = t(0).Type
 
     End Sub
+
+    Public Structure DayChoice
+        Public StartDay As String
+        Public EndDay As String
+    End Structure
+
+    ''' <summary>
+    ''' The first and last school day chosen in the sections labelled "First Day of Week" and "Last Day of Week".
+    ''' </summary>
+    Public ReadOnly Property days() As DayChoice
+        Get
+            Dim d As New DayChoice
+            If q Is Nothing Then Return d
+            For Each s As InputSection In q
+                If s.Label1.Text = "First Day of Week" Then d.StartDay = s.FinalValue & ""
+                If s.Label1.Text = "Last Day of Week" Then d.EndDay = s.FinalValue & ""
+            Next
+            Return d
+        End Get
+    End Property
 
 End Class

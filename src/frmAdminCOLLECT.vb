@@ -131,8 +131,8 @@ Partial Public Class frmAdminCOLLECT
     ''' created here, so calling Add or Count before one is assigned raises a
     ''' NullReferenceException.
     ''' </summary>
-    Dim lexclusion As List(Of String)
-    Dim lday As List(Of Int32)
-    Dim llesson As List(Of Int32)
+    Dim lexclusion As New List(Of String)
+    Dim lday As New List(Of Int32)
+    Dim llesson As New List(Of Int32)
 
 End Class

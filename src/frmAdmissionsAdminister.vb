@@ -106,6 +106,10 @@ Partial Public Class frmAdmissionsAdminister
     Friend WithEvents chkSecondStage As System.Windows.Forms.CheckBox
     Friend WithEvents chkSGSPassFilter2 As System.Windows.Forms.CheckBox
     Friend WithEvents chkSGSPassFilter1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPELSARAPass As System.Windows.Forms.CheckBox
+    Friend WithEvents chkTALBEVIOPass As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPELSARAPassFilter1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPELSARAPassFilter2 As System.Windows.Forms.CheckBox
     Friend WithEvents txtRank1 As System.Windows.Forms.TextBox
     Friend WithEvents Label31 As System.Windows.Forms.Label
     Friend WithEvents butAddApplicant As System.Windows.Forms.Button

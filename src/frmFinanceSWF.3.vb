@@ -123,7 +123,7 @@ Partial Public Class frmFinanceSWF
 
     Private Sub dgvAbsence_NewRowNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs)
 
-        ExecuteQuery("Insert Into [Absence Record] ([Employee No) Values (" & lStaff(lstStaff.SelectedIndex) & ")", dcFinance, False)
+        ExecuteQuery("Insert Into [Absence Record] ([Employee No]) Values (" & lStaff(lstStaff.SelectedIndex) & ")", dcFinance, False)
 
     End Sub
 

@@ -208,12 +208,12 @@ Partial Public Class frmFinanceSWF
         ' This handler is shared by several controls and chooses the column type by control name.
         ' Tag holds the database column.
         Select Case sender.name.ToString
-            Case "txtLA", "txtEstab", "txtMessageNo", "Year"
+            Case "txtLA", "txtEstab", "txtMessageNo", "txtYear"
                 Dim literal As String = Nothing
                 If NumericLiteral(sender.text, literal) Then
                     ExecuteQuery("Update PLASC set [" & sender.tag.ToString & "] = " & literal, dcFinance, False)
                 End If
-            Case "dtpRefDate", "dtpMessagedateTime"
+            Case "dtpRefDate", "dtpMessageDateTime"
                 ' Dates go through ToSqLTextOLE rather than text quoting, which keeps the format
                 ' the provider expects.
                 ExecuteQuery("Update PLASC set [" & sender.tag.ToString & "] = " & ToSqLTextOLE(CType(sender, DateTimePicker).Value, "Date"), dcFinance, False)

@@ -17,7 +17,7 @@ Partial Public Class frmMenu
         ' Both caption forms are listed so that menu items and buttons with either wording reach
         ' the same setup.
         Select Case sender.text
-            Case "... to &Word", "Export to &Word"
+            Case "... to &Word", "Export to &Word", "... to Word", "Export to Word"
                 Printer.Text = "Export Document to Word"
                 Printer.OK_Button.Text = "Export"
                 Printer.gbPrinter.Visible = False
@@ -27,7 +27,7 @@ Partial Public Class frmMenu
                 Printer.gbPrinter.Visible = True
                 ' The printer label starts as the printer currently set in the dialog's pdPrint.
                 Printer.lblPrinter.Text = Printer.pdPrint.PrinterSettings.PrinterName
-            Case "... to &Excel", "Export to &Excel"
+            Case "... to &Excel", "Export to &Excel", "... to Excel", "Export to Excel", ".. to Excel"
                 Printer.Text = "Export Sheet to Excel"
                 Printer.OK_Button.Text = "Export"
                 Printer.gbPrinter.Visible = False
@@ -222,11 +222,11 @@ Partial Public Class frmMenu
                 Printer.cmbWhat.SelectedIndex = 0
             Case Else
                 Select Case sender.text
-                    Case "... to &Word", "Export to &Word"
+                    Case "... to &Word", "Export to &Word", "... to Word", "Export to Word"
                         MsgBox("No Word documents available to export")
                     Case "Print", "&Print"
                         MsgBox("No documents available to print")
-                    Case "... to &Excel", "Export to &Excel"
+                    Case "... to &Excel", "Export to &Excel", "... to Excel", "Export to Excel", ".. to Excel"
                         MsgBox("No Excel documents available to export")
 
                 End Select

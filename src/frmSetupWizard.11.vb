@@ -90,11 +90,11 @@ Partial Public Class frmSetupWizard
                     ' The "Unassigned Subjects" faculty gets no add or remove items.
                     If e.Node.Text <> "Unassigned Subjects" Then
                         .Items.Add(New ToolStripButton("Add Department", Nothing, AddressOf butFacultyAdd_Click))
-                        .Items.Add(New ToolStripButton("Remove Faculty", Nothing, AddressOf facultyRemove))
+                        .Items.Add(New ToolStripButton("Remove Faculty", Nothing, AddressOf butRemoveFaculty_Click))
                     End If
                 ElseIf e.Node.Name.StartsWith("D") Then
                     .Items.Add(New ToolStripButton("Add Subject", Nothing, AddressOf butFacultyAdd_Click))
-                    .Items.Add(New ToolStripButton("Remove Department", Nothing, AddressOf deptRemove))
+                    .Items.Add(New ToolStripButton("Remove Department", Nothing, AddressOf butRemoveFaculty_Click))
                     .Items.Add(New ToolStripSeparator)
                     .Items.Add(New ToolStripLabel("Move To.."))
                     .Items.Add(New ToolStripSeparator)
@@ -110,7 +110,7 @@ Partial Public Class frmSetupWizard
                     ' Subjects under "Unassigned Subjects" can only be moved.
                     If e.Node.Parent.Text <> "Unassigned Subjects" Then
                         .Items.Add(New ToolStripButton("Add Subject", Nothing, AddressOf butFacultyAdd_Click))
-                        .Items.Add(New ToolStripButton("Remove Subject", Nothing, AddressOf SubjectRemove))
+                        .Items.Add(New ToolStripButton("Remove Subject", Nothing, AddressOf butRemoveFaculty_Click))
 
                         .Items.Add(New ToolStripSeparator)
                     End If

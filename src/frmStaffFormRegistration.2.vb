@@ -14,7 +14,7 @@ Partial Public Class frmStaffFormRegistration
         If lstRegGroups.Items.Count > 0 Then
             ' Appending "" turns a missing lookup result into an empty string so the comparison
             ' below works.
-            Dim RegGp As String = LookUpInfo("Select reggroup from registrationgroup where stffcode = " & ToSqLTextOLE(stffcode, "String"), False, False, dcSchool) & ""
+            Dim RegGp As String = LookUpInfo("Select reggroup from registrationgroup where stffcode = " & ToSqLTextOLE(stffcode, "String"), 0, 0, dcSchool) & ""
 
             ' Falls back to the first group when the teacher has no group or it is not in the
             ' list.
@@ -29,8 +29,8 @@ Partial Public Class frmStaffFormRegistration
         TempDate = CurDate
         ' Takes the earliest timetabled date on or after the menu calendar date, so a non-school
         ' day moves forward to the next school day.
-        CurDate = LookUpInfo("SELECT TimetableDatesID, SchoolDate, Sessions, DAYID FROM TimetableDates  WHERE SchoolDate >= " & ToSqLTextOLE(frmMenu.calDate.Value, "Date") & " ORDER BY SchoolDate", True, False, dcSchool)
-        lblDate.Text = Format(CurDate, "dddd d MMMM yyyy") & vbCrLf & "(Week " & LookUpInfo("SELECT Days.DAY, Days.Week, Days.DayNumber FROM TimetableDates INNER JOIN Days ON TimetableDates.DAYID = Days.DAYID where timetabledates.schooldate = " & ToSqLTextOLE(CurDate, "Date"), True, False, dcSchool) & ")"
+        CurDate = LookUpInfo("SELECT TimetableDatesID, SchoolDate, Sessions, DAYID FROM TimetableDates  WHERE SchoolDate >= " & ToSqLTextOLE(frmMenu.calDate.Value, "Date") & " ORDER BY SchoolDate", 1, 0, dcSchool)
+        lblDate.Text = Format(CurDate, "dddd d MMMM yyyy") & vbCrLf & "(Week " & LookUpInfo("SELECT Days.DAY, Days.Week, Days.DayNumber FROM TimetableDates INNER JOIN Days ON TimetableDates.DAYID = Days.DAYID where timetabledates.schooldate = " & ToSqLTextOLE(CurDate, "Date"), 1, 0, dcSchool) & ")"
 
         ' Reloads only for a date change; a group change has already reloaded through
         ' SelectedIndexChanged.
@@ -65,7 +65,7 @@ Partial Public Class frmStaffFormRegistration
         displaycode = "d"
         ' Setting CurDate here means the first Activated sees no date change and does not reload a
         ' second time.
-        CurDate = LookUpInfo("SELECT TimetableDatesID, SchoolDate, Sessions, DAYID FROM TimetableDates  WHERE SchoolDate >= " & ToSqLTextOLE(frmMenu.calDate.Value, "Date") & " ORDER BY SchoolDate", True, False, dcSchool)
+        CurDate = LookUpInfo("SELECT TimetableDatesID, SchoolDate, Sessions, DAYID FROM TimetableDates  WHERE SchoolDate >= " & ToSqLTextOLE(frmMenu.calDate.Value, "Date") & " ORDER BY SchoolDate", 1, 0, dcSchool)
 
 
     End Sub

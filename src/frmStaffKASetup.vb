@@ -3,6 +3,7 @@
 ''' lstStrandIDs and lstKAIDS hold the database IDs in the same order as the visible lists.
 ''' </summary>
 Public Class frmStaffKASetup
+    Public InternalPrint As String
     Dim leaveflag As Boolean
     Dim currentsubject As String
     Dim currentstrandID As Integer

@@ -330,7 +330,7 @@ Partial Public Class frmStudentsShow
             DirectCast(sender, CheckBox).Image = My.Resources.cross
         End If
         ' Reruns the surname list filter after the image swap.
-        cmbSurname_TextChanged(sender, e)
+        UcStudents.cmbSurname_TextChanged(sender, e)
     End Sub
 
     Private Sub chkLock_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)

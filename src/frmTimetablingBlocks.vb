@@ -219,7 +219,7 @@ L0:
 
         ' A new block is never in a superblock and is always marked Fixed. Lessonsplit holds one
         ' "1" per lesson, so 6 lessons store "111111".
-        ExecuteQuery("Insert into blocks (BYear,SuperblockID,Description,[Size],Fixed,Lessonsplit) Values (" & ByYear & "," & 0 & "," & ToSqLTextOLE(ne, "String") & "," & size & ",true,'" & StrDup(size, "1") & "')", dcSchool, False)
+        ExecuteQuery("Insert into blocks (BYear,SuperblockID,Description,[Size],Fixed,Lessonsplit) Values (" & ByYear & "," & 0 & "," & ToSqLTextOLE(ne, "String") & "," & size & ",true,'" & StrDup(CInt(size), "1") & "')", dcSchool, False)
 
         ' Only the Name is needed, because RevealNode looks the node up by name in the rebuilt
         ' tree.

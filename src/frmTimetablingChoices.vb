@@ -53,11 +53,11 @@ Public Class frmTimetablingChoices
          ' The cross join gives every current student in the year a column for each offered
          ' subject. The left join fills in their rank, or null where they have not chosen it. The
          ' pivot turns each subject into a column named after it.
-         tsql = "SELECT Surname +', ' + forename as [Student],studcode, " & sql & " From  (SELECT     q.Surname, q.Forename, q.MiddleNames, q.STUDCODE, q.RegistrationGroup, q.OptionYear, q.Subject, TimetableStudentOptions.OptionOrder " & _
+         tsql = "TRANSFORM sum(OptionOrder) SELECT Surname +', ' + forename as [Student],studcode From  (SELECT     q.Surname, q.Forename, q.MiddleNames, q.STUDCODE, q.RegistrationGroup, q.OptionYear, q.Subject, TimetableStudentOptions.OptionOrder " & _
 "FROM         (SELECT     Students.Surname, Students.Forename, Students.MiddleNames, Students.STUDCODE, Students.RegistrationGroup, TimetableOptionChoices.OptionYear, TimetableOptionChoices.Subject " & _
-"FROM          TimetableOptionChoices CROSS JOIN Students WHERE      (Students.RegistrationGroup LIKE " & ToSqLText(cmbYear.Text & "%", "String") & ") AND (Students.currentstudent = true) AND (TimetableOptionChoices.OptionYear = " & ToSqLText(cmbYear.Text, "String") & ")) AS q " & _
+"FROM          TimetableOptionChoices, Students WHERE      (Students.RegistrationGroup LIKE " & ToSqLText(cmbYear.Text & "%", "String") & ") AND (Students.currentstudent = true) AND (TimetableOptionChoices.OptionYear = " & ToSqLText(cmbYear.Text, "String") & ")) AS q " & _
 "LEFT OUTER JOIN TimetableStudentOptions ON q.STUDCODE = TimetableStudentOptions.STUDCODE AND q.Subject = TimetableStudentOptions.Subject) as p " & _
-"PIVOT (sum(OptionOrder) FOR p.subject IN (" & sql & ") ) AS pvt where RegistrationGroup like " & ToSqLText(cmbYear.Text & "%", "String") & " ORDER BY Surname, Forename, MiddleNames"
+"where RegistrationGroup like " & ToSqLText(cmbYear.Text & "%", "String") & " GROUP BY Surname, Forename, MiddleNames, studcode ORDER BY Surname, Forename, MiddleNames PIVOT p.subject"
 
          FillTable(dgvChoices, tsql, dcSchool)
          dgvChoices.Columns(1).Visible = False ' Hide Studcode column

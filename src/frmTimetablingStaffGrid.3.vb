@@ -326,23 +326,31 @@ Partial Public Class frmTimetablingStaffGrid : Inherits SAForm
     End Sub
 
     Private Sub FindFreeSlots()
-
+        FillListControl(lstFreeSlots, "Select days.[day] & ' ' & days.week & ' ' & lessons.description from days inner join lessons on days.lessonpatternid = lessons.patternid where lessons.teachingperiod = true" & IIf(chkNonTeachingPeriods.Checked, "", " and lessons.breakperiod = false") & " and days.dayid * 100 + lessons.lesson not in (Select newtt.[day] * 100 + newtt.period from newtt inner join optionsplit on newtt.osid = optionsplit.optionsplitid where optionsplit.stffcode = " & ToSqLTextOLE(grdStaff.Columns(grdStaff.CurrentCell.ColumnIndex).Name, "String") & ") order by days.dayid, lessons.lesson", dcSchool)
     End Sub
 
     Private Function FindSubjectColor(ByVal strSubject As String) As Color
-
+        If scDictionary.ContainsKey(strSubject) AndAlso IsNumeric(scDictionary(strSubject)) Then Return Color.FromArgb(scDictionary(strSubject))
+        Return Color.White
     End Function
 
     Private Sub FillPartTimeStaff()
-
+        FillListControl(lstPartTimeStaff, "Select stffcode & ': ' & fte from staff where teaching = true and fte < 1 order by stffcode", dcSchool)
     End Sub
 
     Public Sub RevealClashes(ByVal i As Integer, ByVal t As String)
-
+        Dim d As Integer = grdStaff.Rows(i).Cells(0).Value
+        Dim dt As DataTable = GetDatabaseTable("Select distinct s2.stffcode from ((newtt inner join optionsplit as s1 on newtt.osid = s1.optionsplitid) inner join newtt as n2 on (newtt.bid = n2.bid and newtt.sid = n2.sid and newtt.[day] = n2.[day] and newtt.period = n2.period)) inner join optionsplit as s2 on n2.osid = s2.optionsplitid where s1.stffcode = " & ToSqLTextOLE(t, "String") & " and newtt.[day] = " & d \ 100 & " and newtt.period = " & d Mod 100, dcSchool)
+        If dt Is Nothing Then Exit Sub
+        grdStaff.ClearSelection()
+        For Each r As DataRow In dt.Rows
+            If grdStaff.Columns.Contains(r(0) & "") Then grdStaff(r(0) & "", i).Selected = True
+        Next
     End Sub
 
     Private Sub FillStaffClasses()
-
+        Dim d As Integer = grdStaff.Rows(grdStaff.CurrentCell.RowIndex).Cells(0).Value
+        FillListControlwithID(lstBlocks, "Select distinct newtt.newttid, blocks.byear & ' ' & blocks.description & ': ' & options.subject & ' (' & iif(t.stffcode is null, '-', t.stffcode) & ')' from (((newtt inner join optionsplit on newtt.oid = optionsplit.optionsid) inner join options on newtt.oid = options.optionsid) inner join blocks on options.blockid = blocks.blocksid) left join optionsplit as t on newtt.osid = t.optionsplitid where optionsplit.stffcode = " & ToSqLTextOLE(grdStaff.Columns(grdStaff.CurrentCell.ColumnIndex).Name, "String") & " and newtt.[day] = " & d \ 100 & " and newtt.period = " & d Mod 100, dcSchool, 1, lTT)
     End Sub
 
 End Class

@@ -101,7 +101,7 @@ Partial Public Class frmTimetablingSummary
             dlg.OK_Button.Text = "Add"
             ' Only responsibilities this staff member does not already hold are listed. lRes
             ' receives their ids in list order, so CheckedIndices index into it.
-            FillListControlwithID(dlg.clbList, "select * from responsibility left join (SELECT     Responsibilities.STFFCODE, Responsibilities.ResponsibilityID FROM Responsibilities WHERE     (Responsibilities.STFFCODE = N" & ToSqLTextOLE(StaffCode, "String") & ")) as q1 on Responsibility.ResponsibilityID=q1.ResponsibilityID where q1.STFFCODE is null ", dcSchool, 1, lRes)
+            FillListControlwithID(dlg.clbList, "select * from responsibility left join (SELECT     Responsibilities.STFFCODE, Responsibilities.ResponsibilityID FROM Responsibilities WHERE     (Responsibilities.STFFCODE = " & ToSqLTextOLE(StaffCode, "String") & ")) as q1 on Responsibility.ResponsibilityID=q1.ResponsibilityID where q1.STFFCODE is null ", dcSchool, 1, lRes)
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If dlg.clbList.CheckedItems.Count > 0 Then
                     Dim chosen As Integer

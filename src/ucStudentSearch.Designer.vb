@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ucStudentSearch2
+Partial Class ucStudentSearch
     Inherits System.Windows.Forms.UserControl
 
     'UserControl overrides dispose to clean up the component list.

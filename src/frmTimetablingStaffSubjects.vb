@@ -1,0 +1,66 @@
+Imports System.Data.OleDb
+
+''' <summary>
+''' Which subjects each teacher teaches (StaffSubjects), with the years ("7/8/9/", empty for any
+''' year, as frmTimetablingBlocks reads it) and the teacher's home room for the subject.
+''' </summary>
+Public Class frmTimetablingStaffSubjects
+    Private staffCodes As New List(Of String)
+    Private loading As Boolean
+
+    Private Sub frmTimetablingStaffSubjects_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+        FillListControlwithStringID(lstStaff, "Select stffcode, stffcode & ': ' & forename & ' ' & surname from staff where teaching = true order by surname, forename", dcSchool, 1, staffCodes)
+        FillListControl(cmbSubject, "Select subject from subjects order by subject", dcSchool, 0)
+        If lstStaff.Items.Count > 0 Then lstStaff.SelectedIndex = 0
+    End Sub
+
+    Private Sub lstStaff_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles lstStaff.SelectedIndexChanged
+        If lstStaff.SelectedIndex < 0 Then Exit Sub
+        loading = True
+        FillTable(dgvSubjects, "Select subject, years, homeroom from StaffSubjects where stffcode = " & ToSqLTextOLE(staffCodes(lstStaff.SelectedIndex), "String") & " order by subject", dcSchool)
+        If dgvSubjects.Columns.Contains("subject") Then dgvSubjects.Columns("subject").ReadOnly = True
+        loading = False
+    End Sub
+
+    Private Sub butAdd_Click(sender As Object, e As System.EventArgs) Handles butAdd.Click
+        If lstStaff.SelectedIndex < 0 OrElse cmbSubject.Text = "" Then Exit Sub
+        Dim s As String = staffCodes(lstStaff.SelectedIndex)
+        If FindRecords("Select subject from StaffSubjects where stffcode = " & ToSqLTextOLE(s, "String") & " AND subject = " & ToSqLTextOLE(cmbSubject.Text, "String"), dcSchool) = 0 Then
+            Run("Insert into StaffSubjects (stffcode, subject) values (?, ?)", s, cmbSubject.Text)
+        End If
+        lstStaff_SelectedIndexChanged(sender, e)
+    End Sub
+
+    Private Sub butRemove_Click(sender As Object, e As System.EventArgs) Handles butRemove.Click
+        If lstStaff.SelectedIndex < 0 Then Exit Sub
+        Dim rows As New List(Of Integer)
+        For Each c As DataGridViewCell In dgvSubjects.SelectedCells
+            If Not rows.Contains(c.RowIndex) Then rows.Add(c.RowIndex)
+        Next
+        For Each r As Integer In rows
+            Run("Delete from StaffSubjects where stffcode = ? AND subject = ?", staffCodes(lstStaff.SelectedIndex), dgvSubjects("subject", r).Value & "")
+        Next
+        lstStaff_SelectedIndexChanged(sender, e)
+    End Sub
+
+    ''' <summary>An emptied cell is stored as Null.</summary>
+    Private Sub dgvSubjects_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvSubjects.CellValidated
+        If loading OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse lstStaff.SelectedIndex < 0 Then Exit Sub
+        Dim f As String = dgvSubjects.Columns(e.ColumnIndex).Name
+        If f <> "years" AndAlso f <> "homeroom" Then Exit Sub
+        Dim v As String = Trim(dgvSubjects(e.ColumnIndex, e.RowIndex).Value & "")
+        Run("Update StaffSubjects set " & f & " = ? where stffcode = ? AND subject = ?", IIf(v = "", DBNull.Value, v), staffCodes(lstStaff.SelectedIndex), dgvSubjects("subject", e.RowIndex).Value & "")
+    End Sub
+
+    Private Sub Run(ByVal sql As String, ByVal ParamArray values() As Object)
+        Dim cmd As New OleDbCommand(sql, dcSchool)
+        For Each v As Object In values
+            cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, v)
+        Next
+        Try
+            cmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Database Error: " & ex.Message)
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,29 @@
+Imports System.IO
+
+''' <summary>
+''' Gives each test a fresh database made from the shipped scripts, loaded the way the program loads it:
+''' DatabaseLocation.txt from the current folder and SAData.accdb beside the program (Application.StartupPath).
+''' </summary>
+Public Module TestDatabase
+    Public Sub Fresh()
+        Dim dir As String = System.Windows.Forms.Application.StartupPath
+        Directory.SetCurrentDirectory(dir)
+        For Each script As String In Directory.GetFiles(dir, "*.sql")
+            Dim db As String = Path.Combine(dir, Path.GetFileNameWithoutExtension(script) & ".accdb")
+            If File.Exists(db) Then File.Delete(db)
+            Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & db)
+                c.Open()
+                Using cmd As Mono.Data.Sqlite.SqliteCommand = c.CreateCommand()
+                    cmd.CommandText = File.ReadAllText(script)
+                    cmd.ExecuteNonQuery()
+                End Using
+            End Using
+        Next
+        Assert.True(Database.LoadDatabase())
+    End Sub
+
+    ''' <summary>Runs SQL on the loaded school database, failing the test when it can't.</summary>
+    Public Sub Exec(ByVal sql As String)
+        Assert.True(Database.ExecuteQuery(sql, Database.dcSchool, False).Success, sql)
+    End Sub
+End Module
