@@ -11,7 +11,7 @@ Public Class dlgBooking
         If chkBookings.CheckedItems.Count > 0 Then
             'One or more bookings were ticked for deletion
             For intIndex = 0 To chkBookings.Items.Count - 1
-                If chkBookings.CheckedItems.Contains(chkBookings.Items(intIndex)) Then
+                If chkBookings.GetItemChecked(intIndex) Then
                     ExecuteQuery("Delete  from booking where bookingid=" & t.Rows(intIndex)("bookingid"), dcSchool, True)
                 End If
             Next

@@ -17,7 +17,7 @@ Public Class frmAdmissionsRoomTemplates
     End Sub
 
     Private Sub rbSchool_CheckedChanged(sender As Object, e As System.EventArgs) Handles rbSGS.CheckedChanged, rbGHS.CheckedChanged, rbWCGS.CheckedChanged, rbWS.CheckedChanged
-        If Not sender.Checked Then Exit Sub
+        If Not sender.Checked OrElse Not Created Then Exit Sub
         currentschool = Mid(sender.Name, 3)
         FillRooms()
     End Sub

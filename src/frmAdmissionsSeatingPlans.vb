@@ -14,7 +14,7 @@ Public Class frmAdmissionsSeatingPlans
     End Sub
 
     Private Sub rbSchool_CheckedChanged(sender As Object, e As System.EventArgs) Handles rbSGS.CheckedChanged, rbGHS.CheckedChanged, rbWCGS.CheckedChanged, rbWS.CheckedChanged
-        If Not sender.Checked Then Exit Sub
+        If Not sender.Checked OrElse Not Created Then Exit Sub
         ' The school code is the radio button's name after "rb".
         SC = Mid(sender.Name, 3)
         FillRooms()

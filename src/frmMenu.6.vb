@@ -43,20 +43,20 @@ Partial Public Class frmMenu
 
                         TS = M.DropDownItems.Add(SubMenuItemList.Rows(i).Item("MENU"))
                         TS.Name = SubMenuItemList.Rows(i).Item("newMENUsid")
-                        M.DropDownItems.Item(SubMenuItemList.Rows(i).Item("newMENUsid")).Visible = True
-                        M.DropDownItems.Item(SubMenuItemList.Rows(i).Item("newMENUsid")).Text = SubMenuItemList.Rows(i).Item("Caption")
+                        M.DropDownItems.Item(SubMenuItemList.Rows(i).Item("newMENUsid") & "").Visible = True
+                        M.DropDownItems.Item(SubMenuItemList.Rows(i).Item("newMENUsid") & "").Text = SubMenuItemList.Rows(i).Item("Caption")
 
 
                         ' Sets the image only when the index fits the list; with 10 images, Image
                         ' 9 is used and Image 10 leaves the item without one.
                         If SubMenuItemList.Rows(i).Item("Image") <= (Me.imlButtons.Images.Count - 1) Then
-                            M.DropDownItems.Item(SubMenuItemList.Rows(i).Item("newMENUsid")).Image = Me.imlButtons.Images.Item(SubMenuItemList.Rows(i).Item("Image"))
+                            M.DropDownItems.Item(SubMenuItemList.Rows(i).Item("newMENUsid") & "").Image = Me.imlButtons.Images.Item(SubMenuItemList.Rows(i).Item("Image"))
                         End If
 
                         ' Removing before adding leaves exactly one Click handler even if the same
                         ' item is built again.
-                        RemoveHandler CType(M.DropDownItems.Item(SubMenuItemList.Rows(i).Item("newMENUsid")), System.Windows.Forms.ToolStripMenuItem).Click, AddressOf Me.MenuClick
-                        AddHandler CType(M.DropDownItems.Item(SubMenuItemList.Rows(i).Item("newMENUsid")), System.Windows.Forms.ToolStripMenuItem).Click, AddressOf Me.MenuClick
+                        RemoveHandler CType(M.DropDownItems.Item(SubMenuItemList.Rows(i).Item("newMENUsid") & ""), System.Windows.Forms.ToolStripMenuItem).Click, AddressOf Me.MenuClick
+                        AddHandler CType(M.DropDownItems.Item(SubMenuItemList.Rows(i).Item("newMENUsid") & ""), System.Windows.Forms.ToolStripMenuItem).Click, AddressOf Me.MenuClick
 
                         'Is there another level?
 

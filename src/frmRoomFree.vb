@@ -140,7 +140,7 @@ Public Class frmRoomFree
                 ProcessBookings(CInt(Mid(.Columns(e.ColumnIndex).Name, 2)), d, .Rows(.CurrentRow.Index).Cells(.CurrentCell.ColumnIndex + 1).Value)
                 Dim dgvc As DataGridViewCell = .CurrentCell
                 FillLessons(CInt(dgvDates.CurrentRow.Cells(0).Value))
-                If dgvc.RowIndex >= 0 Then .CurrentCell = dgvc
+                If dgvc.DataGridView Is dgvLessons Then .CurrentCell = dgvc
             End If
         End With
     End Sub
@@ -209,7 +209,7 @@ Public Class frmRoomFree
                     For Each dr In Mn.Rows
                         ' The staff code is taken from the 11th character of the booking
                         ' description onward.
-                        stff = Mid(dr.Item("Description"), 11)
+                        stff = Mid(dr.Item("Description"), 1)
                         sClass = LookUpInfo("Select classes.clsscode from timetable inner join classes on timetable.clsscode = classes.clsscode where classes.stffcode = " & ToSqLTextOLE(stff, "String") & " AND   period = " & l & " AND  [day] = " & LookUpInfo("Select distinct dayid from timetabledates where schooldate = " & ToSqLTextOLE(d, "Date"), 0, 0, dcSchool), 0, 0, dcSchool)
                         sSubject = LookUpInfo("Select classes.subject from timetable inner join classes on timetable.clsscode = classes.clsscode where classes.stffcode = " & ToSqLTextOLE(stff, "String") & " AND   period = " & l & " AND  [day] = " & LookUpInfo("Select distinct dayid from timetabledates where schooldate = " & ToSqLTextOLE(d, "Date"), 0, 0, dcSchool), 0, 0, dcSchool)
                         sRoom = LookUpInfo("Select room from timetable inner join classes on timetable.clsscode = classes.clsscode where classes.stffcode = " & ToSqLTextOLE(stff, "String") & " AND   period = " & l & " AND  [day] = " & LookUpInfo("Select distinct dayid from timetabledates where schooldate = " & ToSqLTextOLE(d, "Date"), 0, 0, dcSchool), 0, 0, dcSchool)

@@ -791,8 +791,11 @@ Partial Class frmSetupWizard
         Me.scStaffTables.Panel2.Controls.Add(Me.gbStaffImport)
         Me.scStaffTables.Panel2.Controls.Add(Me.pnlStaffFields)
         Me.scStaffTables.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.scStaffTables.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.scStaffTables.Location = New System.Drawing.Point(3, 3)
         Me.scStaffTables.Name = "scStaffTables"
-        Me.scStaffTables.SplitterDistance = 260
+        Me.scStaffTables.Size = New System.Drawing.Size(986, 648)
+        Me.scStaffTables.SplitterDistance = 300
         Me.scStaffTables.TabIndex = 0
         '
         'butStaffCreate
@@ -985,8 +988,11 @@ Partial Class frmSetupWizard
         Me.scStudentTable.Panel2.Controls.Add(Me.gbStudentImport)
         Me.scStudentTable.Panel2.Controls.Add(Me.pnlStudentFields)
         Me.scStudentTable.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.scStudentTable.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.scStudentTable.Location = New System.Drawing.Point(3, 3)
         Me.scStudentTable.Name = "scStudentTable"
-        Me.scStudentTable.SplitterDistance = 260
+        Me.scStudentTable.Size = New System.Drawing.Size(986, 648)
+        Me.scStudentTable.SplitterDistance = 300
         Me.scStudentTable.TabIndex = 0
         '
         'butStudentCreate
@@ -2061,9 +2067,6 @@ Partial Class frmSetupWizard
         Me.mnuSubjectRemove.Name = "mnuSubjectRemove"
         Me.mnuSubjectRemove.Size = New System.Drawing.Size(159, 22)
         Me.mnuSubjectRemove.Text = "Remove Subject"
-        '
-        'ofdPictures
-        '
         '
         'frmSetupWizard
         '

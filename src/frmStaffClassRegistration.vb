@@ -24,6 +24,7 @@ Public Class frmStaffClassRegistration
         dgvAttend.Columns.Add("Mark", "Mark")
         dgvAttend.Columns.Add("STUDCODE", "STUDCODE")
         dgvAttend.Columns("STUDCODE").Visible = False
+        frmStaffClassRegistration_Activated(sender, e)
     End Sub
 
     ''' <summary>

@@ -194,7 +194,7 @@ Partial Public Class frmStudentsShow
         For Each fl As String In sFiles
             ' Only the file name is kept and placed under FileRoot. File.Copy throws if that name
             ' already exists there.
-            System.IO.File.Copy(fl, FileRoot & Mid(fl, InStrRev(fl, "\") + 1))
+            System.IO.File.Copy(fl, FileRoot & IO.Path.GetFileName(fl))
             FillDirectory()
         Next
     End Sub
@@ -227,7 +227,7 @@ Partial Public Class frmStudentsShow
             For Each c As Control In {txtSR1, txtSR2, txtSR, cmbSR, lstSR, dpSR}
                 ' Each control's Tag names its column. Appending "" turns a null field into an
                 ' empty string.
-                c.Text = dt.Rows(0).Item(c.Tag) & ""
+                c.Text = If(c Is dpSR, Format(dt.Rows(0).Item(c.Tag), "D"), dt.Rows(0).Item(c.Tag) & "")
             Next
             lstSR.Items.Clear()
             Dim lOtherStaff As New List(Of String)

@@ -70,6 +70,7 @@ Partial Public Class frmStudentsShow
             For Each r As DataRow In s.contactstable.Rows
                 .Rows.Add(r("Priority") & "", Trim(r("Title") & " " & r("Forename") & " " & r("Surname")), r("Relationship") & "")
             Next
+            If .Rows.Count > 0 Then .CurrentCell = .Rows(0).Cells(1)
         End With
         VScrollBar1.Value = 0
         VScrollBar1.Maximum = Math.Max(0, s.contactstable.Rows.Count - 1)

@@ -15,7 +15,7 @@ Partial Public Class frmStudentsShow
     ''' <summary>
     ''' Joins what the designer leaves unjoined: the tagged detail and contact boxes to their
     ''' savers, one ContactExtraN box per ExtraContactInfo row, the timetable menu and the search
-    ''' control's check boxes.
+    ''' control's check boxes; "Add New Student" is offered while the records are unlocked.
     ''' </summary>
     Private Sub frmStudentsShow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ImageStartHeight = imgStudent.Height
@@ -56,6 +56,7 @@ Partial Public Class frmStudentsShow
         AddHandler UcStudents.chkCurrent.CheckedChanged, AddressOf chkCurrent_CheckedChanged
         AddHandler UcStudents.chkNonCurrent.CheckedChanged, AddressOf chkCurrent_CheckedChanged
         AddHandler UcStudents.cmbSurname.SelectedIndexChanged, AddressOf cmbSurname_SelectedIndexChanged
+        AddHandler UcStudents.LockStateChanged, Sub(locked As Boolean) butStudentAdd.Visible = Not locked
     End Sub
 
     Private Sub DetailEdited(ByVal sender As Object, ByVal e As System.EventArgs)

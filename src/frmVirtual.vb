@@ -68,7 +68,7 @@ Public Class frmVirtual
                 fsGraphics = New FileStream(FolderName & pFile, FileMode.Open, FileAccess.Read)
                 pbMap.Image = Image.FromStream(fsGraphics)
                 fsGraphics.Close()
-                Dim bm As Image = Image.FromFile(FolderName & pFile)
+                Dim bm As Image = New Bitmap(pbMap.Image)
                 ' h and w must be set before the labels below are placed, because ScaleMap divides
                 ' by them.
                 h = bm.Height
@@ -227,7 +227,7 @@ Public Class frmVirtual
             Dim cName As String
             ' Keeps only the text after the last backslash. With no backslash, InStrRev returns 0
             ' and the whole string is kept.
-            cName = Mid(d.q(1).FinalValue, InStrRev(d.q(1).FinalValue, "\") + 1)
+            cName = IO.Path.GetFileName(d.q(1).FinalValue)
             ' An existing file of the same name is reused, not overwritten.
             If FileIO.FileSystem.FileExists(ProgramLocation & "\pictures\maps\" & cName) Then
                 MsgBox("file: " & cName & vbCrLf & "already exists in the pictures folder. Will attach the existing map to this new location")
