@@ -29,6 +29,8 @@ Partial Public Class DialogWord
             lblPages.Text = "Tick at least one item"
             Exit Sub
         End If
+        ' Screens that can't show the items one by one put out the grid they show, once.
+        If Array.IndexOf({"frmStaffTimetable", "frmRoomTimetable", "frmClassesStudents", "frmStudentsShow", "frmStaffReports", "frmStaffKASetup", "frmTimetablingSummary"}, frmSource) < 0 Then items.RemoveRange(1, items.Count - 1)
         PrintingFlag = True
         OK_Button.Enabled = False
         pbPages.Maximum = items.Count
@@ -39,12 +41,13 @@ Partial Public Class DialogWord
         For Each x As String In items
             lblPages.Text = "Preparing " & x
             Application.DoEvents()
-            If Not PrintingFlag Then Exit Sub
+            If Not PrintingFlag Then Exit For
             tables.Add(ItemTable(x))
             pbPages.Value += 1
         Next
         If shown > "" Then ShowItem(shown)
         If shownTab IsNot Nothing Then CType(SubForm, frmStudentsShow).tabStudents.SelectedTab = shownTab
+        If Not PrintingFlag Then Exit Sub
         lblPages.Text = "Writing " & tables.Count & " table" & IIf(tables.Count = 1, "", "s")
         Application.DoEvents()
         If Me.Text.Contains("Excel") Then
@@ -159,8 +162,10 @@ Partial Public Class DialogWord
     ''' <summary>Draft reports of a class (all fields or just the comments), FT subject reports of a tutor group, or a statement bank.</summary>
     Private Function ReportTable(ByVal x As String) As DataTable
         Dim name As String = "students.forename & iif(students.middlenames > '', ' ' & left(students.middlenames, 1), '') & ' ' & students.surname & ' (' & students.studcode & ')' as Student"
-        Dim fields As String = IIf(cmbWhat.SelectedIndex = 1 Or cmbWhat.SelectedIndex = 4, "", "reps.Attainment as CAP, reps.Effort, reps.Exam, reps.AT_Level as [KS3 TA], reps.TG, reps.PG, ") & "reps.Comment"
         Dim code As String = Mid(x, InStrRev(x, "(") + 1, Len(x) - InStrRev(x, "(") - 1)
+        ' The grade boxes the screen shows for the class's year: KS3 in year 9, TG and PG from year 10.
+        Dim y As Integer = Val(Mid(code, 1, 2))
+        Dim fields As String = IIf(cmbWhat.SelectedIndex = 1 Or cmbWhat.SelectedIndex = 4, "", "reps.Attainment as CAP, reps.Effort, reps.Exam, " & IIf(y = 9, "reps.AT_Level as [KS3 TA], ", "") & IIf(y >= 10, "reps.TG, reps.PG, ", "")) & "reps.Comment"
         Select Case cmbWhat.SelectedIndex
             Case 2
                 Return Query("Select orderno as [No], statement as Statement from statements where categoryid = ? order by orderno", listIDs(clbItems.Items.IndexOf(x)))
@@ -313,12 +318,16 @@ Partial Public Class DialogWord
         e.Graphics.TranslateTransform(marginLeft, marginTop)
     End Sub
 
-    ''' <summary>Each table starts a page with its title; a row that does not fit starts the next page under the headings again.</summary>
+    ''' <summary>
+    ''' Each table starts a page with its title, its columns sized to their text and spread over the page's width; a row that
+    ''' does not fit starts the next page under the headings again.
+    ''' </summary>
     Private Sub LayOutPages(ByVal tables As List(Of DataTable))
         PrintPages.Clear()
         PrintWidths.Clear()
         Dim w As Single = PrintAreaWidth, h As Single = PrintAreaHeight
-        Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp)
+        ' Measured on an image made the way DrawMyPage makes the page it draws on.
+        Using bmp As New Bitmap(1, 1), img As Image = Image.FromHbitmap(bmp.GetHbitmap), g As Graphics = Graphics.FromImage(img)
             For Each tb As DataTable In tables
                 Dim wd(Math.Max(0, tb.Columns.Count - 1)) As Single
                 For c As Integer = 0 To tb.Columns.Count - 1
@@ -328,10 +337,19 @@ Partial Public Class DialogWord
                     Next
                     wd(c) += 8
                 Next
-                Dim k As Single = Math.Min(1, w / Math.Max(1, wd.Sum))
-                For c As Integer = 0 To wd.Length - 1
-                    wd(c) *= k
-                Next
+                If wd.Sum > w Then
+                    ' Too wide: the widest columns are cut down to one width, so that narrow ones keep theirs.
+                    Dim cap As Single = w / wd.Length
+                    For i As Integer = 1 To 50
+                        Dim used As Single = wd.Sum(Function(v) Math.Min(v, cap))
+                        If used >= w - 1 Then Exit For
+                        cap += (w - used) / wd.Count(Function(v) v > cap)
+                    Next
+                    wd = wd.Select(Function(v) Math.Min(v, cap)).ToArray
+                Else
+                    Dim k As Single = w / Math.Max(1, wd.Sum)
+                    wd = wd.Select(Function(v) v * k).ToArray
+                End If
                 PrintWidths(tb) = wd
                 Dim page As New List(Of PrintRow)
                 PrintPages.Add(page)

@@ -142,25 +142,25 @@ Partial Public Class frmAdminCOLLECT
             MyStreamWriter.WriteLine("<PartTimeNotIn>" & txtStudentPT.Text & "</PartTimeNotIn>")
             MyStreamWriter.WriteLine("<PrivateStudy>" & txtStudentPS.Text & "</PrivateStudy>")
             MyStreamWriter.WriteLine("<AtOtherSchool>" & txtStudentOtherSchool.Text & "</AtOtherSchool>")
-            MyStreamWriter.WriteLine("<WorkExperience>" & txtStudentWorkExp.Text & "</WorkExperience>")
+            MyStreamWriter.WriteLine("<WorkExperience>" & TextBox31.Text & "</WorkExperience>")
             MyStreamWriter.WriteLine("<FEcollege>" & txtStudentFECollege.Text & "</FEcollege>")
             MyStreamWriter.WriteLine("</PupilReconciliation>")
             MyStreamWriter.WriteLine("</Reconciliation>")
 
-            ' The Classes block appears only when the grid has at least two rows. Each row is then
-            ' read by cell position 0 to 5, so reordering the grid columns changes which element
+            ' The Classes block appears only when the grid has at least one row. Each row is then
+            ' read by cell position 1 to 6, so reordering the grid columns changes which element
             ' each value lands in.
-            If grdClasses.Rows.Count > 1 Then
+            If grdClasses.Rows.Count > 0 Then
                 MyStreamWriter.WriteLine("<Classes>")
 
                 For iRow = 0 To grdClasses.Rows.Count - 1
                     MyStreamWriter.WriteLine("<Class>")
-                    MyStreamWriter.WriteLine("<ClassName>" & grdClasses.Rows(iRow).Cells(0).Value & "</ClassName>")
-                    MyStreamWriter.WriteLine("<Teachers>" & grdClasses.Rows(iRow).Cells(1).Value & "</Teachers>")
-                    MyStreamWriter.WriteLine("<NonTeachers>" & grdClasses.Rows(iRow).Cells(2).Value & "</NonTeachers>")
-                    MyStreamWriter.WriteLine("<YearGroup>" & grdClasses.Rows(iRow).Cells(3).Value & "</YearGroup>")
-                    MyStreamWriter.WriteLine("<HomePupils>" & grdClasses.Rows(iRow).Cells(4).Value & "</HomePupils>")
-                    MyStreamWriter.WriteLine("<GuestPupils>" & grdClasses.Rows(iRow).Cells(5).Value & "</GuestPupils>")
+                    MyStreamWriter.WriteLine("<ClassName>" & grdClasses.Rows(iRow).Cells(1).Value & "</ClassName>")
+                    MyStreamWriter.WriteLine("<Teachers>" & grdClasses.Rows(iRow).Cells(2).Value & "</Teachers>")
+                    MyStreamWriter.WriteLine("<NonTeachers>" & grdClasses.Rows(iRow).Cells(3).Value & "</NonTeachers>")
+                    MyStreamWriter.WriteLine("<YearGroup>" & grdClasses.Rows(iRow).Cells(4).Value & "</YearGroup>")
+                    MyStreamWriter.WriteLine("<HomePupils>" & grdClasses.Rows(iRow).Cells(5).Value & "</HomePupils>")
+                    MyStreamWriter.WriteLine("<GuestPupils>" & grdClasses.Rows(iRow).Cells(6).Value & "</GuestPupils>")
                     MyStreamWriter.WriteLine("</Class>")
                 Next iRow
                 MyStreamWriter.WriteLine("</Classes>")
@@ -269,7 +269,7 @@ Partial Public Class frmAdminCOLLECT
                 MyStreamWriter.WriteLine("<Language>" & UCase(dtGetTable.Rows(iRow).Item("FirstLanguage") & "") & "</Language>")
                 If cmbTerm.Text = "SPR" Then
                     ' A blank or missing ServiceChild is sent as U.
-                    If IsDBNull(dtGetTable.Rows(iRow).Item("ServiceChild")) Or dtGetTable.Rows(iRow).Item("ServiceChild") = "" Then
+                    If IsDBNull(dtGetTable.Rows(iRow).Item("ServiceChild")) OrElse dtGetTable.Rows(iRow).Item("ServiceChild") = "" Then
                         MyStreamWriter.WriteLine("<ServiceChild>U</ServiceChild>")
                     Else
                         MyStreamWriter.WriteLine("<ServiceChild>" & dtGetTable.Rows(iRow).Item("ServiceChild") & "</ServiceChild>")
@@ -348,7 +348,7 @@ Partial Public Class frmAdminCOLLECT
                 MyStreamWriter.WriteLine("<SpecialEducationalNeeds>")
                 ' Only stages E, S and K are passed through. NULL or any other stage is sent as N,
                 ' and the needs list below is then left out entirely.
-                If (IsDBNull(dtGetTable.Rows(iRow).Item("SENStage")) Or Not (dtGetTable.Rows(iRow).Item("SENStage") = "E" Or dtGetTable.Rows(iRow).Item("SENStage") = "S" Or dtGetTable.Rows(iRow).Item("SENStage") = "K")) Then
+                If (IsDBNull(dtGetTable.Rows(iRow).Item("SENStage")) OrElse Not (dtGetTable.Rows(iRow).Item("SENStage") = "E" Or dtGetTable.Rows(iRow).Item("SENStage") = "S" Or dtGetTable.Rows(iRow).Item("SENStage") = "K")) Then
                     MyStreamWriter.WriteLine("<SENprovision>N</SENprovision>")
                 Else
                     MyStreamWriter.WriteLine("<SENprovision>" & dtGetTable.Rows(iRow).Item("SENStage") & "</SENprovision>")
@@ -402,19 +402,19 @@ Partial Public Class frmAdminCOLLECT
 
                 MyStreamWriter.WriteLine("<HomeInformation>")
                 MyStreamWriter.WriteLine("<Address>")
-                MyStreamWriter.WriteLine("<PostCode>" & UCase(dtGetTable.Rows(iRow).Item("Postcode")) & "</PostCode>")
+                MyStreamWriter.WriteLine("<PostCode>" & UCase(dtGetTable.Rows(iRow).Item("Postcode") & "") & "</PostCode>")
                 MyStreamWriter.WriteLine("<LineAddressFormat>")
-                If Trim(dtGetTable.Rows(iRow).Item("House")) = "" Or IsDBNull(dtGetTable.Rows(iRow).Item("House")) = True Then
+                If Trim(dtGetTable.Rows(iRow).Item("House") & "") = "" Or IsDBNull(dtGetTable.Rows(iRow).Item("House")) = True Then
                     MyStreamWriter.WriteLine("<AddressLine1>" & dtGetTable.Rows(iRow).Item("StreetNo") & "</AddressLine1>")
-                    If Trim(dtGetTable.Rows(iRow).Item("Road")) = "" Or IsDBNull(dtGetTable.Rows(iRow).Item("Road")) = True Then
+                    If Trim(dtGetTable.Rows(iRow).Item("Road") & "") = "" Or IsDBNull(dtGetTable.Rows(iRow).Item("Road")) = True Then
                         MyStreamWriter.WriteLine("<AddressLine2>" & dtGetTable.Rows(iRow).Item("Town") & "</AddressLine2>")
                     Else
                         MyStreamWriter.WriteLine("<AddressLine2>" & dtGetTable.Rows(iRow).Item("Road") & "</AddressLine2>")
                     End If
                 Else
                     MyStreamWriter.WriteLine("<AddressLine1>" & dtGetTable.Rows(iRow).Item("House") & "</AddressLine1>")
-                    If Trim(dtGetTable.Rows(iRow).Item("StreetNo")) = "" Or IsDBNull(dtGetTable.Rows(iRow).Item("StreetNo")) = True Then
-                        If Trim(dtGetTable.Rows(iRow).Item("Road")) = "" Or IsDBNull(dtGetTable.Rows(iRow).Item("Road")) = True Then
+                    If Trim(dtGetTable.Rows(iRow).Item("StreetNo") & "") = "" Or IsDBNull(dtGetTable.Rows(iRow).Item("StreetNo")) = True Then
+                        If Trim(dtGetTable.Rows(iRow).Item("Road") & "") = "" Or IsDBNull(dtGetTable.Rows(iRow).Item("Road")) = True Then
                             MyStreamWriter.WriteLine("<AddressLine2>" & dtGetTable.Rows(iRow).Item("Town") & "</AddressLine2>")
                         Else
                             MyStreamWriter.WriteLine("<AddressLine2>" & dtGetTable.Rows(iRow).Item("Road") & "</AddressLine2>")
@@ -615,7 +615,7 @@ Partial Public Class frmAdminCOLLECT
                     MyStreamWriter.WriteLine("<NCyearLeaving>" & dtGetTable.Rows(iRow).Item("ncyearactual") - 1 & "</NCyearLeaving>")
                     MyStreamWriter.WriteLine("</PupilStatus>")
 
-                    dtGetTable2 = Database.GetDatabaseTable("Select * from exclusions where studcode ='" & Replace(dtGetTable.Rows(iRow).Item("studcode") & "", "'", "''") & "' and startdate  >= " & Database.ToSqLTextOLE("1/1/2009", "Date") & "  and startdate <= " & Database.ToSqLTextOLE("3/4/2009", "Date") & " ", Database.dcSchool)
+                    dtGetTable2 = Database.GetDatabaseTable("Select * from exclusions where studcode ='" & Replace(dtGetTable.Rows(iRow).Item("studcode") & "", "'", "''") & "' and startdate  >= " & Database.ToSqLTextOLE(dtpExFrom.Value, "Date") & "  and startdate <= " & Database.ToSqLTextOLE(dtpExTo.Value, "Date") & " ", Database.dcSchool)
                     If dtGetTable2.Rows.Count > 0 Then
                         MyStreamWriter.WriteLine("<Exclusions>")
 
@@ -646,7 +646,7 @@ Partial Public Class frmAdminCOLLECT
                     If dtGetTable2.Rows.Count > 0 Then
                         MyStreamWriter.WriteLine("<HomeInformation>")
                         MyStreamWriter.WriteLine("<Address>")
-                        MyStreamWriter.WriteLine("<PostCode>" & UCase(dtGetTable.Rows(iRow).Item("Postcode")) & "</PostCode>")
+                        MyStreamWriter.WriteLine("<PostCode>" & UCase(dtGetTable.Rows(iRow).Item("Postcode") & "") & "</PostCode>")
                         MyStreamWriter.WriteLine("</Address>")
                         MyStreamWriter.WriteLine("</HomeInformation>")
                     End If

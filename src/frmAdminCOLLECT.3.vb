@@ -341,7 +341,7 @@ Partial Public Class frmAdminCOLLECT
         ' the first period is chosen, and cmbPeriods_SelectedIndexChanged then saves that lesson
         ' over the old one.
         If cmbPeriods.Items.Count > 0 Then
-            s = LookUpInfo("select  description ,lessons.* from lessons inner join lessonpattern on lessons.patternid = lessonpattern.lessonpatternid where patternid= " & Database.LookUpInfo("Select lessonpatternid from days where daysid= " & lday(cmbDays.SelectedIndex), 0, 0, dcSchool) & " and lesson = " & LookUpInfo("Select lessonnumber from COLLECT", 0, 0, dcSchool) & " order by lesson", 0, 0, dcSchool)
+            s = LookUpInfo("select  description ,lessons.* from lessons inner join lessonpattern on lessons.patternid = lessonpattern.lessonpatternid where patternid= " & Database.LookUpInfo("Select lessonpatternid from days where daysid= " & lday(cmbDays.SelectedIndex), 0, 0, dcSchool) & " and lesson = " & LookUpInfo("Select lessonnumber from COLLECT", 0, 0, dcSchool) & " order by lesson", 0, 0, dcSchool) & ""
             If cmbPeriods.Items.Contains(s) Then
                 cmbPeriods.SelectedItem = s
             Else

@@ -30,6 +30,7 @@ Public Class frmAdmissionsRoomTemplates
     Private Sub FillTemplates()
         FillListControlwithID(lstTemplates, "Select TemplatesID, TemplateName from Templates order by TemplateName", dcAdmissions, 1, templateIDs)
         FillListControlwithID(cmbTemplate, "Select TemplatesID, TemplateName from Templates order by TemplateName", dcAdmissions, 1, comboIDs)
+        lstRooms_SelectedIndexChanged(Nothing, Nothing)
     End Sub
 
     Private Sub FillRooms()
@@ -82,7 +83,6 @@ Public Class frmAdmissionsRoomTemplates
         Run("Update Rooms set Template = Null where Template = ?", id)
         Run("Delete from Templates where TemplatesID = ?", id)
         FillTemplates()
-        lstRooms_SelectedIndexChanged(sender, e)
     End Sub
 
     Private Sub Run(ByVal sql As String, ByVal ParamArray values() As Object)

@@ -136,12 +136,12 @@ Partial Class frmSetupMenus
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel1.Controls.Add(Me.gbMenus, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.gbButtons, 1, 0)
-        Me.TableLayoutPanel1.Controls.Add(Me.gbImages, 2, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.gbImages, 0, 2)
         Me.TableLayoutPanel1.Controls.Add(Me.gbStaff, 2, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.gbDetails, 1, 1)
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(118, 9)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
-        Me.TableLayoutPanel1.RowCount = 2
+        Me.TableLayoutPanel1.RowCount = 3
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 40.0!))
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 296.0!))
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 60.0!))

@@ -73,7 +73,7 @@ Public Class frmStaffClassRegistration
     ''' A mark must be one of the AbsenceReasonsList codes (any case, saved in the list's spelling);
     ''' anything else is put back to the stored mark. An empty mark removes the pupil's row.
     ''' </summary>
-    Private Sub dgvAttend_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvAttend.CellValidated
+    Private Sub dgvAttend_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvAttend.CellValidated, dgvAttend.CellEndEdit
         If loading OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse dgvAttend.Columns(e.ColumnIndex).Name <> "Mark" Then Exit Sub
         Dim cell As DataGridViewCell = dgvAttend(e.ColumnIndex, e.RowIndex)
         Dim studcode As String = dgvAttend("STUDCODE", e.RowIndex).Value & ""

@@ -81,7 +81,7 @@ Public Class frmStaffKAs
     ''' Database.PasteIntoGrid calls it through the form's default instance for each pasted cell.
     ''' An unchanged mark is not written again, so moving across cells keeps DateGiven.
     ''' </summary>
-    Public Sub dgvKA_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvKA.CellValidated
+    Public Sub dgvKA_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvKA.CellValidated, dgvKA.CellEndEdit
         Dim g As DataGridView = sender
         If e.RowIndex < 0 OrElse e.RowIndex >= g.Rows.Count OrElse e.ColumnIndex < 0 OrElse e.ColumnIndex >= g.Columns.Count Then Exit Sub
         Dim kadid As String = Mid(g.Columns(e.ColumnIndex).Name, 2)

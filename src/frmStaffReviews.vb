@@ -84,7 +84,7 @@ Public Class frmStaffReviews
     ''' A value must be in the field's Listvalues ("/A/B/C/", any case) and takes the list's
     ''' spelling; a value not in the list is put back to the stored one. Empty clears the field.
     ''' </summary>
-    Private Sub dgvReviews_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvReviews.CellValidated
+    Private Sub dgvReviews_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvReviews.CellValidated, dgvReviews.CellEndEdit
         If dontupdate OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse e.ColumnIndex >= dgvReviews.Columns.Count Then Exit Sub
         Dim f As String = dgvReviews.Columns(e.ColumnIndex).Name
         Dim cell As DataGridViewCell = dgvReviews(e.ColumnIndex, e.RowIndex)

@@ -9,7 +9,7 @@ Public Class frmTimetablingMatrix
     End Sub
 
     Private Sub rbY12_CheckedChanged(sender As Object, e As System.EventArgs) Handles rbY12.CheckedChanged
-        FillMatrix()
+        If Created Then FillMatrix()
     End Sub
 
     Private Sub FillMatrix()

@@ -17,8 +17,8 @@ Public Class frmTimetablingStaffSubjects
     Private Sub lstStaff_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles lstStaff.SelectedIndexChanged
         If lstStaff.SelectedIndex < 0 Then Exit Sub
         loading = True
-        FillTable(dgvSubjects, "Select subject, years, homeroom from StaffSubjects where stffcode = " & ToSqLTextOLE(staffCodes(lstStaff.SelectedIndex), "String") & " order by subject", dcSchool)
-        If dgvSubjects.Columns.Contains("subject") Then dgvSubjects.Columns("subject").ReadOnly = True
+        FillTable(dgvSubjects, "Select Subject, Years, HomeRoom from StaffSubjects where stffcode = " & ToSqLTextOLE(staffCodes(lstStaff.SelectedIndex), "String") & " order by subject", dcSchool)
+        If dgvSubjects.Columns.Contains("Subject") Then dgvSubjects.Columns("Subject").ReadOnly = True
         loading = False
     End Sub
 
@@ -38,18 +38,18 @@ Public Class frmTimetablingStaffSubjects
             If Not rows.Contains(c.RowIndex) Then rows.Add(c.RowIndex)
         Next
         For Each r As Integer In rows
-            Run("Delete from StaffSubjects where stffcode = ? AND subject = ?", staffCodes(lstStaff.SelectedIndex), dgvSubjects("subject", r).Value & "")
+            Run("Delete from StaffSubjects where stffcode = ? AND subject = ?", staffCodes(lstStaff.SelectedIndex), dgvSubjects("Subject", r).Value & "")
         Next
         lstStaff_SelectedIndexChanged(sender, e)
     End Sub
 
     ''' <summary>An emptied cell is stored as Null.</summary>
-    Private Sub dgvSubjects_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvSubjects.CellValidated
+    Private Sub dgvSubjects_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvSubjects.CellValidated, dgvSubjects.CellEndEdit
         If loading OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse lstStaff.SelectedIndex < 0 Then Exit Sub
         Dim f As String = dgvSubjects.Columns(e.ColumnIndex).Name
-        If f <> "years" AndAlso f <> "homeroom" Then Exit Sub
+        If f <> "Years" AndAlso f <> "HomeRoom" Then Exit Sub
         Dim v As String = Trim(dgvSubjects(e.ColumnIndex, e.RowIndex).Value & "")
-        Run("Update StaffSubjects set " & f & " = ? where stffcode = ? AND subject = ?", IIf(v = "", DBNull.Value, v), staffCodes(lstStaff.SelectedIndex), dgvSubjects("subject", e.RowIndex).Value & "")
+        Run("Update StaffSubjects set " & f & " = ? where stffcode = ? AND subject = ?", IIf(v = "", DBNull.Value, v), staffCodes(lstStaff.SelectedIndex), dgvSubjects("Subject", e.RowIndex).Value & "")
     End Sub
 
     Private Sub Run(ByVal sql As String, ByVal ParamArray values() As Object)
