@@ -150,7 +150,7 @@ Partial Module Database
                     ' returned.
                     g.Item(j + iCol, i + iRow).Value = s(j)
 
-                    Select Case g.Parent.Name
+                    Select Case g.Parent.GetType.Name
                         Case "frmStaffKAs"
                             Select Case g.Name
                                 Case "dgvKA"

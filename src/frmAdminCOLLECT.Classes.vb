@@ -37,8 +37,8 @@ Partial Public Class frmAdminCOLLECT
         FillClasses()
     End Sub
 
-    ''' <summary>Saves an edited cell to its COLLECTClasses column (column 0 is the hidden id).</summary>
-    Private Sub grdClasses_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles grdClasses.CellValidated
+    ''' <summary>Saves an edited cell to its COLLECTClasses column (column 0 is the hidden id); Mono validates before it commits the value, hence CellValueChanged too.</summary>
+    Private Sub grdClasses_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles grdClasses.CellValidated, grdClasses.CellValueChanged
         If e.RowIndex < 0 OrElse e.ColumnIndex < 1 OrElse e.RowIndex >= grdClasses.Rows.Count Then Exit Sub
         Dim r As DataGridViewRow = grdClasses.Rows(e.RowIndex)
         RunCOLLECT("Update COLLECTClasses set [" & grdClasses.Columns(e.ColumnIndex).DataPropertyName & "] = ? where COLLECTClassesID = ?", r.Cells(e.ColumnIndex).Value, r.Cells(0).Value)

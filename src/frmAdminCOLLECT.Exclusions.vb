@@ -32,7 +32,7 @@ Partial Public Class frmAdminCOLLECT
     End Sub
 
     ''' <summary>Saves an edited exclusion cell to its column (columns 0 and 1 are the pupil and the id).</summary>
-    Private Sub dgvExclusions_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvExclusions.CellValidated
+    Private Sub dgvExclusions_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvExclusions.CellValidated, dgvExclusions.CellValueChanged
         If e.RowIndex < 0 OrElse e.ColumnIndex < 2 OrElse e.RowIndex >= dgvExclusions.Rows.Count Then Exit Sub
         Dim r As DataGridViewRow = dgvExclusions.Rows(e.RowIndex)
         RunCOLLECT("Update Exclusions set [" & dgvExclusions.Columns(e.ColumnIndex).DataPropertyName & "] = ? where ExclusionsID = ?", r.Cells(e.ColumnIndex).Value, r.Cells(1).Value)

@@ -206,7 +206,7 @@ Public Class frmSetupCTFExport
             sw.WriteLine("<FSMinstance>")
             sw.WriteLine("<FSMstartDate>" & dt.Rows(n)("FSMFromDAte") & "</FSMstartDate>")
             ' An empty end date leaves out FSMendDate, so the instance stays open-ended.
-            If dt.Rows(n)("FSMToDAte") > "" Then
+            If dt.Rows(n)("FSMToDAte") & "" > "" Then
               sw.WriteLine("<FSMendDate>" & dt.Rows(n)("FSMToDAte") & "</FSMendDate>")
             End If
             ' Every free-meal instance is written with the same country.
@@ -223,7 +223,7 @@ Public Class frmSetupCTFExport
 
         ' SEN history is written only for stages S, A and P. Any other stage writes no SEN section
         ' at all.
-        If dtStudent.Rows(0)("SENStage") = "S" Or dtStudent.Rows(0)("SENStage") = "A" Or dtStudent.Rows(0)("SENStage") = "P" Then
+        If dtStudent.Rows(0)("SENStage") & "" = "S" Or dtStudent.Rows(0)("SENStage") & "" = "A" Or dtStudent.Rows(0)("SENStage") & "" = "P" Then
           sw.WriteLine("<SENhistory>")
           sw.WriteLine("<SEN>")
           sw.WriteLine("<StartDate>" & dtStudent.Rows(0)("SENStartDate") & "</StartDate>")
@@ -236,7 +236,7 @@ Public Class frmSetupCTFExport
           sw.WriteLine("</SENneed>")
           ' The first need is always written with rank 1, and a second need with rank 2 is added
           ' only when Provision2 holds text.
-          If dtStudent.Rows(0)("Provision2") > "" Then
+          If dtStudent.Rows(0)("Provision2") & "" > "" Then
             sw.WriteLine("<SENneed>")
             sw.WriteLine("<SENtypeRank>2</SENtypeRank>")
             sw.WriteLine("<SENtype>" & dtStudent.Rows(0)("Provision2") & "</SENtype>")
@@ -259,21 +259,21 @@ Public Class frmSetupCTFExport
 
         ' Phones is written only when at least one number exists, so no empty wrapper appears.
         ' Each number type gets its own entry.
-        If dtStudent.Rows(0)("PhoneNo") > "" Or dtStudent.Rows(0)("Fax") > "" Or dtStudent.Rows(0)("Mobile") > "" Then
+        If dtStudent.Rows(0)("PhoneNo") & "" > "" Or dtStudent.Rows(0)("Fax") & "" > "" Or dtStudent.Rows(0)("Mobile") & "" > "" Then
           sw.WriteLine("<Phones>")
-          If dtStudent.Rows(0)("phoneno") > "" Then
+          If dtStudent.Rows(0)("phoneno") & "" > "" Then
             sw.WriteLine("<Phone>")
             sw.WriteLine("<TelephoneType>H</TelephoneType>")
             sw.WriteLine("<PhoneNo>" & dtStudent.Rows(0)("PhoneNo") & "</PhoneNo>")
             sw.WriteLine("</Phone>")
           End If
-          If dtStudent.Rows(0)("Fax") > "" Then
+          If dtStudent.Rows(0)("Fax") & "" > "" Then
             sw.WriteLine("<Phone>")
             sw.WriteLine("<TelephoneType>F</TelephoneType>")
             sw.WriteLine("<PhoneNo>" & dtStudent.Rows(0)("Fax") & "</PhoneNo>")
             sw.WriteLine("</Phone>")
           End If
-          If dtStudent.Rows(0)("Mobile") > "" Then
+          If dtStudent.Rows(0)("Mobile") & "" > "" Then
             sw.WriteLine("<Phone>")
             sw.WriteLine("<TelephoneType>M</TelephoneType>")
             sw.WriteLine("<PhoneNo>" & dtStudent.Rows(0)("Mobile") & "</PhoneNo>")

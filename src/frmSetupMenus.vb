@@ -88,11 +88,11 @@ Public Class frmSetupMenus
             For cnt = 0 To dt.Rows.Count - 1
                 With dt.Rows(cnt)
                     If Val(.Item("image")) > 0 Then
-                        tvwMenus.Nodes("SecurityLevel").Nodes.Add(.Item("newMenusID"), .Item("Caption"), .Item("image"))
+                        tvwMenus.Nodes("SecurityLevel").Nodes.Add(.Item("newMenusID") & "", .Item("Caption"), .Item("image"))
                     Else
                         tvwMenus.Nodes("SecurityLevel").Nodes.Add(.Item("newMenusID"), .Item("Caption"))
                     End If
-                    MenuChildren(.Item("newmenusID"), tvwMenus.Nodes("SecurityLevel").Nodes(.Item("newmenusid")), userlevel)
+                    MenuChildren(.Item("newmenusID"), tvwMenus.Nodes("SecurityLevel").Nodes(.Item("newmenusid") & ""), userlevel)
                 End With
             Next
             If tvwMenus.Nodes.Find(nodecount, True).Length = 0 Then
@@ -150,12 +150,12 @@ Public Class frmSetupMenus
             For cnt = 0 To dt.Rows.Count - 1
                 With dt.Rows(cnt)
                     If Val(.Item("image")) > 0 Then
-                        n.Nodes.Add(.Item("newmenusid"), .Item("Caption"), .Item("image"))
-                        n.Nodes(.Item("newmenusid")).SelectedImageIndex = .Item("image")
+                        n.Nodes.Add(.Item("newmenusid") & "", .Item("Caption"), .Item("image"))
+                        n.Nodes(.Item("newmenusid") & "").SelectedImageIndex = .Item("image")
                     Else
-                        n.Nodes.Add(.Item("newmenusid"), .Item("Caption"), 7000)
+                        n.Nodes.Add(.Item("newmenusid") & "", .Item("Caption"), 7000)
                     End If
-                    MenuChildren(.Item("newmenusid"), n.Nodes(.Item("newmenusid")), l)
+                    MenuChildren(.Item("newmenusid"), n.Nodes(.Item("newmenusid") & ""), l)
                 End With
             Next
         End If
