@@ -103,6 +103,7 @@ Public Class frmAdminClasses
         Dim thisyear As Integer
         ' Clearing the columns drops every tick, so the buttons that act on ticks are disabled
         ' until new ticks are made.
+        dgvList.CurrentCell = Nothing
         dgvList.Columns.Clear()
         butRemove.Enabled = False
         butMove.Enabled = False

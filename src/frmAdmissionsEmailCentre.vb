@@ -53,7 +53,7 @@ Public Class frmAdmissionsEmailCentre
         Dim emailfrom As String
         Dim pass As New dlgPasswordEntry
         emailpassword = LookUpInfo("Select emailpassword from staff where Login=" & ToSqLTextOLE(Environment.UserName, "String") & " AND domain=" & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool) & ""
-        emailpassword = evbeTo.DecodeEmail(emailpassword)
+        If emailpassword > "" Then emailpassword = evbeTo.DecodeEmail(emailpassword)
         Dim EmailErrors As String = ""
 
         CType(sender, Button).Enabled = False

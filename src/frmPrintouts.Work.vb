@@ -66,6 +66,7 @@ Partial Public Class frmPrintouts
             If Val(y) > 0 Then years.Add(Val(y))
         Next
         t.Columns.Add("Score", GetType(Double))
+        Dim fields As Dictionary(Of String, List(Of String)) = ReviewFields()
         Dim sum As New Dictionary(Of String, Double), weight As New Dictionary(Of String, Double)
         For i As Integer = t.Rows.Count - 1 To 0 Step -1
             Dim row As DataRow = t.Rows(i)
@@ -74,7 +75,7 @@ Partial Public Class frmPrintouts
                 Continue For
             End If
             Dim s As Double = 0, n As Integer = 0
-            For Each f As KeyValuePair(Of String, List(Of String)) In ReviewFields()
+            For Each f As KeyValuePair(Of String, List(Of String)) In fields
                 If t.Columns.Contains(f.Key) AndAlso f.Value.IndexOf(UCase(row(f.Key) & "")) >= 0 Then
                     s += f.Value.IndexOf(UCase(row(f.Key) & "")) + 1
                     n += 1
@@ -101,10 +102,11 @@ Partial Public Class frmPrintouts
 
     ''' <summary>The review fields that take a value from a list, with their values in order (upper case).</summary>
     Private Function ReviewFields() As Dictionary(Of String, List(Of String))
-        ReviewFields = New Dictionary(Of String, List(Of String))
+        Dim d As New Dictionary(Of String, List(Of String))
         For Each f As DataRow In GetDatabaseTable("SELECT FieldName, ListValues FROM HTRFields WHERE ListValues > '' ORDER BY DisplayOrder", dcSchool).Rows
-            ReviewFields(f("FieldName") & "") = New List(Of String)(UCase(CStr(f("ListValues") & "")).Split(New Char() {"/"c}, StringSplitOptions.RemoveEmptyEntries))
+            d(f("FieldName") & "") = New List(Of String)(UCase(CStr(f("ListValues") & "")).Split(New Char() {"/"c}, StringSplitOptions.RemoveEmptyEntries))
         Next
+        Return d
     End Function
 
     Private Function RoundName(ByVal r As Integer) As String

@@ -70,7 +70,7 @@ Partial Public Class frmSetupWizard
             If tx.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Every day inserted below takes the lowest lessonpatternid.
                 l = Database.LookUpInfo("Select lessonpatternid from lessonpattern order by lessonpatternid", 0, 0, Database.dcSchool)
-                wt = d.FindIndex(Function(x) x = tx.q(0).FinalValue) - d.FindIndex(Function(x) x = tx.q(2).FinalValue) + 1
+                wt = d.FindIndex(Function(x) x = tx.q(3).FinalValue) - d.FindIndex(Function(x) x = tx.q(2).FinalValue) + 1
                 'first week
                 If tx.q(1).FinalValue = "First Week" Then
                     ' Existing weeks and days are shifted up before the insert so the new rows can
@@ -97,13 +97,13 @@ Partial Public Class frmSetupWizard
                     ' A result of 0 means no later week has days, so the new days go after the
                     ' current highest dayid.
                     If fn = 0 Then fn = Database.LookUpInfo("Select dayid from days order by dayid desc ", 0, 0, Database.dcSchool) + 1
-                    Database.ExecuteQuery("Update wEEKS SET weekorder=weekorder +1 where weekorder >" & st, Database.dcSchool, False)
+                    Database.ExecuteQuery("Update wEEKS SET weekorder=weekorder +1 where weekorder >=" & st, Database.dcSchool, False)
                     Database.ExecuteQuery("Insert into  wEEKS (Weekcode,Weekorder) Values (" & Database.ToSqLTextOLE(tx.q(0).FinalValue, "String") & ", " & st & ")", Database.dcSchool, False)
                     ' Days from fn upward are moved out of the way before the new days are
                     ' inserted at fn.
                     Database.ExecuteQuery("Update days SET dayid=dayid +" & wt & " where dayid >= " & fn, Database.dcSchool, False)
                     For f = d.FindIndex(Function(x) x = tx.q(2).FinalValue) To d.FindIndex(Function(x) x = tx.q(3).FinalValue)
-                        Database.ExecuteQuery("Insert into  Days (dayid,week,daynumber,[day],LessonPatternID) Values (" & Database.ToSqLTextOLE(f - d.FindIndex(Function(x) x = tx.q(2).FinalValue) + fn, "Integer") & "," & Database.ToSqLTextOLE(tx.q(0).FinalValue, "String") & "," & Database.ToSqLTextOLE(f - d.FindIndex(Function(x) x = tx.q(0).FinalValue) + 1, "Integer") & "," & Database.ToSqLTextOLE(d.Item(f), "String") & "," & l & ") ", Database.dcSchool, False)
+                        Database.ExecuteQuery("Insert into  Days (dayid,week,daynumber,[day],LessonPatternID) Values (" & Database.ToSqLTextOLE(f - d.FindIndex(Function(x) x = tx.q(2).FinalValue) + fn, "Integer") & "," & Database.ToSqLTextOLE(tx.q(0).FinalValue, "String") & "," & Database.ToSqLTextOLE(f - d.FindIndex(Function(x) x = tx.q(2).FinalValue) + 1, "Integer") & "," & Database.ToSqLTextOLE(d.Item(f), "String") & "," & l & ") ", Database.dcSchool, False)
                     Next
                 End If
                 Database.FillListControl(cmbStartWeek, "Select  weekcode from weeks order by weekorder", Database.dcSchool, 0, New String() {})

@@ -1,7 +1,7 @@
 Partial Public Class frmSetupWizard
     Inherits SAForm
 
-    Private Sub dgvDays_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDays.CellValidated
+    Private Sub dgvDays_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDays.CellValidated, dgvTimetableDates.CellValidated, dgvTerms.CellValidated
         Dim lsFields As New List(Of String)
         Dim lsFieldsNotStd As New List(Of String) 'No standard translations
         Dim lsFieldsDate As New List(Of String)

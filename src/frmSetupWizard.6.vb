@@ -19,7 +19,7 @@ Partial Public Class frmSetupWizard
         For Each drwPatterns As DataRow In lgDays.Rows
             ' Each pattern gets its own copy of the one template column. The copy is named by
             ' LessonPatternID and titled by its description.
-            Dim chkClone As DataGridViewCheckBoxColumn = chk.Clone
+            Dim chkClone As DataGridViewCheckBoxColumn = New DataGridViewCheckBoxColumn
             chkClone.Name = CStr(drwPatterns("LessonPatternID"))
             chkClone.HeaderText = CStr(drwPatterns("PatternDescription"))
             dgvDays.Columns.Add(chkClone)

@@ -219,15 +219,15 @@ Partial Public Class frmSetupWizard
                 ' Mid from the last "\" keeps the backslash, so "C:\x\plan.png" gives "\plan.png".
                 ' A file already in the maps folder is not copied, but the map row is still
                 ' updated.
-                If ofdPictures.FileName = Application.StartupPath & "\pictures\maps" & Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, "\")) Then
+                If ofdPictures.FileName = Application.StartupPath & "\pictures\maps" & Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, IO.Path.DirectorySeparatorChar)) Then
                     MsgBox("File already in folder")
                 Else
                     ' A file of the same name already in the maps folder is overwritten, including
                     ' one used by another map.
-                    System.IO.File.Copy(ofdPictures.FileName, Application.StartupPath & "\pictures\maps" & Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, "\")), True)
+                    System.IO.File.Copy(ofdPictures.FileName, Application.StartupPath & "\pictures\maps" & Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, IO.Path.DirectorySeparatorChar)), True)
                 End If
                 ' The +1 drops the backslash, so only "plan.png" is stored.
-                Database.ExecuteQuery("Update map set filename=" & Database.ToSqLTextOLE(Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, "\") + 1), "String") & " where mapid=" & lMaps(clbMaps.SelectedIndex), Database.dcSchool, False)
+                Database.ExecuteQuery("Update map set filename=" & Database.ToSqLTextOLE(Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, IO.Path.DirectorySeparatorChar) + 1), "String") & " where mapid=" & lMaps(clbMaps.SelectedIndex), Database.dcSchool, False)
                 clbMaps_SelectedIndexChanged(clbMaps, e)
             End If
         End With

@@ -465,6 +465,7 @@ Public Class frmStaffReports
             End With
             txtReports4.SuspendLayout()
             .Rtf = txtSpellcheck.Rtf
+            If .TextLength > temptext.Length Then .Select(temptext.Length, .TextLength - temptext.Length) : .SelectedText = ""
             .SelectionStart = position
             .SelectionLength = selectionlength
             .SelectionColor = Color.Black

@@ -469,6 +469,7 @@ Public Class frmStaffUCAS
 
 
             .Rtf = txtSpellcheck.Rtf
+            If .TextLength > x.Length Then .Select(x.Length, .TextLength - x.Length) : .SelectedText = ""
             .SelectionStart = selstart
             .SelectionLength = sellength
             .SelectionColor = Color.Black

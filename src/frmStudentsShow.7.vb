@@ -158,7 +158,7 @@ Partial Public Class frmStudentsShow
                     frmST.MdiParent = frmMenu
                     frmST.Show()
                     frmST.Activate()
-                    frmST.cmbStaff.Text = LookUpInfo("Select surname + ', ' + forename +  ' (' + staff.stffcode + ')',surname,forename,staff.stffcode  from Staff inner join classes on staff.stffcode=classes.stffcode  where staff.stffcode = " & ToSqLTextOLE(ldr2.Rows(0).Item("stffcode"), "String") & " order by SURNAME ,FORENAME ", 0, 0, dcSchool)
+                    frmST.cmbStaff.Text = LookUpInfo("Select staff.stffcode + ': ' + surname + ', ' + forename,surname,forename,staff.stffcode  from Staff inner join classes on staff.stffcode=classes.stffcode  where staff.stffcode = " & ToSqLTextOLE(ldr2.Rows(0).Item("stffcode"), "String") & " order by SURNAME ,FORENAME ", 0, 0, dcSchool)
                     AddChildWindow(frmST, frmMenu.imlButtons.Images(21))
                 Case "Room Timetable"
                     Dim frmRT As New frmRoomTimetable
