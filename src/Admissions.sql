@@ -6,14 +6,14 @@
 -- DOUBLE -> Double, CURRENCY -> Decimal, GUID -> Guid, OLEOBJECT -> Byte().
 
 CREATE TABLE aspnet_Applications (
-  ApplicationName TEXT,
+  ApplicationName TEXT COLLATE NOCASE,
   ApplicationId GUID
 );
 CREATE TABLE aspnet_Users (
   ApplicationId GUID,
   UserId GUID DEFAULT (lower(hex(randomblob(4)) || '-' || hex(randomblob(2)) || '-4' || substr(hex(randomblob(2)), 2) || '-a' || substr(hex(randomblob(2)), 2) || '-' || hex(randomblob(6)))),
-  UserName TEXT,
-  LoweredUserName TEXT,
+  UserName TEXT COLLATE NOCASE,
+  LoweredUserName TEXT COLLATE NOCASE,
   IsAnonymous YESNO DEFAULT 0,
   LastActivityDate DATETIME,
   ConfirmTicked YESNO DEFAULT 0
@@ -21,11 +21,11 @@ CREATE TABLE aspnet_Users (
 CREATE TABLE aspnet_Membership (
   ApplicationId GUID,
   UserId GUID,
-  Password TEXT,
+  Password TEXT COLLATE NOCASE,
   PasswordFormat INT,
-  PasswordSalt TEXT,
-  Email TEXT,
-  LoweredEmail TEXT,
+  PasswordSalt TEXT COLLATE NOCASE,
+  Email TEXT COLLATE NOCASE,
+  LoweredEmail TEXT COLLATE NOCASE,
   IsApproved YESNO DEFAULT 0,
   IsLockedOut YESNO DEFAULT 0,
   CreateDate DATETIME,
@@ -36,46 +36,46 @@ CREATE TABLE aspnet_Membership (
   FailedPasswordAttemptWindowStart DATETIME,
   FailedPasswordAnswerAttemptCount INT DEFAULT 0,
   FailedPasswordAnswerAttemptWindowStart DATETIME,
-  Title TEXT,
-  FirstName TEXT,
-  LastName TEXT,
-  HomePhone TEXT,
-  MobilePhone TEXT,
-  WorkPhone TEXT,
-  LocalAuthority TEXT,
-  SecondContactName TEXT,
-  SecondContactNumber TEXT,
+  Title TEXT COLLATE NOCASE,
+  FirstName TEXT COLLATE NOCASE,
+  LastName TEXT COLLATE NOCASE,
+  HomePhone TEXT COLLATE NOCASE,
+  MobilePhone TEXT COLLATE NOCASE,
+  WorkPhone TEXT COLLATE NOCASE,
+  LocalAuthority TEXT COLLATE NOCASE,
+  SecondContactName TEXT COLLATE NOCASE,
+  SecondContactNumber TEXT COLLATE NOCASE,
   ConfirmTicked YESNO DEFAULT 0
 );
 CREATE TABLE aspnet_Children (
   CandidateID INTEGER PRIMARY KEY,
   UserId GUID,
-  FirstName TEXT,
-  MiddleNames TEXT,
-  LastName TEXT,
-  Gender TEXT,
+  FirstName TEXT COLLATE NOCASE,
+  MiddleNames TEXT COLLATE NOCASE,
+  LastName TEXT COLLATE NOCASE,
+  Gender TEXT COLLATE NOCASE,
   DOB DATETIME,
-  AgeReason TEXT,
-  AdditionalInfo MEMO,
-  AddressRoad TEXT,
-  AddressTown TEXT,
-  AddressCounty TEXT,
-  AddressPostcode TEXT,
-  PrimarySchool TEXT,
-  PrimarySchoolAddress TEXT,
-  PrimarySchoolHead TEXT,
-  PrimaryPhone TEXT,
-  PrimaryPostcode TEXT,
+  AgeReason TEXT COLLATE NOCASE,
+  AdditionalInfo MEMO COLLATE NOCASE,
+  AddressRoad TEXT COLLATE NOCASE,
+  AddressTown TEXT COLLATE NOCASE,
+  AddressCounty TEXT COLLATE NOCASE,
+  AddressPostcode TEXT COLLATE NOCASE,
+  PrimarySchool TEXT COLLATE NOCASE,
+  PrimarySchoolAddress TEXT COLLATE NOCASE,
+  PrimarySchoolHead TEXT COLLATE NOCASE,
+  PrimaryPhone TEXT COLLATE NOCASE,
+  PrimaryPostcode TEXT COLLATE NOCASE,
   AppActive YESNO DEFAULT 0,
   Created DATETIME DEFAULT CURRENT_TIMESTAMP,
   Photo OLEOBJECT,
-  AuditTrail MEMO,
-  EligibilityTest TEXT,
-  TestAt TEXT,
-  TimeRequired TEXT,
+  AuditTrail MEMO COLLATE NOCASE,
+  EligibilityTest TEXT COLLATE NOCASE,
+  TestAt TEXT COLLATE NOCASE,
+  TimeRequired TEXT COLLATE NOCASE,
   ReserveDate YESNO DEFAULT 0,
-  ExamDayNumber TEXT,
-  Seating TEXT,
+  ExamDayNumber TEXT COLLATE NOCASE,
+  Seating TEXT COLLATE NOCASE,
   SEN YESNO DEFAULT 0,
   ReasoningScore DOUBLE,
   EnglishScore DOUBLE,
@@ -84,8 +84,8 @@ CREATE TABLE aspnet_Children (
   Passed YESNO DEFAULT 0,
   PassPELSARA YESNO DEFAULT 0,
   TakeSecondStagePELSARA YESNO DEFAULT 0,
-  SecondExamDayNumber TEXT,
-  CUSID TEXT,
+  SecondExamDayNumber TEXT COLLATE NOCASE,
+  CUSID TEXT COLLATE NOCASE,
   MathsScore DOUBLE,
   EssayScore DOUBLE,
   FirstRoundScore DOUBLE,
@@ -93,17 +93,17 @@ CREATE TABLE aspnet_Children (
   FinalScore DOUBLE,
   RankedScore DOUBLE,
   Stage2Ranking INT,
-  OfferStatus TEXT,
-  FormGroup TEXT,
-  HouseGroup TEXT
+  OfferStatus TEXT COLLATE NOCASE,
+  FormGroup TEXT COLLATE NOCASE,
+  HouseGroup TEXT COLLATE NOCASE
 );
 CREATE TABLE Messages (
   MessagesID INTEGER PRIMARY KEY,
-  Description TEXT,
+  Description TEXT COLLATE NOCASE,
   DisplayOrder INT,
-  Message MEMO,
-  SQLText MEMO,
-  SQLData MEMO
+  Message MEMO COLLATE NOCASE,
+  SQLText MEMO COLLATE NOCASE,
+  SQLData MEMO COLLATE NOCASE
 );
 CREATE TABLE MessageRecord (
   MessagesID INT,
@@ -111,28 +111,28 @@ CREATE TABLE MessageRecord (
   DateSent DATETIME
 );
 CREATE TABLE Rooms (
-  Room TEXT,
-  Description TEXT,
-  School TEXT,
+  Room TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE,
+  School TEXT COLLATE NOCASE,
   FillOrder INT,
   Template INT,
-  Zone TEXT,
-  Entrance TEXT
+  Zone TEXT COLLATE NOCASE,
+  Entrance TEXT COLLATE NOCASE
 );
 CREATE TABLE Templates (
   TemplatesID INTEGER PRIMARY KEY,
-  TemplateName TEXT,
+  TemplateName TEXT COLLATE NOCASE,
   Columns INT,
   Rows INT,
   StartRow INT,
   StartCol INT
 );
 CREATE TABLE SiteSettings (
-  TLPostcode TEXT,
-  BRPostcode TEXT
+  TLPostcode TEXT COLLATE NOCASE,
+  BRPostcode TEXT COLLATE NOCASE
 );
 CREATE TABLE Postcodes (
-  Postcode TEXT,
+  Postcode TEXT COLLATE NOCASE,
   Easting DOUBLE,
   Northing DOUBLE
 );

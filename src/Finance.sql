@@ -7,45 +7,45 @@
 
 CREATE TABLE [Personnel Table] (
   [Employee No] INT,
-  [Dfes Number] TEXT,
-  Surname TEXT,
-  Forenames TEXT,
-  [Middle Name] TEXT,
-  FormerSurname TEXT,
-  [Previous Names] TEXT,
-  [NI Number] TEXT,
-  Gender TEXT,
+  [Dfes Number] TEXT COLLATE NOCASE,
+  Surname TEXT COLLATE NOCASE,
+  Forenames TEXT COLLATE NOCASE,
+  [Middle Name] TEXT COLLATE NOCASE,
+  FormerSurname TEXT COLLATE NOCASE,
+  [Previous Names] TEXT COLLATE NOCASE,
+  [NI Number] TEXT COLLATE NOCASE,
+  Gender TEXT COLLATE NOCASE,
   DOB DATETIME,
-  Ethnicity TEXT,
-  Disability TEXT,
-  [GTC Registration] TEXT,
+  Ethnicity TEXT COLLATE NOCASE,
+  Disability TEXT COLLATE NOCASE,
+  [GTC Registration] TEXT COLLATE NOCASE,
   QTStatus YESNO DEFAULT 0,
   HLTAStatus YESNO DEFAULT 0,
-  QTSRoute TEXT,
+  QTSRoute TEXT COLLATE NOCASE,
   AbsentOnCensusDay YESNO DEFAULT 0,
-  [Employment Type] TEXT,
+  [Employment Type] TEXT COLLATE NOCASE,
   [Teaching/Support] YESNO DEFAULT 0,
-  ContractType TEXT,
+  ContractType TEXT COLLATE NOCASE,
   ContractStart DATETIME,
   ContractEnd DATETIME,
   [Start Date] DATETIME,
   [Leaving Date] DATETIME,
-  Post TEXT,
-  DailyRate TEXT,
-  DestinationCode TEXT,
-  Origin TEXT,
-  LASchoolLevel TEXT,
-  Estab TEXT,
+  Post TEXT COLLATE NOCASE,
+  DailyRate TEXT COLLATE NOCASE,
+  DestinationCode TEXT COLLATE NOCASE,
+  Origin TEXT COLLATE NOCASE,
+  LASchoolLevel TEXT COLLATE NOCASE,
+  Estab TEXT COLLATE NOCASE,
   HoursPerWeek DOUBLE,
   FTEHours DOUBLE,
   FTE DOUBLE,
   WeeksPerYear DOUBLE,
-  Scale TEXT,
+  Scale TEXT COLLATE NOCASE,
   [Scale Point] INT,
-  RegionSpine TEXT,
-  [Pay Scale] TEXT,
-  [Other Allowances] TEXT,
-  PayFramework TEXT,
+  RegionSpine TEXT COLLATE NOCASE,
+  [Pay Scale] TEXT COLLATE NOCASE,
+  [Other Allowances] TEXT COLLATE NOCASE,
+  PayFramework TEXT COLLATE NOCASE,
   PayRangeMinimum CURRENCY,
   PayRangeMaximum CURRENCY,
   PayReviewDate DATETIME,
@@ -53,17 +53,17 @@ CREATE TABLE [Personnel Table] (
   [Support Annual Salary] CURRENCY
 );
 CREATE TABLE [Pay Scales] (
-  [Pay Scale] TEXT,
+  [Pay Scale] TEXT COLLATE NOCASE,
   Annual CURRENCY
 );
 CREATE TABLE MA (
-  [Management Allow] TEXT,
+  [Management Allow] TEXT COLLATE NOCASE,
   Annual CURRENCY
 );
 CREATE TABLE ExtraPayment (
   ExtraID INTEGER PRIMARY KEY,
   StaffNumber INT,
-  PaymentType TEXT,
+  PaymentType TEXT COLLATE NOCASE,
   PaymentAmount CURRENCY,
   StartDate DATETIME,
   EndDate DATETIME
@@ -71,12 +71,12 @@ CREATE TABLE ExtraPayment (
 CREATE TABLE Roles (
   RoleID INTEGER PRIMARY KEY,
   StaffNumber INT,
-  RoleIdentifier TEXT,
+  RoleIdentifier TEXT COLLATE NOCASE,
   HoursPerWeek DOUBLE
 );
 CREATE TABLE ExtraRolePayment (
   RoleID INT,
-  PaymentType TEXT,
+  PaymentType TEXT COLLATE NOCASE,
   PaymentAmount CURRENCY
 );
 CREATE TABLE [Absence Record] (
@@ -84,38 +84,38 @@ CREATE TABLE [Absence Record] (
   Date DATETIME,
   [End Date] DATETIME,
   [No of days] DOUBLE,
-  Reason TEXT,
+  Reason TEXT COLLATE NOCASE,
   [Employee No] INT
 );
 CREATE TABLE AbsenceLink (
-  Reason TEXT,
-  AbsenceCategory TEXT
+  Reason TEXT COLLATE NOCASE,
+  AbsenceCategory TEXT COLLATE NOCASE
 );
 CREATE TABLE Curriculum (
   EmployeeNo INT,
-  Subject TEXT,
-  YearGroup TEXT,
+  Subject TEXT COLLATE NOCASE,
+  YearGroup TEXT COLLATE NOCASE,
   Hours DOUBLE
 );
 CREATE TABLE Qualifications (
   QualificationsID INTEGER PRIMARY KEY,
   StaffNumber INT,
-  Qualcode TEXT,
-  Subject1 TEXT,
-  Subject2 TEXT,
-  ClassofDegree TEXT
+  Qualcode TEXT COLLATE NOCASE,
+  Subject1 TEXT COLLATE NOCASE,
+  Subject2 TEXT COLLATE NOCASE,
+  ClassofDegree TEXT COLLATE NOCASE
 );
 CREATE TABLE Vacancies (
   VacancyID INTEGER PRIMARY KEY,
-  Post TEXT,
-  Subject TEXT,
-  Tenure TEXT,
+  Post TEXT COLLATE NOCASE,
+  Subject TEXT COLLATE NOCASE,
+  Tenure TEXT COLLATE NOCASE,
   TemporarilyFilled YESNO DEFAULT 0,
   Advertised YESNO DEFAULT 0
 );
 CREATE TABLE Support (
   SupportID INTEGER PRIMARY KEY,
-  Category TEXT,
+  Category TEXT COLLATE NOCASE,
   HeadCount INT DEFAULT 0
 );
 CREATE TABLE Plasc (
@@ -124,7 +124,7 @@ CREATE TABLE Plasc (
   MessageNo INT,
   Year INT,
   Estab INT,
-  MessageName TEXT,
+  MessageName TEXT COLLATE NOCASE,
   LEA INT,
   OccasionalTeachers INT DEFAULT 0,
   OccasionalNonTeachers INT DEFAULT 0,

@@ -8,77 +8,77 @@
 CREATE TABLE CurrentSchool (
   LEA INT,
   SchoolNumber INT,
-  SchoolName TEXT,
-  Address1 TEXT,
-  Address2 TEXT,
-  Address3 TEXT,
-  Town TEXT,
-  County TEXT,
-  Postcode TEXT,
-  Phone TEXT,
-  Email TEXT,
-  Governance TEXT,
-  Intake TEXT,
-  NCYears TEXT,
-  GenderRange TEXT,
+  SchoolName TEXT COLLATE NOCASE,
+  Address1 TEXT COLLATE NOCASE,
+  Address2 TEXT COLLATE NOCASE,
+  Address3 TEXT COLLATE NOCASE,
+  Town TEXT COLLATE NOCASE,
+  County TEXT COLLATE NOCASE,
+  Postcode TEXT COLLATE NOCASE,
+  Phone TEXT COLLATE NOCASE,
+  Email TEXT COLLATE NOCASE,
+  Governance TEXT COLLATE NOCASE,
+  Intake TEXT COLLATE NOCASE,
+  NCYears TEXT COLLATE NOCASE,
+  GenderRange TEXT COLLATE NOCASE,
   BookingPeriod INT DEFAULT 0,
   StaffFTE INT,
-  TimeServer TEXT,
-  MailServer TEXT,
+  TimeServer TEXT COLLATE NOCASE,
+  MailServer TEXT COLLATE NOCASE,
   MailServerPortNumber INT DEFAULT 25,
   MailServerAuthentication YESNO DEFAULT 0,
-  PastoralRoot TEXT,
-  AdminEmail TEXT,
-  AdmissionsEmail TEXT,
-  DataManager TEXT,
-  ExamSeason TEXT,
-  AdminDatabase TEXT,
-  LunchDetentionsLocation TEXT,
-  SecurityPassword TEXT,
-  LicenceEmail TEXT,
-  Licence MEMO
+  PastoralRoot TEXT COLLATE NOCASE,
+  AdminEmail TEXT COLLATE NOCASE,
+  AdmissionsEmail TEXT COLLATE NOCASE,
+  DataManager TEXT COLLATE NOCASE,
+  ExamSeason TEXT COLLATE NOCASE,
+  AdminDatabase TEXT COLLATE NOCASE,
+  LunchDetentionsLocation TEXT COLLATE NOCASE,
+  SecurityPassword TEXT COLLATE NOCASE,
+  LicenceEmail TEXT COLLATE NOCASE,
+  Licence MEMO COLLATE NOCASE
 );
 CREATE TABLE SchoolList (
   LEA INT,
-  LEAName TEXT,
+  LEAName TEXT COLLATE NOCASE,
   Estab INT,
-  SchoolName TEXT,
-  Address1 TEXT,
-  Address2 TEXT,
-  Address3 TEXT,
-  Town TEXT,
-  County TEXT,
-  Postcode TEXT,
-  Phone TEXT
+  SchoolName TEXT COLLATE NOCASE,
+  Address1 TEXT COLLATE NOCASE,
+  Address2 TEXT COLLATE NOCASE,
+  Address3 TEXT COLLATE NOCASE,
+  Town TEXT COLLATE NOCASE,
+  County TEXT COLLATE NOCASE,
+  Postcode TEXT COLLATE NOCASE,
+  Phone TEXT COLLATE NOCASE
 );
 CREATE TABLE LessonPattern (
   LessonPatternID INTEGER PRIMARY KEY,
-  PatternDescription TEXT
+  PatternDescription TEXT COLLATE NOCASE
 );
 CREATE TABLE Lessons (
   LessonsID INTEGER PRIMARY KEY,
   PatternID INT,
   Lesson INT,
-  Code TEXT,
-  Description TEXT,
+  Code TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE,
   tStart DATETIME,
   tFinish DATETIME,
   TeachingPeriod YESNO DEFAULT 0,
   BreakPeriod YESNO DEFAULT 0,
-  DaySession TEXT
+  DaySession TEXT COLLATE NOCASE
 );
 CREATE TABLE Days (
   DaysID INTEGER PRIMARY KEY,
   DAYID INT,
-  Day TEXT,
-  Week TEXT,
+  Day TEXT COLLATE NOCASE,
+  Week TEXT COLLATE NOCASE,
   DayNumber INT,
   LessonPatternID INT
 );
 CREATE TABLE Weeks (
   WeeksID INTEGER PRIMARY KEY,
-  WeekCode TEXT,
-  WeekName TEXT,
+  WeekCode TEXT COLLATE NOCASE,
+  WeekName TEXT COLLATE NOCASE,
   WeekOrder INT,
   BackColour INT DEFAULT -1,
   FontColour INT DEFAULT -16777216,
@@ -89,33 +89,33 @@ CREATE TABLE Weeks (
 CREATE TABLE TimetableDates (
   TimetableDatesID INTEGER PRIMARY KEY,
   SchoolDate DATETIME,
-  Sessions TEXT,
+  Sessions TEXT COLLATE NOCASE,
   DAYID INT
 );
 CREATE TABLE Terms (
   TermsID INTEGER PRIMARY KEY,
-  Term TEXT,
+  Term TEXT COLLATE NOCASE,
   StartDate DATETIME,
   FinishDate DATETIME,
-  StartWeek TEXT,
-  COLLECTTerm TEXT
+  StartWeek TEXT COLLATE NOCASE,
+  COLLECTTerm TEXT COLLATE NOCASE
 );
 CREATE TABLE Houses (
   HousesID INTEGER PRIMARY KEY,
-  House TEXT,
-  ShortName TEXT,
+  House TEXT COLLATE NOCASE,
+  ShortName TEXT COLLATE NOCASE,
   BackColour INT DEFAULT -1,
   FontColour INT DEFAULT -16777216
 );
 CREATE TABLE Map (
   MapID INTEGER PRIMARY KEY,
-  Description TEXT,
-  FileName TEXT
+  Description TEXT COLLATE NOCASE,
+  FileName TEXT COLLATE NOCASE
 );
 CREATE TABLE Rooms (
   RoomsID INTEGER PRIMARY KEY,
-  RoomCode TEXT,
-  RoomDescription TEXT,
+  RoomCode TEXT COLLATE NOCASE,
+  RoomDescription TEXT COLLATE NOCASE,
   Bookable YESNO DEFAULT 0,
   TeachingRoom YESNO DEFAULT 0,
   MapID INT,
@@ -126,95 +126,95 @@ CREATE TABLE Diary (
   DiaryID INTEGER PRIMARY KEY,
   EntryDate DATETIME,
   Warn INT DEFAULT 0,
-  Info TEXT
+  Info TEXT COLLATE NOCASE
 );
 CREATE TABLE SecurityLevel (
   SecurityLevel INT,
-  Description TEXT
+  Description TEXT COLLATE NOCASE
 );
 CREATE TABLE ApplicationForms (
   ApplicationFormsID INTEGER PRIMARY KEY,
-  ApplicationFormsName TEXT,
-  Description TEXT
+  ApplicationFormsName TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE
 );
 CREATE TABLE newMenus (
   newMenusID INTEGER PRIMARY KEY,
-  MENU TEXT,
-  Caption TEXT,
-  Parent TEXT,
+  MENU TEXT COLLATE NOCASE,
+  Caption TEXT COLLATE NOCASE,
+  Parent TEXT COLLATE NOCASE,
   DisplayOrder INT DEFAULT 0,
-  FormName TEXT,
-  Flags TEXT,
+  FormName TEXT COLLATE NOCASE,
+  Flags TEXT COLLATE NOCASE,
   Image INT DEFAULT 0,
-  Privilege TEXT
+  Privilege TEXT COLLATE NOCASE
 );
 CREATE TABLE newButtons (
   newButtonsID INTEGER PRIMARY KEY,
-  Form TEXT,
+  Form TEXT COLLATE NOCASE,
   Image INT DEFAULT 0,
-  Privilege TEXT,
+  Privilege TEXT COLLATE NOCASE,
   ButtonOrder INT DEFAULT 0,
-  FormName TEXT,
-  Flags TEXT
+  FormName TEXT COLLATE NOCASE,
+  Flags TEXT COLLATE NOCASE
 );
 CREATE TABLE Staff (
   StaffID INTEGER PRIMARY KEY,
-  STFFCODE TEXT,
-  Title TEXT,
-  Forename TEXT,
-  Surname TEXT,
-  Email TEXT,
-  Login TEXT,
-  Domain TEXT,
-  Security TEXT,
-  Type TEXT,
+  STFFCODE TEXT COLLATE NOCASE,
+  Title TEXT COLLATE NOCASE,
+  Forename TEXT COLLATE NOCASE,
+  Surname TEXT COLLATE NOCASE,
+  Email TEXT COLLATE NOCASE,
+  Login TEXT COLLATE NOCASE,
+  Domain TEXT COLLATE NOCASE,
+  Security TEXT COLLATE NOCASE,
+  Type TEXT COLLATE NOCASE,
   BookingOverride YESNO DEFAULT 0,
   NoBookingLimits YESNO DEFAULT 0,
-  EmailPassword TEXT,
+  EmailPassword TEXT COLLATE NOCASE,
   Teaching YESNO DEFAULT 0,
   FTE DOUBLE
 );
 CREATE TABLE Users (
-  firstName TEXT,
-  lastName TEXT,
-  STFFCODE TEXT
+  firstName TEXT COLLATE NOCASE,
+  lastName TEXT COLLATE NOCASE,
+  STFFCODE TEXT COLLATE NOCASE
 );
 CREATE TABLE StaffRoles (
-  STFFCODE TEXT,
-  Role TEXT
+  STFFCODE TEXT COLLATE NOCASE,
+  Role TEXT COLLATE NOCASE
 );
 CREATE TABLE SENStaff (
-  STFFCODE TEXT
+  STFFCODE TEXT COLLATE NOCASE
 );
 CREATE TABLE StaffSubjects (
-  STFFCODE TEXT,
-  Subject TEXT,
-  Years TEXT,
-  HomeRoom TEXT
+  STFFCODE TEXT COLLATE NOCASE,
+  Subject TEXT COLLATE NOCASE,
+  Years TEXT COLLATE NOCASE,
+  HomeRoom TEXT COLLATE NOCASE
 );
 CREATE TABLE Faculties (
   FacultiesID INTEGER PRIMARY KEY,
-  FacultyName TEXT,
-  HeadID TEXT,
+  FacultyName TEXT COLLATE NOCASE,
+  HeadID TEXT COLLATE NOCASE,
   ISHOF YESNO DEFAULT 0
 );
 CREATE TABLE Departments (
   DepartmentsID INTEGER PRIMARY KEY,
-  DepartmentName TEXT,
-  HeadID TEXT,
+  DepartmentName TEXT COLLATE NOCASE,
+  HeadID TEXT COLLATE NOCASE,
   ISHOD YESNO DEFAULT 0
 );
 CREATE TABLE Subjects (
   SubjectsID INTEGER PRIMARY KEY,
-  Subject TEXT,
-  Code TEXT,
-  Department TEXT,
-  Faculty TEXT,
+  Subject TEXT COLLATE NOCASE,
+  Code TEXT COLLATE NOCASE,
+  Department TEXT COLLATE NOCASE,
+  Faculty TEXT COLLATE NOCASE,
   Priority INT DEFAULT 0,
   AcademicSubject YESNO DEFAULT 0,
   Reports YESNO DEFAULT 0,
   HTRs YESNO DEFAULT 0,
-  KASubject TEXT,
+  KASubject TEXT COLLATE NOCASE,
   OptionChoosable YESNO DEFAULT 0,
   BackColour INT DEFAULT -1,
   FontColour INT DEFAULT -16777216,
@@ -224,202 +224,202 @@ CREATE TABLE Subjects (
 );
 CREATE TABLE Classes (
   ClassesID INTEGER PRIMARY KEY,
-  CLSSCODE TEXT,
-  Subject TEXT,
-  STFFCODE TEXT,
+  CLSSCODE TEXT COLLATE NOCASE,
+  Subject TEXT COLLATE NOCASE,
+  STFFCODE TEXT COLLATE NOCASE,
   Priority INT DEFAULT 0,
   Report YESNO DEFAULT 0,
   HTR YESNO DEFAULT 0
 );
 CREATE TABLE RegistrationGroup (
-  RegGroup TEXT,
-  STFFCODE TEXT,
-  HomeRoom TEXT
+  RegGroup TEXT COLLATE NOCASE,
+  STFFCODE TEXT COLLATE NOCASE,
+  HomeRoom TEXT COLLATE NOCASE
 );
 CREATE TABLE Students (
   StudentsID INTEGER PRIMARY KEY,
-  STUDCODE TEXT,
-  UPN TEXT,
-  FormerUPN TEXT,
-  UCI TEXT,
-  FormerUCI TEXT,
-  ULN TEXT,
-  Username TEXT,
-  Forename TEXT,
-  MiddleNames TEXT,
-  Surname TEXT,
-  PreferredForename TEXT,
-  PreferredSurname TEXT,
-  FormerSurname TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
+  UPN TEXT COLLATE NOCASE,
+  FormerUPN TEXT COLLATE NOCASE,
+  UCI TEXT COLLATE NOCASE,
+  FormerUCI TEXT COLLATE NOCASE,
+  ULN TEXT COLLATE NOCASE,
+  Username TEXT COLLATE NOCASE,
+  Forename TEXT COLLATE NOCASE,
+  MiddleNames TEXT COLLATE NOCASE,
+  Surname TEXT COLLATE NOCASE,
+  PreferredForename TEXT COLLATE NOCASE,
+  PreferredSurname TEXT COLLATE NOCASE,
+  FormerSurname TEXT COLLATE NOCASE,
   PreferSurnameFirst YESNO DEFAULT 0,
   SurnameFirst YESNO DEFAULT 0,
-  Gender TEXT,
+  Gender TEXT COLLATE NOCASE,
   DOB DATETIME,
-  RegistrationGroup TEXT,
-  NCyearActual TEXT,
-  House TEXT,
-  HouseMember TEXT,
-  StreetNo TEXT,
-  Road TEXT,
-  Town TEXT,
-  County TEXT,
-  Postcode TEXT,
-  PhoneNo TEXT,
-  Fax TEXT,
-  Email TEXT,
-  Mobile TEXT,
-  Photo TEXT,
+  RegistrationGroup TEXT COLLATE NOCASE,
+  NCyearActual TEXT COLLATE NOCASE,
+  House TEXT COLLATE NOCASE,
+  HouseMember TEXT COLLATE NOCASE,
+  StreetNo TEXT COLLATE NOCASE,
+  Road TEXT COLLATE NOCASE,
+  Town TEXT COLLATE NOCASE,
+  County TEXT COLLATE NOCASE,
+  Postcode TEXT COLLATE NOCASE,
+  PhoneNo TEXT COLLATE NOCASE,
+  Fax TEXT COLLATE NOCASE,
+  Email TEXT COLLATE NOCASE,
+  Mobile TEXT COLLATE NOCASE,
+  Photo TEXT COLLATE NOCASE,
   EntryDate DATETIME,
   LeavingDate DATETIME,
-  EnrolStatus TEXT,
-  Boarder TEXT,
+  EnrolStatus TEXT COLLATE NOCASE,
+  Boarder TEXT COLLATE NOCASE,
   PartTime YESNO DEFAULT 0,
   CurrentStudent YESNO DEFAULT 0,
   MediaPolicyAgreement YESNO DEFAULT 0,
-  PreviousSchool TEXT,
-  Connexions TEXT,
-  HomeLEA TEXT,
-  ParentEveningPreference TEXT,
-  Doctor TEXT,
-  Surgery TEXT,
-  MedicalInfo MEMO,
+  PreviousSchool TEXT COLLATE NOCASE,
+  Connexions TEXT COLLATE NOCASE,
+  HomeLEA TEXT COLLATE NOCASE,
+  ParentEveningPreference TEXT COLLATE NOCASE,
+  Doctor TEXT COLLATE NOCASE,
+  Surgery TEXT COLLATE NOCASE,
+  MedicalInfo MEMO COLLATE NOCASE,
   MedicalFlag YESNO DEFAULT 0,
-  Ethnicity TEXT,
-  EthnicitySource TEXT,
-  EthnicityDetail TEXT,
-  CountryOfOrigin TEXT,
-  FirstLanguage TEXT,
-  Religion TEXT,
-  ReligiousEducation TEXT,
-  CollectiveWorship TEXT,
-  Traveller TEXT,
-  TravellerSource TEXT,
-  Refugee TEXT,
-  RegisterLEA TEXT,
-  CareAuthority TEXT,
+  Ethnicity TEXT COLLATE NOCASE,
+  EthnicitySource TEXT COLLATE NOCASE,
+  EthnicityDetail TEXT COLLATE NOCASE,
+  CountryOfOrigin TEXT COLLATE NOCASE,
+  FirstLanguage TEXT COLLATE NOCASE,
+  Religion TEXT COLLATE NOCASE,
+  ReligiousEducation TEXT COLLATE NOCASE,
+  CollectiveWorship TEXT COLLATE NOCASE,
+  Traveller TEXT COLLATE NOCASE,
+  TravellerSource TEXT COLLATE NOCASE,
+  Refugee TEXT COLLATE NOCASE,
+  RegisterLEA TEXT COLLATE NOCASE,
+  CareAuthority TEXT COLLATE NOCASE,
   ProtectionRegister YESNO DEFAULT 0,
   FreeTransport YESNO DEFAULT 0,
   InCare YESNO DEFAULT 0,
   InCareAtCurrentSchool YESNO DEFAULT 0,
-  AdoptedFromCare TEXT,
+  AdoptedFromCare TEXT COLLATE NOCASE,
   TopUpFunding YESNO DEFAULT 0,
   Ever6 YESNO DEFAULT 0,
   DiscretionaryBursary YESNO DEFAULT 0,
   VulnerableGroupBursary YESNO DEFAULT 0,
   FSMEligible YESNO DEFAULT 0,
   FSMReviewDate DATETIME,
-  TravelMode TEXT,
-  Nationality TEXT,
-  PassportNumber TEXT,
+  TravelMode TEXT COLLATE NOCASE,
+  Nationality TEXT COLLATE NOCASE,
+  PassportNumber TEXT COLLATE NOCASE,
   PassportExpiryDate DATETIME,
-  SENStage TEXT,
+  SENStage TEXT COLLATE NOCASE,
   SENStartDate DATETIME,
-  Provision1 TEXT,
-  Provision2 TEXT,
-  ExtraTime TEXT,
-  SpecialProvisionIndicator TEXT,
-  SENAdvice TEXT,
-  LiteracyConcerns TEXT,
+  Provision1 TEXT COLLATE NOCASE,
+  Provision2 TEXT COLLATE NOCASE,
+  ExtraTime TEXT COLLATE NOCASE,
+  SpecialProvisionIndicator TEXT COLLATE NOCASE,
+  SENAdvice TEXT COLLATE NOCASE,
+  LiteracyConcerns TEXT COLLATE NOCASE,
   PersonalEducationPlan YESNO DEFAULT 0,
   GandTIndicatorNominated YESNO DEFAULT 0,
   GandTIndicatorExam YESNO DEFAULT 0,
-  ServiceChild TEXT,
-  ServiceChildSource TEXT,
-  QualHrs TEXT,
-  Non_QualHrs TEXT,
+  ServiceChild TEXT COLLATE NOCASE,
+  ServiceChildSource TEXT COLLATE NOCASE,
+  QualHrs TEXT COLLATE NOCASE,
+  Non_QualHrs TEXT COLLATE NOCASE,
   FTEmployed YESNO,
-  MathsGCSEGrade TEXT,
-  MathsGCSEGradeYear TEXT,
+  MathsGCSEGrade TEXT COLLATE NOCASE,
+  MathsGCSEGradeYear TEXT COLLATE NOCASE,
   MathsGCSEExempt YESNO,
-  EnglishGCSEGrade TEXT,
-  EnglishGCSEGradeYear TEXT,
+  EnglishGCSEGrade TEXT COLLATE NOCASE,
+  EnglishGCSEGradeYear TEXT COLLATE NOCASE,
   EnglishGCSEExempt YESNO,
-  [Sen stage] TEXT
+  [Sen stage] TEXT COLLATE NOCASE
 );
 CREATE TABLE Contacts (
   ContactsID INTEGER PRIMARY KEY,
-  STUDCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
   Priority INT,
-  Title TEXT,
-  Forename TEXT,
-  MiddleNames TEXT,
-  Surname TEXT,
-  Gender TEXT,
-  Relationship TEXT,
+  Title TEXT COLLATE NOCASE,
+  Forename TEXT COLLATE NOCASE,
+  MiddleNames TEXT COLLATE NOCASE,
+  Surname TEXT COLLATE NOCASE,
+  Gender TEXT COLLATE NOCASE,
+  Relationship TEXT COLLATE NOCASE,
   Parental YESNO DEFAULT 0,
-  Email TEXT,
-  Address1 TEXT,
-  Address2 TEXT,
-  Address3 TEXT,
-  Town TEXT,
-  County TEXT,
-  Postcode TEXT,
-  Phone TEXT,
-  Mobile TEXT,
-  Note MEMO
+  Email TEXT COLLATE NOCASE,
+  Address1 TEXT COLLATE NOCASE,
+  Address2 TEXT COLLATE NOCASE,
+  Address3 TEXT COLLATE NOCASE,
+  Town TEXT COLLATE NOCASE,
+  County TEXT COLLATE NOCASE,
+  Postcode TEXT COLLATE NOCASE,
+  Phone TEXT COLLATE NOCASE,
+  Mobile TEXT COLLATE NOCASE,
+  Note MEMO COLLATE NOCASE
 );
 CREATE TABLE ExtraContactInfo (
-  FieldName TEXT,
+  FieldName TEXT COLLATE NOCASE,
   FieldOrder INT
 );
 CREATE TABLE Siblings (
   SiblingsID INTEGER PRIMARY KEY,
-  STUDCODE1 TEXT,
-  STUDCODE2 TEXT
+  STUDCODE1 TEXT COLLATE NOCASE,
+  STUDCODE2 TEXT COLLATE NOCASE
 );
 CREATE TABLE FSM (
   FSMID INTEGER PRIMARY KEY,
-  STUDCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
   StartDate DATETIME,
   FinishDate DATETIME,
   FSMFromDate DATETIME,
   FSMToDate DATETIME
 );
 CREATE TABLE Reps (
-  STUDCODE TEXT,
-  CLSSCODE TEXT,
-  Attainment TEXT,
-  Effort TEXT,
-  Exam TEXT,
-  Comment MEMO,
-  AT_Level TEXT,
-  TG TEXT,
-  PG TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
+  CLSSCODE TEXT COLLATE NOCASE,
+  Attainment TEXT COLLATE NOCASE,
+  Effort TEXT COLLATE NOCASE,
+  Exam TEXT COLLATE NOCASE,
+  Comment MEMO COLLATE NOCASE,
+  AT_Level TEXT COLLATE NOCASE,
+  TG TEXT COLLATE NOCASE,
+  PG TEXT COLLATE NOCASE,
   GTNomination YESNO DEFAULT 0
 );
 CREATE TABLE Timetable (
   TimetableID INTEGER PRIMARY KEY,
   DAY INT,
   PERIOD INT,
-  ROOM TEXT,
-  CLSSCODE TEXT
+  ROOM TEXT COLLATE NOCASE,
+  CLSSCODE TEXT COLLATE NOCASE
 );
 CREATE TABLE Booking (
   BookingID INTEGER PRIMARY KEY,
   Date DATETIME,
   Period INT,
-  Room TEXT,
-  Description TEXT
+  Room TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE
 );
 CREATE TABLE Attendance (
   AttendanceID INTEGER PRIMARY KEY,
-  STUDCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
   AttDate DATETIME,
-  Sessionname TEXT,
-  Attendance TEXT,
-  AttendanceNote TEXT
+  Sessionname TEXT COLLATE NOCASE,
+  Attendance TEXT COLLATE NOCASE,
+  AttendanceNote TEXT COLLATE NOCASE
 );
 CREATE TABLE ClassAttendance (
   ClassAttendanceID INTEGER PRIMARY KEY,
-  STUDCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
   AttDate DATETIME,
   Period INT,
-  Attendance TEXT
+  Attendance TEXT COLLATE NOCASE
 );
 CREATE TABLE AbsenceReasonsList (
-  Code TEXT,
-  Description TEXT,
-  Reason TEXT,
+  Code TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE,
+  Reason TEXT COLLATE NOCASE,
   DisplayOrder INT,
   Counted YESNO DEFAULT 0,
   Absent YESNO DEFAULT 0,
@@ -428,64 +428,64 @@ CREATE TABLE AbsenceReasonsList (
 );
 CREATE TABLE FormFile (
   FormFileID INTEGER PRIMARY KEY,
-  STUDCODE TEXT,
-  CLSSCODE TEXT,
-  STFFCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
+  CLSSCODE TEXT COLLATE NOCASE,
+  STFFCODE TEXT COLLATE NOCASE,
   FFDate DATETIME,
   Period INT,
   HP INT DEFAULT 0,
   Praise YESNO DEFAULT 0,
-  Reason TEXT,
-  Comment MEMO
+  Reason TEXT COLLATE NOCASE,
+  Comment MEMO COLLATE NOCASE
 );
 CREATE TABLE SENRecord (
   SENRecordID INTEGER PRIMARY KEY,
-  STUDCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
   RecordDate DATETIME,
   EventDate DATETIME,
-  RecordType TEXT,
-  Summary TEXT,
-  RecordDetails MEMO,
-  MainStaff TEXT,
-  OtherStaff TEXT,
+  RecordType TEXT COLLATE NOCASE,
+  Summary TEXT COLLATE NOCASE,
+  RecordDetails MEMO COLLATE NOCASE,
+  MainStaff TEXT COLLATE NOCASE,
+  OtherStaff TEXT COLLATE NOCASE,
   SLTLock YESNO DEFAULT 0
 );
 CREATE TABLE SENSupport (
   SENSupportID INTEGER PRIMARY KEY,
-  STUDCODE TEXT,
-  STFFCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
+  STFFCODE TEXT COLLATE NOCASE,
   SupportDate DATETIME,
-  Subject TEXT,
-  SupportStaff TEXT,
+  Subject TEXT COLLATE NOCASE,
+  SupportStaff TEXT COLLATE NOCASE,
   Period INT,
-  Behaviour TEXT,
-  Concentration TEXT,
-  Organisation TEXT,
-  Participation TEXT,
-  Understanding TEXT,
-  Comments MEMO
+  Behaviour TEXT COLLATE NOCASE,
+  Concentration TEXT COLLATE NOCASE,
+  Organisation TEXT COLLATE NOCASE,
+  Participation TEXT COLLATE NOCASE,
+  Understanding TEXT COLLATE NOCASE,
+  Comments MEMO COLLATE NOCASE
 );
 CREATE TABLE Detentions (
   DetentionsID INTEGER PRIMARY KEY,
   DetID INT,
-  STUDCODE TEXT,
-  STFFCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
+  STFFCODE TEXT COLLATE NOCASE,
   DateGiven DATETIME,
-  Reason TEXT,
-  Type TEXT,
+  Reason TEXT COLLATE NOCASE,
+  Type TEXT COLLATE NOCASE,
   Present YESNO DEFAULT 0,
-  Notes MEMO,
-  PrefectID TEXT,
+  Notes MEMO COLLATE NOCASE,
+  PrefectID TEXT COLLATE NOCASE,
   OriginalDetID INT
 );
 CREATE TABLE EmailLog (
   EmailLogID INTEGER PRIMARY KEY,
   EmailDate DATETIME,
-  STFFCODE TEXT,
-  RecipientName TEXT,
-  Subject TEXT,
-  Result TEXT,
-  MessageContent MEMO
+  STFFCODE TEXT COLLATE NOCASE,
+  RecipientName TEXT COLLATE NOCASE,
+  Subject TEXT COLLATE NOCASE,
+  Result TEXT COLLATE NOCASE,
+  MessageContent MEMO COLLATE NOCASE
 );
 CREATE TABLE HTRDates (
   HTRDatesID INTEGER PRIMARY KEY,
@@ -493,76 +493,76 @@ CREATE TABLE HTRDates (
   StartDate DATETIME,
   EndDate DATETIME,
   PublishDate DATETIME,
-  Years TEXT
+  Years TEXT COLLATE NOCASE
 );
 CREATE TABLE HTRFields (
-  FieldName TEXT,
-  Description TEXT,
+  FieldName TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE,
   Width INT DEFAULT 60,
-  Alignment TEXT,
-  Type TEXT,
-  Years TEXT,
+  Alignment TEXT COLLATE NOCASE,
+  Type TEXT COLLATE NOCASE,
+  Years TEXT COLLATE NOCASE,
   DisplayOrder INT,
-  ListValues TEXT
+  ListValues TEXT COLLATE NOCASE
 );
 CREATE TABLE HTRs (
-  STUDCODE TEXT,
-  CLSSCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
+  CLSSCODE TEXT COLLATE NOCASE,
   DatesID INT,
-  CAP TEXT,
-  Effort TEXT,
-  PG TEXT,
-  Comment MEMO,
-  CFC MEMO,
+  CAP TEXT COLLATE NOCASE,
+  Effort TEXT COLLATE NOCASE,
+  PG TEXT COLLATE NOCASE,
+  Comment MEMO COLLATE NOCASE,
+  CFC MEMO COLLATE NOCASE,
   CFCResolved YESNO DEFAULT 0,
-  Strategy MEMO,
+  Strategy MEMO COLLATE NOCASE,
   StrategyDate DATETIME
 );
 CREATE TABLE StatementCategory (
   StatementCategoryID INTEGER PRIMARY KEY,
-  StatementCategory TEXT,
-  STFFCODE TEXT
+  StatementCategory TEXT COLLATE NOCASE,
+  STFFCODE TEXT COLLATE NOCASE
 );
 CREATE TABLE Statements (
   StatementsID INTEGER PRIMARY KEY,
   CategoryID INT,
-  Statement MEMO,
-  STFFCODE TEXT,
+  Statement MEMO COLLATE NOCASE,
+  STFFCODE TEXT COLLATE NOCASE,
   OrderNo INT DEFAULT 0
 );
 CREATE TABLE UCAS (
-  STUDCODE TEXT,
-  CLSSCODE TEXT,
-  Attainment TEXT,
-  Comment MEMO
+  STUDCODE TEXT COLLATE NOCASE,
+  CLSSCODE TEXT COLLATE NOCASE,
+  Attainment TEXT COLLATE NOCASE,
+  Comment MEMO COLLATE NOCASE
 );
 CREATE TABLE KAD (
   KADID INTEGER PRIMARY KEY,
-  Subject TEXT,
-  Year TEXT,
+  Subject TEXT COLLATE NOCASE,
+  Year TEXT COLLATE NOCASE,
   KAIndex INT DEFAULT 0,
-  Label TEXT,
-  Description TEXT,
+  Label TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE,
   Weighting DOUBLE DEFAULT 1,
   MaxScore INT
 );
 CREATE TABLE KA (
   KAID INTEGER PRIMARY KEY,
   KADID INT,
-  STUDCODE TEXT,
-  KALevel TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
+  KALevel TEXT COLLATE NOCASE,
   DateGiven DATETIME
 );
 CREATE TABLE KAGrade (
-  KAGradeDescriptor TEXT,
+  KAGradeDescriptor TEXT COLLATE NOCASE,
   KAGradeValue DOUBLE,
-  KeyStage TEXT
+  KeyStage TEXT COLLATE NOCASE
 );
 CREATE TABLE KADescriptor (
   KADescriptorID INTEGER PRIMARY KEY,
   KADID INT,
-  KALevel TEXT,
-  Description MEMO
+  KALevel TEXT COLLATE NOCASE,
+  Description MEMO COLLATE NOCASE
 );
 CREATE TABLE KANCLink (
   KADID INT,
@@ -570,60 +570,60 @@ CREATE TABLE KANCLink (
 );
 CREATE TABLE NCStrand (
   NCStrandID INTEGER PRIMARY KEY,
-  Subject TEXT,
-  Strand TEXT,
+  Subject TEXT COLLATE NOCASE,
+  Strand TEXT COLLATE NOCASE,
   NCIndex INT DEFAULT 0,
-  Year TEXT
+  Year TEXT COLLATE NOCASE
 );
 CREATE TABLE NCDescriptor (
   NCDescriptorID INTEGER PRIMARY KEY,
-  Subject TEXT,
-  NCLevel TEXT,
-  Focus TEXT,
-  NCDescriptor MEMO,
+  Subject TEXT COLLATE NOCASE,
+  NCLevel TEXT COLLATE NOCASE,
+  Focus TEXT COLLATE NOCASE,
+  NCDescriptor MEMO COLLATE NOCASE,
   StrandID INT
 );
 CREATE TABLE FFT (
-  UPN TEXT,
-  Subject TEXT,
-  KS3 TEXT,
-  FFTGrade TEXT
+  UPN TEXT COLLATE NOCASE,
+  Subject TEXT COLLATE NOCASE,
+  KS3 TEXT COLLATE NOCASE,
+  FFTGrade TEXT COLLATE NOCASE
 );
 CREATE TABLE NCTransition (
-  Subject TEXT,
-  NCGrade TEXT,
+  Subject TEXT COLLATE NOCASE,
+  NCGrade TEXT COLLATE NOCASE,
   Points DOUBLE
 );
 CREATE TABLE KS4FFT (
-  KS3TA TEXT,
-  FFT TEXT,
-  TG TEXT
+  KS3TA TEXT COLLATE NOCASE,
+  FFT TEXT COLLATE NOCASE,
+  TG TEXT COLLATE NOCASE
 );
 CREATE TABLE SuperBlocks (
   SuperBlocksID INTEGER PRIMARY KEY,
   SBYear INT,
-  Description TEXT
+  Description TEXT COLLATE NOCASE
 );
 CREATE TABLE Blocks (
   BlocksID INTEGER PRIMARY KEY,
   BYear INT,
   Block INT DEFAULT 0,
-  Description TEXT,
+  Description TEXT COLLATE NOCASE,
   SuperBlockID INT DEFAULT 0,
   Size INT DEFAULT 0,
   Fixed YESNO DEFAULT 0,
-  LessonSplit TEXT
+  LessonSplit TEXT COLLATE NOCASE
 );
 CREATE TABLE Options (
   OptionsID INTEGER PRIMARY KEY,
   BlockID INT,
   Item INT DEFAULT 0,
-  Subject TEXT
+  Subject TEXT COLLATE NOCASE
 );
 CREATE TABLE OptionSplit (
   OptionSplitID INTEGER PRIMARY KEY,
   OptionsID INT,
-  STFFCODE TEXT,
+  STFFCODE TEXT COLLATE NOCASE,
   Lessons INT DEFAULT 0
 );
 CREATE TABLE OptionLocks (
@@ -632,11 +632,11 @@ CREATE TABLE OptionLocks (
 );
 CREATE TABLE OptionList (
   OptionsID INT,
-  STUDCODE TEXT
+  STUDCODE TEXT COLLATE NOCASE
 );
 CREATE TABLE OptionChoices (
   OptionsID INT,
-  STUDCODE TEXT
+  STUDCODE TEXT COLLATE NOCASE
 );
 CREATE TABLE NewTT (
   NewTTID INTEGER PRIMARY KEY,
@@ -645,83 +645,83 @@ CREATE TABLE NewTT (
   SID INT DEFAULT 0,
   BID INT DEFAULT 0,
   OID INT DEFAULT 0,
-  OSID TEXT,
-  ROOM TEXT,
+  OSID INT DEFAULT 0,
+  ROOM TEXT COLLATE NOCASE,
   Item INT DEFAULT 0
 );
 CREATE TABLE SpecialBlocks (
-  Code TEXT,
-  Description TEXT
+  Code TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE
 );
 CREATE TABLE Responsibility (
   ResponsibilityID INTEGER PRIMARY KEY,
-  Responsibility TEXT,
-  Code TEXT,
+  Responsibility TEXT COLLATE NOCASE,
+  Code TEXT COLLATE NOCASE,
   Timetabled YESNO DEFAULT 0
 );
 CREATE TABLE Responsibilities (
   ResponsibilityID INT,
-  STFFCODE TEXT,
+  STFFCODE TEXT COLLATE NOCASE,
   Periods DOUBLE DEFAULT 0
 );
 CREATE TABLE TimetableOptionLines (
   OptionNumber INT,
-  Year TEXT
+  Year TEXT COLLATE NOCASE
 );
 CREATE TABLE TimetableOptionChoices (
   TimetableOptionChoicesID INTEGER PRIMARY KEY,
-  OptionYear TEXT,
+  OptionYear TEXT COLLATE NOCASE,
   OptionOrder INT,
-  Subject TEXT,
+  Subject TEXT COLLATE NOCASE,
   MaximumClassSize INT
 );
 CREATE TABLE TimetableStudentOptions (
-  STUDCODE TEXT,
-  Subject TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
+  Subject TEXT COLLATE NOCASE,
   OptionOrder INT
 );
 CREATE TABLE TimetableOptionSplit (
   TimetableOptionSplitID INTEGER PRIMARY KEY,
-  STFFCODE TEXT,
+  STFFCODE TEXT COLLATE NOCASE,
   Lessons INT
 );
 CREATE TABLE AdmissionSchools (
   AdmissionSchoolsID INTEGER PRIMARY KEY,
-  SchoolCode TEXT,
-  SchoolName TEXT,
+  SchoolCode TEXT COLLATE NOCASE,
+  SchoolName TEXT COLLATE NOCASE,
   Capacity INT DEFAULT 0,
   CapacityMale INT DEFAULT 0,
   CapacityFemale INT DEFAULT 0
 );
 CREATE TABLE COLLECT (
-  Term TEXT,
+  Term TEXT COLLATE NOCASE,
   ReferenceDate DATETIME,
   MessageDateTime DATETIME,
   MessageNo INT,
   Year INT,
   Estab INT,
-  MessageName TEXT,
+  MessageName TEXT COLLATE NOCASE,
   LEA INT,
   AppealsLodged INT,
   AppealsWithdrawn INT,
   AppealsHeard INT,
   AppealsUpheld INT,
   AppealsRejected INT,
-  SchoolName TEXT,
-  Phase TEXT,
-  SchoolType TEXT,
+  SchoolName TEXT COLLATE NOCASE,
+  Phase TEXT COLLATE NOCASE,
+  SchoolType TEXT COLLATE NOCASE,
   YearsFrom INT,
   YearsTo INT,
-  GenderMain TEXT,
-  GenderSixth TEXT,
-  Spec1 TEXT,
-  Spec2 TEXT,
+  GenderMain TEXT COLLATE NOCASE,
+  GenderSixth TEXT COLLATE NOCASE,
+  Spec1 TEXT COLLATE NOCASE,
+  Spec2 TEXT COLLATE NOCASE,
   FSMs INT,
   AttendanceSessions INT,
   StaffICT INT,
   Whiteboards INT,
   Computers INT,
-  ExclusionDescription MEMO,
+  ExclusionDescription MEMO COLLATE NOCASE,
   AttendanceFromDate DATETIME,
   AttendanceToDate DATETIME,
   AttendanceSumFromDate DATETIME,
@@ -738,62 +738,62 @@ CREATE TABLE COLLECT (
   LessonNumber INT DEFAULT 0
 );
 CREATE TABLE COLLECTData (
-  Value TEXT,
-  Description TEXT,
-  Type TEXT
+  Value TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE,
+  Type TEXT COLLATE NOCASE
 );
 CREATE TABLE COLLECTClasses (
   COLLECTClassesID INTEGER PRIMARY KEY,
-  CLSSCODE TEXT,
+  CLSSCODE TEXT COLLATE NOCASE,
   Teachers INT,
   NonTeachers INT,
-  YearGroup TEXT,
+  YearGroup TEXT COLLATE NOCASE,
   HomePupils INT,
   GuestPupils INT
 );
 CREATE TABLE SpecialismList (
   SpecialismListID INTEGER PRIMARY KEY,
-  Description TEXT
+  Description TEXT COLLATE NOCASE
 );
 CREATE TABLE ExtendedServicesList (
   ID INTEGER PRIMARY KEY,
   AtSchool YESNO DEFAULT 0,
-  Description TEXT
+  Description TEXT COLLATE NOCASE
 );
 CREATE TABLE EthnicCodes (
-  MainCode TEXT,
-  ExtendedCode TEXT,
-  Description TEXT
+  MainCode TEXT COLLATE NOCASE,
+  ExtendedCode TEXT COLLATE NOCASE,
+  Description TEXT COLLATE NOCASE
 );
 CREATE TABLE Attendances (
-  STUDCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
   Year INT,
-  Term TEXT,
+  Term TEXT COLLATE NOCASE,
   SessionsPossible INT,
   SessionsAuthorised INT,
   SessionsUnauthorised INT
 );
 CREATE TABLE LearningAims (
-  STUDCODE TEXT,
-  LearningAims TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
+  LearningAims TEXT COLLATE NOCASE,
   DateStarted DATETIME,
   EndPlannedDate DATETIME,
   EndActualDate DATETIME,
-  Status TEXT,
-  DiscountCode TEXT,
-  CoreAim TEXT,
-  PartnerUKPRN TEXT,
-  LearningAimWithdrawalReason TEXT
+  Status TEXT COLLATE NOCASE,
+  DiscountCode TEXT COLLATE NOCASE,
+  CoreAim TEXT COLLATE NOCASE,
+  PartnerUKPRN TEXT COLLATE NOCASE,
+  LearningAimWithdrawalReason TEXT COLLATE NOCASE
 );
 CREATE TABLE Exclusions (
   ExclusionsID INTEGER PRIMARY KEY,
-  STUDCODE TEXT,
+  STUDCODE TEXT COLLATE NOCASE,
   StartDate DATETIME,
-  Category TEXT,
-  Reason TEXT,
+  Category TEXT COLLATE NOCASE,
+  Reason TEXT COLLATE NOCASE,
   Sessions INT,
   InCare YESNO DEFAULT 0,
-  SENProvision TEXT
+  SENProvision TEXT COLLATE NOCASE
 );
 
 -- The school. LEA 999 and SchoolNumber 9999 are the code's own "Independent"/not-chosen values (frmSetupWizard.8.vb SaveSchool).

@@ -292,14 +292,12 @@ Public Class frmAdminAssignClasses
             Dim dt As DataTable
             dt = Database.GetDatabaseTable(c, Database.dcSchool)
             frmMenu.tsProgress.Maximum = dt.Rows.Count * dt.Columns.Count
-            ' Result row x and column i are written to grid row x, column i - 1. Both the row
-            ' order and the pivot column order must match the order in which rows and columns were
-            ' added.
+            ' Result row x and column i are written to the pupil's row and the class's column.
             For x As Integer = 0 To dt.Rows.Count - 1
                 For i As Integer = 3 To dt.Columns.Count - 1
                     If CBool(dt.Rows(x).Item(i)) Then
-                        .Rows(x).Cells(i - 1).Style.BackColor = Color.Red
-                        .Rows(x).Cells(i - 1).Value = 1
+                        CrossCell(dt, x, i).Style.BackColor = Color.Red
+                        CrossCell(dt, x, i).Value = 1
 
                     End If
                     ' The guard keeps Value from exceeding Maximum, which would throw.

@@ -239,11 +239,14 @@ Public Class frmClassesStudents
             Else
                 ' The photo is shown only when Dir finds the named file in the pictures folder,
                 ' compared case-insensitively. Otherwise blank.gif is used.
+                Try ' Mono's PictureBox refuses a new load while the last is still under way.
                 If StrConv(tmptable.Rows(i).Item("Photo") & "", VbStrConv.Uppercase) > "" AndAlso StrConv(Dir(Database.ProgramLocation & "\pictures\" & tmptable.Rows(i).Item("Photo")), VbStrConv.Uppercase) = StrConv(tmptable.Rows(i).Item("Photo") & "", VbStrConv.Uppercase) Then
                     CType(Me.tlpPhotos.Controls("pbphoto" & (i - Me.vsbPhoto.Value).ToString), PictureBox).ImageLocation = Database.ProgramLocation & "\pictures\" & tmptable.Rows(i).Item("Photo")
                 Else
                     CType(Me.tlpPhotos.Controls("pbphoto" & (i - Me.vsbPhoto.Value).ToString), PictureBox).ImageLocation = Database.ProgramLocation & "\pictures\blank.gif"
                 End If
+                Catch ex As NotSupportedException
+                End Try
                 CType(Me.tlpPhotos.Controls("lblName" & (i - Me.vsbPhoto.Value).ToString), Label).Text = CStr(tmptable.Rows(i).Item("Name"))
             End If
         Next i

@@ -227,7 +227,7 @@ Partial Public Class frmSetupBasics
 
     End Sub
     Private Sub FillPreTests()
-        FillListControl(lstPreTest, "Select Description from KAD where year =1 and subject ='Pretest' order by KAIndex", dcSchool, 0, New String() {})
+        FillListControl(lstPreTest, "Select Description from KAD where year =1 and subject ='PreTest' order by KAIndex", dcSchool, 0, New String() {})
     End Sub
 
     Private Sub cmbStartWeek_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbStartWeek.Validated

@@ -103,7 +103,7 @@ Partial Public Class frmSetupWizard
                     For Each tv As TreeNode In tvFaculties.Nodes("XSchool").Nodes
                         If tv IsNot e.Node.Parent Then
                             .Items.Add(New ToolStripButton(tv.Text, Nothing, AddressOf SwapFaculty))
-                            .Items.Item(.Items.Count - 1).Name = tv.Text
+                            .Items.Item(.Items.Count - 1).Name = Split(tv.Text, " (")(0)
                         End If
                     Next
                 Else

@@ -85,6 +85,7 @@ Partial Public Class frmSetupWizard
         'Dynamically constructs fields in multi-line textboxes. This includes retrieving maximum lengths of strings and 
         'setting fields as not-null.
         Dim pnl As Panel = IIf(t = "Staff", pnlStaffFields, pnlStudentFields)
+        pnl.Controls.Clear()
         Dim i As Integer
         ' Staff and student controls share the same arrays. The second index picks the table (0
         ' for Staff, 1 for Students) and fn picks the field.
@@ -227,6 +228,7 @@ Partial Public Class frmSetupWizard
         Dim ts As String = sender.text
         Dim chklb As CheckedListBox = IIf(TableName = "Staff", clbStaffRecords, clbStudentRecords)
         Dim l As List(Of Integer) = IIf(TableName = "Staff", lStaff, lStudents)
+        If Not IIf(TableName = "Staff", pnlStaffFields, pnlStudentFields).Contains(sender) Or chklb.SelectedIndex < 0 Then Exit Sub
 
         tbl = GetDatabaseTable("Select * from [" & TableName & "]", dc)
 

@@ -3,9 +3,10 @@ Imports System.Data.OleDb
 ''' <summary>
 ''' The register itself. Views (displaycode): d one row per pupil of the chosen group with the AM
 ''' and PM marks and notes of CurDate; w, h, y one column per TimetableDates session of CurDate's
-''' week, half term (the Terms row holding it) or school year (from 1 September); s the pupil
-''' CurStud's school days with a late or an absence. L/A/U count this half term's lates,
-''' authorised and unauthorised absences (Database.Absence of each code), L-T/A-T/U-T the year's.
+''' week, half term (the Terms row holding it) or school year (from 1 September), after the
+''' counts; s the pupil CurStud's school days with a late or an absence. L/A/U count this half
+''' term's lates, authorised and unauthorised absences (Database.Absence of each code), L-T/A-T/U-T
+''' the year's.
 ''' A mark must be an AbsenceReasonsList code; marks and notes are kept in Attendance.
 ''' </summary>
 Partial Public Class frmStaffFormRegistration
@@ -13,9 +14,11 @@ Partial Public Class frmStaffFormRegistration
     Private filling As Boolean
     Private HalfStart, HalfEnd, YearFrom, YearTo As Date
     Private open As New HashSet(Of String)
+    Private Shared ReadOnly NoPhoto As New Bitmap(1, 1)
 
     Private Sub Register_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Column1.DefaultCellStyle.NullValue = Nothing
+        ' The designer's 20-pixel rows leave Mono no room to draw the 10-point text with its padding.
+        dgvAttend.RowTemplate.Height = 26
         ' The view box grows to show all four views; the return button takes its place in view s.
         lstRegGroups.Height -= 70
         For Each c As Control In New Control() {butHome, chkLock, butFillAll, GroupBox1}
@@ -29,10 +32,7 @@ Partial Public Class frmStaffFormRegistration
     End Sub
 
     Public Sub FillAttend(ByVal code As String)
-        If dgvAttend.CurrentCell IsNot Nothing AndAlso dgvAttend.IsCurrentCellInEditMode Then
-            dgvAttend.EndEdit()
-            dgvAttend_CellValidated(Me, New DataGridViewCellEventArgs(dgvAttend.CurrentCell.ColumnIndex, dgvAttend.CurrentCell.RowIndex))
-        End If
+        If dgvAttend.IsCurrentCellInEditMode Then dgvAttend.EndEdit()
         filling = True
         dgvAttend.Rows.Clear()
         For i As Integer = dgvAttend.Columns.Count - 1 To 0 Step -1
@@ -80,9 +80,9 @@ Partial Public Class frmStaffFormRegistration
         For Each r As DataRow In sessions.Rows
             open.Add(Format(r(0), "yyyy-MM-dd") & "|" & r(1))
             If code = "w" Or code = "h" Or code = "y" Then
-                Dim c As New DataGridViewTextBoxColumn With {.Name = "S|" & Format(r(0), "yyyy-MM-dd") & "|" & r(1), .HeaderText = Format(r(0), "ddd d/M") & vbCrLf & r(1), .Width = 44, .MaxInputLength = 1, .SortMode = DataGridViewColumnSortMode.NotSortable}
+                Dim c As New DataGridViewTextBoxColumn With {.Name = "S|" & Format(r(0), "yyyy-MM-dd") & "|" & r(1), .HeaderText = Format(r(0), "d/M") & " " & r(1), .ToolTipText = Format(r(0), "dddd d MMMM"), .Width = 64, .MaxInputLength = 1, .SortMode = DataGridViewColumnSortMode.NotSortable}
                 c.DefaultCellStyle.Alignment = DataGridViewContentAlignment.TopCenter
-                dgvAttend.Columns.Insert(Column2.Index + 1 + sessions.Rows.IndexOf(r), c)
+                dgvAttend.Columns.Add(c)
             End If
         Next
 
@@ -97,6 +97,7 @@ Partial Public Class frmStaffFormRegistration
                 row.Tag = d
                 row.Cells(Column2.Index).Value = Format(d, "ddd d MMM yyyy")
                 row.Cells(STUDCODE.Index).Value = CurStud
+                row.Cells(Column1.Index).Value = NoPhoto
                 ShowMarks(row, t)
             Next
         Else
@@ -108,7 +109,7 @@ Partial Public Class frmStaffFormRegistration
                 row.Cells(Column2.Index).Value = p("surname") & ", " & p("forename")
                 row.Cells(STUDCODE.Index).Value = p("studcode") & ""
                 Dim photo As String = ProgramLocation & "\pictures\" & p("photo")
-                If p("photo") & "" > "" AndAlso IO.File.Exists(photo) Then row.Cells(Column1.Index).Value = Image.FromFile(photo)
+                row.Cells(Column1.Index).Value = If(p("photo") & "" > "" AndAlso IO.File.Exists(photo), Image.FromFile(photo), NoPhoto)
                 ShowMarks(row, t)
             Next
         End If

@@ -45,7 +45,7 @@ Partial Public Class frmTimetablingStaffGrid
                     End If
                 Next
             Next
-            .RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders
+            .AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
         End With
     End Sub
 
@@ -66,9 +66,10 @@ Partial Public Class frmTimetablingStaffGrid
         If grdStaff.CurrentCell.Style.BackColor = Color.Black Then RevealClashes(e.RowIndex, grdStaff.Columns(e.ColumnIndex).Name)
 
         Dim rc As Rectangle = grdStaff.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
-        TopLeftPosition = New Point(rc.Left + grdStaff.HorizontalScrollingOffset, rc.Top + Math.Max(grdStaff.FirstDisplayedScrollingRowIndex, 0) * grdStaff.RowTemplate.Height)
-        lsVertical.Left = rc.Left + 1
-        lsHorizontal.Top = rc.Top + (tabStaff.Height - tbStaff.Height) - 5
+        Dim p As Point = lsVertical.Parent.PointToClient(grdStaff.PointToScreen(rc.Location))
+        TopLeftPosition = New Point(p.X - 1 + grdStaff.HorizontalScrollingOffset, p.Y - (tabStaff.Height - tbStaff.Height) + 5 + Math.Max(grdStaff.FirstDisplayedScrollingRowIndex, 0) * grdStaff.RowTemplate.Height)
+        lsVertical.Left = p.X
+        lsHorizontal.Top = p.Y
         lsVertical.BringToFront()
         lsHorizontal.BringToFront()
         lsVertical.Visible = True
@@ -102,6 +103,27 @@ Partial Public Class frmTimetablingStaffGrid
 
     Private Sub lstSwap_DoubleClick(sender As Object, e As EventArgs) Handles lstSwap.DoubleClick
         butSwapClass_Click(sender, New System.EventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' FillStaffTimeGrid picks the first staff cell while the new grid is hidden and 100 pixels wide;
+    ''' Mono then lays the frozen period columns out of view, so the cell is picked again once the grid
+    ''' is shown at its size.
+    ''' </summary>
+    Private Sub grdStaff_VisibleChanged(sender As Object, e As EventArgs) Handles grdStaff.VisibleChanged, grdStaff.SizeChanged
+        If Not grdStaff.Visible OrElse grdStaff.CurrentCell Is Nothing Then Exit Sub
+        Dim c As DataGridViewCell = grdStaff.CurrentCell
+        grdStaff.CurrentCell = Nothing
+        grdStaff.HorizontalScrollingOffset = 0
+        grdStaff.CurrentCell = c
+    End Sub
+
+    Private Sub tabStaff_Deselected(sender As Object, e As TabControlEventArgs) Handles tabStaff.Deselected
+        If e.TabPage Is tbStaff Then
+            gbDetails.Visible = False
+            lsVertical.Visible = False
+            lsHorizontal.Visible = False
+        End If
     End Sub
 
     Private Sub chkEmptyRows_CheckedChanged(sender As Object, e As EventArgs) Handles chkEmptyRows.CheckedChanged

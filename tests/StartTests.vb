@@ -7,6 +7,9 @@ Public Class StartTests
         TestDatabase.Fresh()
         Database.Licenced = True
         Database.LicenceDate = Today.AddDays(30)
+        For Each c As Form In EvbeTo.My.MyProject.Forms.frmMenu.MdiChildren
+            c.Dispose()
+        Next
         EvbeTo.My.MyProject.Forms.frmMenu.Show()
         Application.DoEvents()
         Return EvbeTo.My.MyProject.Forms.frmMenu
