@@ -8,7 +8,8 @@ Public Module TestDatabase
     Public Sub Fresh()
         Dim dir As String = System.Windows.Forms.Application.StartupPath
         Directory.SetCurrentDirectory(dir)
-        Directory.CreateDirectory(Path.Combine(dir, "pictures"))
+        Directory.CreateDirectory(Path.Combine(dir, "pictures", "letters"))
+        Directory.CreateDirectory(Path.Combine(dir, "pictures", "maps"))
         For Each script As String In Directory.GetFiles(dir, "*.sql")
             Dim db As String = Path.Combine(dir, Path.GetFileNameWithoutExtension(script) & ".accdb")
             If File.Exists(db) Then File.Delete(db)
