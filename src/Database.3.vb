@@ -210,6 +210,23 @@ Partial Module Database
         End With
     End Function
 
+    ''' <summary>ExecuteQuery for a statement whose ? placeholders take the values, in order.</summary>
+    Public Function ExecuteQueryWith(ByVal SQL As String, ByVal c As OleDbConnection, ByVal m As Boolean, ByVal ParamArray values() As Object) As ErrorReturnMessage
+        Dim dc As New OleDbCommand(SQL, c)
+        For Each v As Object In values
+            dc.Parameters.AddWithValue("@p" & dc.Parameters.Count, If(v, DBNull.Value))
+        Next
+        Try
+            dc.ExecuteNonQuery()
+            ExecuteQueryWith.Success = True
+            ExecuteQueryWith.Message = ""
+        Catch ex As Exception
+            If m Then MsgBox("Database Error: " & ex.Message)
+            ExecuteQueryWith.Success = False
+            ExecuteQueryWith.Message = ex.Message
+        End Try
+    End Function
+
     Public Function RemoveChildWindow(ByVal Sender As Object) As Boolean
         'The icons of the later child windows move up on the taskbar by one slot
         Dim oControls As Control

@@ -2,22 +2,10 @@ Imports System.Data.OleDb
 
 Partial Public Class frmAdminCOLLECT
 
-    ''' <summary>Runs one statement on dcSchool with its ? values in order.</summary>
-    Private Sub RunCOLLECT(ByVal sql As String, ByVal ParamArray values() As Object)
-        Dim cmd As New OleDbCommand(sql, dcSchool)
-        For Each v As Object In values
-            cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, If(v, DBNull.Value))
-        Next
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-        End Try
-    End Sub
-
     ''' <summary>Adds the class typed in the boxes beside the grid.</summary>
     Private Sub butClassAdd_Click(sender As Object, e As EventArgs) Handles butClassAdd.Click
         If Trim(txtClass.Text) = "" Then Exit Sub
-        RunCOLLECT("Insert into COLLECTClasses (CLSSCODE, Teachers, NonTeachers, YearGroup, HomePupils, GuestPupils) values (?, ?, ?, ?, ?, ?)",
+        ExecuteQueryWith("Insert into COLLECTClasses (CLSSCODE, Teachers, NonTeachers, YearGroup, HomePupils, GuestPupils) values (?, ?, ?, ?, ?, ?)", dcSchool, False,
                    Trim(txtClass.Text), CInt(Val(txtTeachers.Text)), CInt(Val(txtSupport.Text)), Trim(txtYeargroup.Text), CInt(Val(txtHomePupils.Text)), CInt(Val(txtGuestPupils.Text)))
         FillClasses()
     End Sub
@@ -31,7 +19,7 @@ Partial Public Class frmAdminCOLLECT
         For Each r As DataRow In dt.Rows
             Dim years As DataTable = GetDatabaseTable("Select NCyearActual, count(*) from students inner join reps on students.studcode = reps.studcode where currentstudent = true and reps.clsscode = " & ToSqLTextOLE(r(0), "String") & " group by NCyearActual", dcSchool)
             Dim pupils As Integer = years.Rows.Cast(Of DataRow).Sum(Function(y) CInt(y(1)))
-            RunCOLLECT("Insert into COLLECTClasses (CLSSCODE, Teachers, NonTeachers, YearGroup, HomePupils, GuestPupils) values (?, 1, 0, ?, ?, 0)",
+            ExecuteQueryWith("Insert into COLLECTClasses (CLSSCODE, Teachers, NonTeachers, YearGroup, HomePupils, GuestPupils) values (?, 1, 0, ?, ?, 0)", dcSchool, False,
                        r(0), If(years.Rows.Count = 1, years.Rows(0)(0) & "", "M"), pupils)
         Next
         FillClasses()
@@ -41,7 +29,7 @@ Partial Public Class frmAdminCOLLECT
     Private Sub grdClasses_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles grdClasses.CellValidated, grdClasses.CellValueChanged
         If e.RowIndex < 0 OrElse e.ColumnIndex < 1 OrElse e.RowIndex >= grdClasses.Rows.Count Then Exit Sub
         Dim r As DataGridViewRow = grdClasses.Rows(e.RowIndex)
-        RunCOLLECT("Update COLLECTClasses set [" & grdClasses.Columns(e.ColumnIndex).DataPropertyName & "] = ? where COLLECTClassesID = ?", r.Cells(e.ColumnIndex).Value, r.Cells(0).Value)
+        ExecuteQueryWith("Update COLLECTClasses set [" & grdClasses.Columns(e.ColumnIndex).DataPropertyName & "] = ? where COLLECTClassesID = ?", dcSchool, False, r.Cells(e.ColumnIndex).Value, r.Cells(0).Value)
     End Sub
 
     ''' <summary>Selects the clicked class (for Delete) and shows it in the entry boxes.</summary>

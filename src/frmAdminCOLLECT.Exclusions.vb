@@ -25,7 +25,7 @@ Partial Public Class frmAdminCOLLECT
     ''' <summary>Adds the chosen pupil's exclusion; category and reason keep their code (the text before " : ").</summary>
     Private Sub butExAdd_Click(sender As Object, e As EventArgs) Handles butExAdd.Click
         If cmbExForename.SelectedIndex < 0 OrElse cmbExForename.SelectedIndex >= lexclusion.Count Then Exit Sub
-        RunCOLLECT("Insert into Exclusions (STUDCODE, StartDate, Category, Reason, Sessions, InCare, SENProvision) values (?, ?, ?, ?, ?, ?, ?)",
+        ExecuteQueryWith("Insert into Exclusions (STUDCODE, StartDate, Category, Reason, Sessions, InCare, SENProvision) values (?, ?, ?, ?, ?, ?, ?)", dcSchool, False,
                    lexclusion(cmbExForename.SelectedIndex), dtpExStart.Value.Date, Split(cmbExclusionCategory.Text, " : ")(0), Split(cmbExclusionReason.Text, " : ")(0),
                    CInt(Val(txtExSessions.Text)), chkExInCare.Checked, txtExSEN.Text)
         chkShowAll_CheckedChanged(sender, e)
@@ -35,7 +35,7 @@ Partial Public Class frmAdminCOLLECT
     Private Sub dgvExclusions_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvExclusions.CellValidated, dgvExclusions.CellValueChanged
         If e.RowIndex < 0 OrElse e.ColumnIndex < 2 OrElse e.RowIndex >= dgvExclusions.Rows.Count Then Exit Sub
         Dim r As DataGridViewRow = dgvExclusions.Rows(e.RowIndex)
-        RunCOLLECT("Update Exclusions set [" & dgvExclusions.Columns(e.ColumnIndex).DataPropertyName & "] = ? where ExclusionsID = ?", r.Cells(e.ColumnIndex).Value, r.Cells(1).Value)
+        ExecuteQueryWith("Update Exclusions set [" & dgvExclusions.Columns(e.ColumnIndex).DataPropertyName & "] = ? where ExclusionsID = ?", dcSchool, False, r.Cells(e.ColumnIndex).Value, r.Cells(1).Value)
     End Sub
 
 End Class

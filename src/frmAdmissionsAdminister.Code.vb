@@ -110,18 +110,11 @@ Partial Public Class frmAdmissionsAdminister
         ElseIf c.Tag.ToString.EndsWith("/d") Then
             v = If(IsDate(c.Text), CObj(CDate(c.Text)), DBNull.Value)
         End If
-        Dim cmd As OleDbCommand
         If GroupBox6.Contains(c) Then
-            cmd = New OleDbCommand("Update aspnet_Membership set [" & col & "] = ? where UserId = (Select UserId from aspnet_Children where CandidateID = ?)", dcAdmissions)
+            ExecuteQueryWith("Update aspnet_Membership set [" & col & "] = ? where UserId = (Select UserId from aspnet_Children where CandidateID = ?)", dcAdmissions, False, v, currentapp)
         Else
-            cmd = New OleDbCommand("Update aspnet_Children set [" & col & "] = ? where CandidateID = ?", dcAdmissions)
+            ExecuteQueryWith("Update aspnet_Children set [" & col & "] = ? where CandidateID = ?", dcAdmissions, False, v, currentapp)
         End If
-        cmd.Parameters.AddWithValue("@v", v)
-        cmd.Parameters.AddWithValue("@id", currentapp)
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-        End Try
         If col = "firstname" OrElse col = "lastname" Then FillApplicants()
     End Sub
 

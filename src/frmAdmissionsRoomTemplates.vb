@@ -48,7 +48,7 @@ Public Class frmAdmissionsRoomTemplates
     ''' <summary>Only a choice the user makes saves; filling the combo in code saves nothing.</summary>
     Private Sub cmbTemplate_SelectionChangeCommitted(sender As Object, e As System.EventArgs) Handles cmbTemplate.SelectionChangeCommitted
         If lstRooms.SelectedIndex < 0 OrElse cmbTemplate.SelectedIndex < 0 Then Exit Sub
-        Run("Update Rooms set Template = ? where School = ? AND Room = ?", comboIDs(cmbTemplate.SelectedIndex), currentschool, lstRooms.Text)
+        ExecuteQueryWith("Update Rooms set Template = ? where School = ? AND Room = ?", dcAdmissions, True, comboIDs(cmbTemplate.SelectedIndex), currentschool, lstRooms.Text)
     End Sub
 
     Private Sub lstTemplates_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles lstTemplates.SelectedIndexChanged
@@ -64,14 +64,14 @@ Public Class frmAdmissionsRoomTemplates
 
     Private Sub butTemplateAdd_Click(sender As Object, e As System.EventArgs) Handles butTemplateAdd.Click
         If Trim(txtName.Text) = "" Then MsgBox("Enter a name for the template") : Exit Sub
-        Run("Insert into Templates (TemplateName, [Columns], [Rows], StartRow, StartCol) values (?, ?, ?, ?, ?)", Trim(txtName.Text), CInt(udColumns.Value), CInt(udRows.Value), CInt(udStartRow.Value), CInt(udStartCol.Value))
+        ExecuteQueryWith("Insert into Templates (TemplateName, [Columns], [Rows], StartRow, StartCol) values (?, ?, ?, ?, ?)", dcAdmissions, True, Trim(txtName.Text), CInt(udColumns.Value), CInt(udRows.Value), CInt(udStartRow.Value), CInt(udStartCol.Value))
         FillTemplates()
         lstTemplates.Text = Trim(txtName.Text)
     End Sub
 
     Private Sub butTemplateSave_Click(sender As Object, e As System.EventArgs) Handles butTemplateSave.Click
         If lstTemplates.SelectedIndex < 0 OrElse Trim(txtName.Text) = "" Then Exit Sub
-        Run("Update Templates set TemplateName = ?, [Columns] = ?, [Rows] = ?, StartRow = ?, StartCol = ? where TemplatesID = ?", Trim(txtName.Text), CInt(udColumns.Value), CInt(udRows.Value), CInt(udStartRow.Value), CInt(udStartCol.Value), templateIDs(lstTemplates.SelectedIndex))
+        ExecuteQueryWith("Update Templates set TemplateName = ?, [Columns] = ?, [Rows] = ?, StartRow = ?, StartCol = ? where TemplatesID = ?", dcAdmissions, True, Trim(txtName.Text), CInt(udColumns.Value), CInt(udRows.Value), CInt(udStartRow.Value), CInt(udStartCol.Value), templateIDs(lstTemplates.SelectedIndex))
         FillTemplates()
         lstTemplates.Text = Trim(txtName.Text)
     End Sub
@@ -80,20 +80,8 @@ Public Class frmAdmissionsRoomTemplates
     Private Sub butTemplateRemove_Click(sender As Object, e As System.EventArgs) Handles butTemplateRemove.Click
         If lstTemplates.SelectedIndex < 0 Then Exit Sub
         Dim id As Integer = templateIDs(lstTemplates.SelectedIndex)
-        Run("Update Rooms set Template = Null where Template = ?", id)
-        Run("Delete from Templates where TemplatesID = ?", id)
+        ExecuteQueryWith("Update Rooms set Template = Null where Template = ?", dcAdmissions, True, id)
+        ExecuteQueryWith("Delete from Templates where TemplatesID = ?", dcAdmissions, True, id)
         FillTemplates()
-    End Sub
-
-    Private Sub Run(ByVal sql As String, ByVal ParamArray values() As Object)
-        Dim cmd As New OleDbCommand(sql, dcAdmissions)
-        For Each v As Object In values
-            cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, v)
-        Next
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            MsgBox("Database Error: " & ex.Message)
-        End Try
     End Sub
 End Class

@@ -94,17 +94,8 @@ Public Class frmStaffClassRegistration
             Exit Sub
         End If
         If stored IsNot Nothing AndAlso stored & "" = v Then Exit Sub
-        Dim cmd As New OleDbCommand(IIf(stored Is Nothing, "Insert into ClassAttendance (Attendance, AttDate, Period, STUDCODE) values (?, ?, ?, ?)",
-                                        "Update ClassAttendance set Attendance = ? where AttDate = ? AND Period = ? AND STUDCODE = ?"), dcSchool)
-        cmd.Parameters.AddWithValue("Attendance", v)
-        cmd.Parameters.AddWithValue("AttDate", CurDate)
-        cmd.Parameters.AddWithValue("Period", curperiod)
-        cmd.Parameters.AddWithValue("STUDCODE", studcode)
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            MsgBox("Database Error: " & ex.Message)
-        End Try
+        ExecuteQueryWith(IIf(stored Is Nothing, "Insert into ClassAttendance (Attendance, AttDate, Period, STUDCODE) values (?, ?, ?, ?)",
+                             "Update ClassAttendance set Attendance = ? where AttDate = ? AND Period = ? AND STUDCODE = ?"), dcSchool, True, v, CurDate, curperiod, studcode)
     End Sub
 
     ''' <summary>

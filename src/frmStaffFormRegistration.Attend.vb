@@ -178,18 +178,6 @@ Partial Public Class frmStaffFormRegistration
         Return t
     End Function
 
-    Private Sub Run(ByVal sql As String, ByVal ParamArray v() As Object)
-        Dim cmd As New OleDbCommand(sql, dcSchool)
-        For Each x As Object In v
-            cmd.Parameters.AddWithValue("p", x)
-        Next
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            MsgBox("Database Error: " & ex.Message)
-        End Try
-    End Sub
-
     Public Sub dgvAttend_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvAttend.CellEnter
         Dim d As Date, s As String = ""
         If filling OrElse e.RowIndex < 0 OrElse CellField(e.ColumnIndex, e.RowIndex, d, s) = "" Then Exit Sub
@@ -219,11 +207,11 @@ Partial Public Class frmStaffFormRegistration
             cell.Value = v
         End If
         If old.Rows.Count = 0 Then
-            If v > "" Then Run("Insert into Attendance (" & f & ", STUDCODE, AttDate, Sessionname) values (?, ?, ?, ?)", v, stud, d, s)
+            If v > "" Then ExecuteQueryWith("Insert into Attendance (" & f & ", STUDCODE, AttDate, Sessionname) values (?, ?, ?, ?)", dcSchool, True, v, stud, d, s)
         ElseIf v = "" And old.Rows(0)(IIf(f = "Attendance", 1, 0)) & "" = "" Then
-            Run("Delete from Attendance" & key, stud, d, s)
+            ExecuteQueryWith("Delete from Attendance" & key, dcSchool, True, stud, d, s)
         ElseIf v <> old.Rows(0)(f) & "" Then
-            Run("Update Attendance set " & f & " = ?" & key, IIf(v = "", DBNull.Value, v), stud, d, s)
+            ExecuteQueryWith("Update Attendance set " & f & " = ?" & key, dcSchool, True, IIf(v = "", DBNull.Value, v), stud, d, s)
         End If
         If f = "Attendance" And displaycode <> "s" Then
             ShowMarks(dgvAttend.Rows(e.RowIndex), Query("Select AttDate, Sessionname, Attendance, AttendanceNote from Attendance where STUDCODE = ? AND AttDate >= ? AND AttDate <= ?", stud, YearFrom, YearTo))

@@ -89,22 +89,14 @@ Public Class frmStaffKAs
         Dim studcode As String = g.Rows(e.RowIndex).Cells("STUDCODE").Value & ""
         Dim level As String = Trim(g(e.ColumnIndex, e.RowIndex).Value & "")
         Dim old As Object = LookUpInfo("Select KALevel from KA where KADID = " & CInt(kadid) & " AND STUDCODE = " & ToSqLTextOLE(studcode, "String"), 0, 0, dcSchool)
-        Dim cmd As New OleDbCommand("Update KA set KALevel = ?, DateGiven = ? where KADID = ? AND STUDCODE = ?", dcSchool)
+        Dim sql As String = "Update KA set KALevel = ?, DateGiven = ? where KADID = ? AND STUDCODE = ?"
         If old Is Nothing Then
             If level = "" Then Exit Sub
-            cmd.CommandText = "Insert into KA (KALevel, DateGiven, KADID, STUDCODE) values (?, ?, ?, ?)"
+            sql = "Insert into KA (KALevel, DateGiven, KADID, STUDCODE) values (?, ?, ?, ?)"
         ElseIf old & "" = level Then
             Exit Sub
         End If
-        cmd.Parameters.AddWithValue("KALevel", level)
-        cmd.Parameters.AddWithValue("DateGiven", Now.Date)
-        cmd.Parameters.AddWithValue("KADID", CInt(kadid))
-        cmd.Parameters.AddWithValue("STUDCODE", studcode)
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            MsgBox("Database Error: " & ex.Message)
-        End Try
+        ExecuteQueryWith(sql, dcSchool, True, level, Now.Date, CInt(kadid), studcode)
     End Sub
 
     Private Sub dgvKA_KeyDown(sender As Object, e As KeyEventArgs) Handles dgvKA.KeyDown

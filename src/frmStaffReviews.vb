@@ -100,16 +100,7 @@ Public Class frmStaffReviews
             v = Mid(lists(f), at + 2, v.Length)
             cell.Value = v
         End If
-        Dim cmd As New OleDbCommand("Update HTRs set [" & f & "] = ? where DatesID = ? AND CLSSCODE = ? AND STUDCODE = ?", dcSchool)
-        cmd.Parameters.AddWithValue("v", v)
-        cmd.Parameters.AddWithValue("DatesID", currentround)
-        cmd.Parameters.AddWithValue("CLSSCODE", currentclass)
-        cmd.Parameters.AddWithValue("STUDCODE", studcode)
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            MsgBox("Database Error: " & ex.Message)
-        End Try
+        ExecuteQueryWith("Update HTRs set [" & f & "] = ? where DatesID = ? AND CLSSCODE = ? AND STUDCODE = ?", dcSchool, True, v, currentround, currentclass, studcode)
     End Sub
 
     ''' <summary>

@@ -26,7 +26,7 @@ Public Class frmTimetablingStaffSubjects
         If lstStaff.SelectedIndex < 0 OrElse cmbSubject.Text = "" Then Exit Sub
         Dim s As String = staffCodes(lstStaff.SelectedIndex)
         If FindRecords("Select subject from StaffSubjects where stffcode = " & ToSqLTextOLE(s, "String") & " AND subject = " & ToSqLTextOLE(cmbSubject.Text, "String"), dcSchool) = 0 Then
-            Run("Insert into StaffSubjects (stffcode, subject) values (?, ?)", s, cmbSubject.Text)
+            ExecuteQueryWith("Insert into StaffSubjects (stffcode, subject) values (?, ?)", dcSchool, True, s, cmbSubject.Text)
         End If
         lstStaff_SelectedIndexChanged(sender, e)
     End Sub
@@ -38,7 +38,7 @@ Public Class frmTimetablingStaffSubjects
             If Not rows.Contains(c.RowIndex) Then rows.Add(c.RowIndex)
         Next
         For Each r As Integer In rows
-            Run("Delete from StaffSubjects where stffcode = ? AND subject = ?", staffCodes(lstStaff.SelectedIndex), dgvSubjects("Subject", r).Value & "")
+            ExecuteQueryWith("Delete from StaffSubjects where stffcode = ? AND subject = ?", dcSchool, True, staffCodes(lstStaff.SelectedIndex), dgvSubjects("Subject", r).Value & "")
         Next
         lstStaff_SelectedIndexChanged(sender, e)
     End Sub
@@ -49,18 +49,6 @@ Public Class frmTimetablingStaffSubjects
         Dim f As String = dgvSubjects.Columns(e.ColumnIndex).Name
         If f <> "Years" AndAlso f <> "HomeRoom" Then Exit Sub
         Dim v As String = Trim(dgvSubjects(e.ColumnIndex, e.RowIndex).Value & "")
-        Run("Update StaffSubjects set " & f & " = ? where stffcode = ? AND subject = ?", IIf(v = "", DBNull.Value, v), staffCodes(lstStaff.SelectedIndex), dgvSubjects("Subject", e.RowIndex).Value & "")
-    End Sub
-
-    Private Sub Run(ByVal sql As String, ByVal ParamArray values() As Object)
-        Dim cmd As New OleDbCommand(sql, dcSchool)
-        For Each v As Object In values
-            cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, v)
-        Next
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            MsgBox("Database Error: " & ex.Message)
-        End Try
+        ExecuteQueryWith("Update StaffSubjects set " & f & " = ? where stffcode = ? AND subject = ?", dcSchool, True, IIf(v = "", DBNull.Value, v), staffCodes(lstStaff.SelectedIndex), dgvSubjects("Subject", e.RowIndex).Value & "")
     End Sub
 End Class
