@@ -67,15 +67,6 @@ Public Class AdminTests
         End Try
     End Sub
 
-    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
-
-    ''' <summary>Raises a control's protected On... event method, as a user's click does.</summary>
-    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        c.GetType.GetMethod(name, Hidden, Nothing, {e.GetType}, Nothing).Invoke(c, {e})
-    End Sub
-
     ''' <summary>Types text into a box and leaves it, so that it validates.</summary>
     Private Shared Sub Type(ByVal box As Control, ByVal text As String, ByVal next_ As Control)
         box.Focus() : Application.DoEvents()

@@ -51,10 +51,6 @@ Public Class SetupTests
         Next
     End Sub
 
-    Private Shared Function All(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
-
     Private Shared Function Nodes(c As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return c.Cast(Of TreeNode).SelectMany(Function(x) {x}.Concat(Nodes(x.Nodes)))
     End Function
@@ -85,12 +81,6 @@ Public Class SetupTests
     Private Shared Function Rows(sql As String, f As Func(Of DataRow, String)) As String
         Return String.Join(" ", Q(sql).Rows.Cast(Of DataRow).Select(f))
     End Function
-
-    ''' <summary>Raises a control's event as the user's action would, through its protected On... method.</summary>
-    Private Shared Sub Raise(c As Object, name As String, Optional e As EventArgs = Nothing)
-        e = If(e, EventArgs.Empty)
-        c.GetType.GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType}, Nothing).Invoke(c, {e})
-    End Sub
 
     Private Shared Sub Edit(g As DataGridView, col As Integer, row As Integer, v As Object)
         g.CurrentCell = g(col, row)

@@ -37,7 +37,7 @@ Public Class StaffTests
                                        If clicked.Add(f) AndAlso fill IsNot Nothing Then fill(f)
                                        f.DialogResult = DialogResult.OK
                                    Else
-                                       Dim ok As Button = Controls(f).OfType(Of Button).FirstOrDefault(Function(x) x.Text.Replace("&", "") = "Save" Or x.Text.Replace("&", "") = "Open")
+                                       Dim ok As Button = All(f).OfType(Of Button).FirstOrDefault(Function(x) x.Text.Replace("&", "") = "Save" Or x.Text.Replace("&", "") = "Open")
                                        If ok IsNot Nothing AndAlso clicked.Add(f) Then f.BeginInvoke(New Action(AddressOf ok.PerformClick))
                                    End If
                                Next
@@ -49,15 +49,6 @@ Public Class StaffTests
             t.Dispose()
         End Try
         Return seen
-    End Function
-
-    ''' <summary>Raises a control's event as Windows would, through its protected On... method.</summary>
-    Private Shared Sub Raise(ByVal c As Object, ByVal onEvent As String, ByVal e As EventArgs)
-        c.GetType.GetMethod(onEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
-    End Sub
-
-    Private Shared Function Controls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
     End Function
 
     ''' <summary>A fresh database with form 7A (tutor TT) of Ann Able, Ben Best and Cy Cole (1001-1003).</summary>

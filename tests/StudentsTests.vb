@@ -66,12 +66,6 @@ Public Class StudentsTests
         End With
     End Sub
 
-    ''' <summary>Raises a control's event as the user's action would, through its protected On... method.</summary>
-    Private Shared Sub Raise(c As Object, name As String, Optional e As EventArgs = Nothing)
-        e = If(e, EventArgs.Empty)
-        c.GetType.GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType}, Nothing).Invoke(c, {e})
-    End Sub
-
     ''' <summary>Answers every modal dialog while a test runs: fill (when set) then OK / Yes, else Close.</summary>
     Private Shared Sub Auto(o As Object, e As EventArgs)
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList

@@ -28,4 +28,15 @@ Public Module TestDatabase
     Public Sub Exec(ByVal sql As String)
         Assert.True(Database.ExecuteQuery(sql, Database.dcSchool, False).Success, sql)
     End Sub
+
+    ''' <summary>The control and every control inside it, depth first.</summary>
+    Public Function All(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+
+    ''' <summary>Raises a control's event as the user's action would, through its protected On... method.</summary>
+    Public Sub Raise(ByVal c As Object, ByVal name As String, Optional ByVal e As EventArgs = Nothing)
+        e = If(e, EventArgs.Empty)
+        c.GetType.GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {e.GetType}, Nothing).Invoke(c, {e})
+    End Sub
 End Module
