@@ -240,7 +240,7 @@ Public Class frmClassesStudents
                 ' The photo is shown only when Dir finds the named file in the pictures folder,
                 ' compared case-insensitively. Otherwise blank.gif is used.
                 Try ' Mono's PictureBox refuses a new load while the last is still under way.
-                If StrConv(tmptable.Rows(i).Item("Photo") & "", VbStrConv.Uppercase) > "" AndAlso StrConv(Dir(Database.ProgramLocation & "\pictures\" & tmptable.Rows(i).Item("Photo")), VbStrConv.Uppercase) = StrConv(tmptable.Rows(i).Item("Photo") & "", VbStrConv.Uppercase) Then
+                If StrConv(tmptable.Rows(i).Item("Photo") & "", VbStrConv.Uppercase) > "" AndAlso StrConv(Dir(Database.ProgramLocation & "\pictures\".Replace("\", IO.Path.DirectorySeparatorChar) & tmptable.Rows(i).Item("Photo")), VbStrConv.Uppercase) = StrConv(tmptable.Rows(i).Item("Photo") & "", VbStrConv.Uppercase) Then
                     CType(Me.tlpPhotos.Controls("pbphoto" & (i - Me.vsbPhoto.Value).ToString), PictureBox).ImageLocation = Database.ProgramLocation & "\pictures\" & tmptable.Rows(i).Item("Photo")
                 Else
                     CType(Me.tlpPhotos.Controls("pbphoto" & (i - Me.vsbPhoto.Value).ToString), PictureBox).ImageLocation = Database.ProgramLocation & "\pictures\blank.gif"

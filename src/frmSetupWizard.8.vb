@@ -101,7 +101,7 @@ Partial Public Class frmSetupWizard
             ' The stream is closed once the image is read, so the file is not held open and a
             ' later File.Copy can overwrite it. Any failure, including no selected row, just
             ' blanks the preview.
-            fs = New System.IO.FileStream(Application.StartupPath & "\pictures\maps\" & Database.LookUpInfo("Select Filename from map where mapid = " & lMaps(clbMaps.SelectedIndex), 0, 0, Database.dcSchool), System.IO.FileMode.Open)
+            fs = New System.IO.FileStream(Application.StartupPath & "\pictures\maps\".Replace("\", IO.Path.DirectorySeparatorChar) & Database.LookUpInfo("Select Filename from map where mapid = " & lMaps(clbMaps.SelectedIndex), 0, 0, Database.dcSchool), System.IO.FileMode.Open)
             img = Image.FromStream(fs)
             fs.Close()
             pbMaps.Image = img
@@ -219,12 +219,12 @@ Partial Public Class frmSetupWizard
                 ' Mid from the last "\" keeps the backslash, so "C:\x\plan.png" gives "\plan.png".
                 ' A file already in the maps folder is not copied, but the map row is still
                 ' updated.
-                If ofdPictures.FileName = Application.StartupPath & "\pictures\maps" & Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, IO.Path.DirectorySeparatorChar)) Then
+                If ofdPictures.FileName = Application.StartupPath & "\pictures\maps".Replace("\", IO.Path.DirectorySeparatorChar) & Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, IO.Path.DirectorySeparatorChar)) Then
                     MsgBox("File already in folder")
                 Else
                     ' A file of the same name already in the maps folder is overwritten, including
                     ' one used by another map.
-                    System.IO.File.Copy(ofdPictures.FileName, Application.StartupPath & "\pictures\maps" & Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, IO.Path.DirectorySeparatorChar)), True)
+                    System.IO.File.Copy(ofdPictures.FileName, Application.StartupPath & "\pictures\maps".Replace("\", IO.Path.DirectorySeparatorChar) & Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, IO.Path.DirectorySeparatorChar)), True)
                 End If
                 ' The +1 drops the backslash, so only "plan.png" is stored.
                 Database.ExecuteQuery("Update map set filename=" & Database.ToSqLTextOLE(Mid(ofdPictures.FileName, InStrRev(ofdPictures.FileName, IO.Path.DirectorySeparatorChar) + 1), "String") & " where mapid=" & lMaps(clbMaps.SelectedIndex), Database.dcSchool, False)

@@ -108,7 +108,7 @@ Partial Public Class frmStaffFormRegistration
                 row.Tag = CurDate
                 row.Cells(Column2.Index).Value = p("surname") & ", " & p("forename")
                 row.Cells(STUDCODE.Index).Value = p("studcode") & ""
-                Dim photo As String = ProgramLocation & "\pictures\" & p("photo")
+                Dim photo As String = IO.Path.Combine(ProgramLocation, "pictures", p("photo") & "")
                 row.Cells(Column1.Index).Value = If(p("photo") & "" > "" AndAlso IO.File.Exists(photo), Image.FromFile(photo), NoPhoto)
                 ShowMarks(row, t)
             Next

@@ -275,7 +275,7 @@ Public Class frmStaffReports
         Me.lblName.Text = Database.LookUpInfo("select Forename + iif( middlenames > '' ,  ' ' + left(middlenames,1) , ''   ) + ' ' + surname from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool)
         ' Dir returns the file name only when the photo exists under pictures. It is compared with
         ' the stored name without regard to case, and a missing file shows blank.gif.
-        If StrConv(Dir(ProgramLocation & "\pictures\" & Database.LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool)), VbStrConv.Uppercase) = StrConv(Database.LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool) & "", VbStrConv.Uppercase) Then
+        If StrConv(Dir(ProgramLocation & "\pictures\".Replace("\", IO.Path.DirectorySeparatorChar) & Database.LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool)), VbStrConv.Uppercase) = StrConv(Database.LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool) & "", VbStrConv.Uppercase) Then
             Me.imgStudent.ImageLocation = ProgramLocation & "\pictures\" & Database.LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool)
         Else
             Me.imgStudent.ImageLocation = ProgramLocation & "\pictures\blank.gif"

@@ -35,7 +35,7 @@ Partial Public Class frmStudentsShow
         AddHandler optNone.CheckedChanged, AddressOf optFemale_CheckedChanged
         txtFT.Text = LookUpInfo("Select staff.forename + ' ' + staff.surname from registrationgroup inner join staff on registrationgroup.stffcode = staff.stffcode where reggroup = " & ToSqLTextOLE(dr("RegistrationGroup") & "", "String"), 0, 0, dcSchool) & ""
         txtFR.Text = LookUpInfo("Select homeroom from registrationgroup where reggroup = " & ToSqLTextOLE(dr("RegistrationGroup") & "", "String"), 0, 0, dcSchool) & ""
-        Dim photo As String = ProgramLocation & "\pictures\" & dr("Photo")
+        Dim photo As String = IO.Path.Combine(ProgramLocation, "pictures", dr("Photo") & "")
         imgStudent.Image = Nothing
         If dr("Photo") & "" > "" AndAlso IO.File.Exists(photo) Then
             Using fs As New IO.FileStream(photo, IO.FileMode.Open, IO.FileAccess.Read)
@@ -150,7 +150,7 @@ Partial Public Class frmStudentsShow
         Dim rm As DataTable = GetDatabaseTable("Select rooms.*, map.filename from rooms left join map on rooms.mapid = map.mapid where roomcode = " & ToSqLTextOLE(dt.Rows(0)("room") & "", "String"), dcSchool)
         llblMap.Text = dt.Rows(0)("subject") & " in " & IIf(rm.Rows.Count > 0, rm.Rows(0)("roomdescription") & " (" & dt.Rows(0)("room") & ")", dt.Rows(0)("room") & "")
         If rm.Rows.Count = 0 OrElse rm.Rows(0)("filename") & "" = "" Then Exit Sub
-        Dim f As String = ProgramLocation & "\pictures\maps\" & rm.Rows(0)("filename")
+        Dim f As String = IO.Path.Combine(ProgramLocation, "pictures", "maps", rm.Rows(0)("filename") & "")
         If Not IO.File.Exists(f) Then Exit Sub
         Using fs As New IO.FileStream(f, IO.FileMode.Open, IO.FileAccess.Read)
             pbMap.Image = New Bitmap(Image.FromStream(fs))

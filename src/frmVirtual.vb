@@ -62,7 +62,7 @@ Public Class frmVirtual
         Else
 
 
-            FolderName = ProgramLocation & "\pictures\maps\"
+            FolderName = ProgramLocation & "\pictures\maps\".Replace("\", IO.Path.DirectorySeparatorChar)
             If FileIO.FileSystem.FileExists(FolderName & pFile) Then
                 Dim fsGraphics As FileStream
                 fsGraphics = New FileStream(FolderName & pFile, FileMode.Open, FileAccess.Read)
@@ -229,10 +229,10 @@ Public Class frmVirtual
             ' and the whole string is kept.
             cName = IO.Path.GetFileName(d.q(1).FinalValue)
             ' An existing file of the same name is reused, not overwritten.
-            If FileIO.FileSystem.FileExists(ProgramLocation & "\pictures\maps\" & cName) Then
+            If FileIO.FileSystem.FileExists(ProgramLocation & "\pictures\maps\".Replace("\", IO.Path.DirectorySeparatorChar) & cName) Then
                 MsgBox("file: " & cName & vbCrLf & "already exists in the pictures folder. Will attach the existing map to this new location")
             Else
-                FileIO.FileSystem.CopyFile(d.q(1).FinalValue, ProgramLocation & "\pictures\maps\" & cName)
+                FileIO.FileSystem.CopyFile(d.q(1).FinalValue, ProgramLocation & "\pictures\maps\".Replace("\", IO.Path.DirectorySeparatorChar) & cName)
             End If
             ExecuteQuery("Insert into Map (Description,Filename) Values (" & ToSqLTextOLE(d.q(0).FinalValue, "String") & "," & _
                          ToSqLTextOLE(cName, "String") & ")", dcSchool)
@@ -278,13 +278,13 @@ Public Class frmVirtual
             Dim pFile As String
             Dim indx As Integer
             pFile = LookUpInfo("Select filename from map where mapid=" & m(cmbMaps.SelectedIndex), 0, 0, dcSchool)
-            If FileIO.FileSystem.FileExists(ProgramLocation & "\pictures\maps\" & pFile) Then
+            If FileIO.FileSystem.FileExists(ProgramLocation & "\pictures\maps\".Replace("\", IO.Path.DirectorySeparatorChar) & pFile) Then
                 ' The image is released before the file may be deleted.
                 pbMap.Image = Nothing
                 ' The file is deleted only when this map row, about to be removed, is the only one
                 ' that uses it.
                 If FindRecords("Select * from map where filename = " & ToSqLTextOLE(pFile, "String"), dcSchool) = 1 Then
-                    FileIO.FileSystem.DeleteFile(ProgramLocation & "\pictures\maps\" & pFile)
+                    FileIO.FileSystem.DeleteFile(ProgramLocation & "\pictures\maps\".Replace("\", IO.Path.DirectorySeparatorChar) & pFile)
                 End If
             End If
             ExecuteQuery("Delete  from map where mapid = " & m(cmbMaps.SelectedIndex), dcSchool)

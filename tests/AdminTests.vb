@@ -298,7 +298,7 @@ Public Class AdminTests
         TestDatabase.Exec("Insert into reps (studcode, clsscode) values ('S1','07MA1AB'),('S2','07MA1AB')")
         TestDatabase.Exec("Insert into contacts (studcode, priority, title, forename, surname, relationship, parental, phone) values ('S1',1,'Mrs','Pam','Able','Mother',true,'0123')")
         IO.Directory.CreateDirectory("pictures")
-        Using b As New Bitmap(4, 5) : b.Save("pictures/s1.png") : b.Save("pictures/blank.gif", Imaging.ImageFormat.Gif) : End Using
+        Using b As New Bitmap(4, 5) : b.Save("pictures/s1.png") : End Using
         Dim f As frmClassesStudents = Open(m, "frmClassesStudents")
         For Each n As String In {"Address", "Form Room", "Parent Contacts", "UPN"}
             f.chkFields.SetItemChecked(f.chkFields.Items.IndexOf(n), True)

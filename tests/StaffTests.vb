@@ -365,7 +365,7 @@ Public Class StaffTests
         f.calDetentionDate.SetDate(d)
         f.txtPrefectReason.Text = "Missed detention"
         Answering(DialogResult.OK, AddressOf f.butGiveDetention.PerformClick)
-        Assert.Equal("1002Missed detention", Marks("Select STUDCODE, Reason from Detentions where DateGiven = #" & Format(d, "yyyy-MM-dd") & "#"))
+        Assert.Equal("1002Missed detention" & Environment.UserName, Marks("Select STUDCODE, Reason, STFFCODE from Detentions where DateGiven = #" & Format(d, "yyyy-MM-dd") & "#"))
         f.Close()
     End Sub
 
