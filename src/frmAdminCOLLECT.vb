@@ -127,9 +127,7 @@ Partial Public Class frmAdminCOLLECT
     Private LAorder As Int32
     Private LAChosen As Int32
     ''' <summary>
-    ''' Dim at class level in a class means Private. These three lists start as Nothing and are not
-    ''' created here, so calling Add or Count before one is assigned raises a
-    ''' NullReferenceException.
+    ''' Dim at class level in a class means Private.
     ''' </summary>
     Dim lexclusion As New List(Of String)
     Dim lday As New List(Of Int32)

@@ -207,8 +207,7 @@ Public Class frmRoomFree
                     Dim Mn As Object
                     Mn = GetDatabaseTable("SELECT * from booking where room = " & ToSqLTextOLE(r, "String") & " AND [date] = " & ToSqLTextOLE(d, "Date") & " AND period = " & l, dcSchool)
                     For Each dr In Mn.Rows
-                        ' The staff code is taken from the 11th character of the booking
-                        ' description onward.
+                        ' The staff code is the whole booking description.
                         stff = Mid(dr.Item("Description"), 1)
                         sClass = LookUpInfo("Select classes.clsscode from timetable inner join classes on timetable.clsscode = classes.clsscode where classes.stffcode = " & ToSqLTextOLE(stff, "String") & " AND   period = " & l & " AND  [day] = " & LookUpInfo("Select distinct dayid from timetabledates where schooldate = " & ToSqLTextOLE(d, "Date"), 0, 0, dcSchool), 0, 0, dcSchool)
                         sSubject = LookUpInfo("Select classes.subject from timetable inner join classes on timetable.clsscode = classes.clsscode where classes.stffcode = " & ToSqLTextOLE(stff, "String") & " AND   period = " & l & " AND  [day] = " & LookUpInfo("Select distinct dayid from timetabledates where schooldate = " & ToSqLTextOLE(d, "Date"), 0, 0, dcSchool), 0, 0, dcSchool)

@@ -225,8 +225,7 @@ Public Class frmVirtual
         If dr = Windows.Forms.DialogResult.OK Then
             Dim cd As String
             Dim cName As String
-            ' Keeps only the text after the last backslash. With no backslash, InStrRev returns 0
-            ' and the whole string is kept.
+            ' Keeps only the file name.
             cName = IO.Path.GetFileName(d.q(1).FinalValue)
             ' An existing file of the same name is reused, not overwritten.
             If FileIO.FileSystem.FileExists(ProgramLocation & "\pictures\maps\".Replace("\", IO.Path.DirectorySeparatorChar) & cName) Then
