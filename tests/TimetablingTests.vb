@@ -207,6 +207,13 @@ Public Class TimetablingTests
         Pick({"P1"}, "Remove Blocks")
         Assert.Equal(0, Database.FindRecords("Select * from newtt where sid=1", Database.dcSchool))
         Assert.Equal(2, Database.FindRecords("Select * from newtt", Database.dcSchool))
+
+        TestDatabase.Exec("Insert into optionsplit (optionsplitid,optionsid,stffcode,lessons) values (1,1,'AB',2)")
+        g.ClearSelection()
+        g("P3", 0).Selected = True
+        Run(f, "dgvBlocks_CellMouseUp", g, MouseAt(g, "P3", 0))
+        Dim preview = CType(Ctl(f, "pnlBlocks"), Panel).Controls.OfType(Of DataGridView)
+        Assert.Contains("Ma" & vbCrLf & "AB" & vbCrLf & "2", preview.SelectMany(Function(b) b.Columns.Cast(Of DataGridViewColumn)).Select(Function(c) c.HeaderText))
         f.Close()
     End Sub
 

@@ -3,9 +3,10 @@
 ' OleDbDataReader, OleDbParameter(Collection) and OleDbType. The connection's Data Source file
 ' (SAData.accdb) is a SQLite database, reached through Mono.Data.Sqlite; AccessSql turns each
 ' statement into SQLite's first. Results are read whole and typed as Access gives them: whole
-' numbers as Integer (Long where too big), text holding a stored date as Date. A statement that
-' fails is written to stderr with SQLite's message, then thrown, as the program's helpers
-' swallow errors.
+' numbers as Integer (Long where too big), text holding a stored date as Date; columns are named
+' as Access names them (SQLite's OptionsID:1 for a column met twice in a join is OptionsID). A
+' statement that fails is written to stderr with SQLite's message, then thrown, as the program's
+' helpers swallow errors.
 Imports System.Data.Common
 Imports System.Globalization
 Imports System.Text.RegularExpressions
@@ -154,7 +155,7 @@ Namespace Global.System.Data.OleDb
             Return DirectCast(Run(sql, Function(c)
                                            Using r = c.ExecuteReader()
                                                Dim names As New List(Of String), declared As New List(Of Type), rows As New List(Of Object())
-                                               For i = 0 To r.FieldCount - 1 : names.Add(r.GetName(i)) : declared.Add(r.GetFieldType(i)) : Next
+                                               For i = 0 To r.FieldCount - 1 : names.Add(Regex.Replace(r.GetName(i), ":\d+$", "")) : declared.Add(r.GetFieldType(i)) : Next
                                                Dim schema = If(withSchema, r.GetSchemaTable(), Nothing)
                                                While r.Read()
                                                    Dim v(r.FieldCount - 1) As Object
