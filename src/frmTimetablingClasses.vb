@@ -4,8 +4,8 @@ Public Class frmTimetablingClasses
     ''' lStudents holds the studcodes of clbStudents in the same order, so index cscount in one is
     ''' the pupil at cscount in the other.
     ''' </summary>
-    Dim lStudents As New List(Of Integer)
-    Dim lClassStudents() As List(Of Integer)
+    Dim lStudents As New List(Of String)
+    Dim lClassStudents() As List(Of String)
     ''' <summary>
     ''' True while ProcessChanges or butRemove refresh the lists. Inside ProcessChanges, also set
     ''' when filling from the combo.
@@ -63,18 +63,18 @@ Public Class frmTimetablingClasses
         ' counts are reloaded.
         If updateone Then
             For a As Integer = 1 To numsubs
-                lClassStudents(a) = New List(Of Integer)
+                lClassStudents(a) = New List(Of String)
                 Dim x As GroupBox = pnlClasses.Controls(lB & dcOptions.Rows(a - 1)("optionsID"))
                 Dim y As CheckedListBox = x.Controls(lB & "LB" & dcOptions.Rows(a - 1)("optionsID"))
                 ' Pupils come from registration groups of the year before the block's year, e.g. a
                 ' year 10 block lists groups starting "9". For a year 7 block, non-current pupils
                 ' are included.
-                FillListControlwithID(y, "Select students.studcode , ucase(students.surname) & ', ' &students.forename, q1.optionsid from students left join (select  optionlist.studcode, options.* from (students inner join optionlist on students.studcode = optionlist.studcode) inner join options on optionlist.optionsid = options.optionsid where blockid=" & IIf(lB = "S", blocksid, blockid) & ") as q1 on students.studcode=q1.studcode where " & IIf(yr = 7, "", " currentstudent =true and ") & " registrationgroup like '" & yr - 1 & "%' and q1.optionsid = " & dcOptions.Rows(a - 1)("optionsID") & " order by surname,forename", dcSchool, 1, lClassStudents(a))
+                FillListControlwithStringID(y, "Select students.studcode , ucase(students.surname) & ', ' &students.forename, q1.optionsid from students left join (select  optionlist.studcode, options.* from (students inner join optionlist on students.studcode = optionlist.studcode) inner join options on optionlist.optionsid = options.optionsid where blockid=" & IIf(lB = "S", blocksid, blockid) & ") as q1 on students.studcode=q1.studcode where " & IIf(yr = 7, "", " currentstudent =true and ") & " registrationgroup like '" & yr - 1 & "%' and q1.optionsid = " & dcOptions.Rows(a - 1)("optionsID") & " order by surname,forename", dcSchool, 1, lClassStudents(a))
                 Dim lbl As Button = x.Controls("A" & dcOptions.Rows(a - 1)("optionsID"))
                 lbl.Text = "Select All " & y.Items.Count
 
             Next
-            FillListControlwithID(clbStudents, "Select students.studcode , ucase(students.surname) & ', ' &students.forename, q1.optionsid from students left join (select  optionlist.studcode, options.* from ( students inner join optionlist on students.studcode = optionlist.studcode ) inner join options on optionlist.optionsid = options.optionsid where blockid=" & IIf(lB = "S", blocksid, blockid) & ") as q1 on students.studcode=q1.studcode where " & IIf(yr = 7, "", " currentstudent =true and ") & " registrationgroup like '" & yr - 1 & "%' and q1.optionsid is null order by surname,forename", dcSchool, 1, lStudents)
+            FillListControlwithStringID(clbStudents, "Select students.studcode , ucase(students.surname) & ', ' &students.forename, q1.optionsid from students left join (select  optionlist.studcode, options.* from ( students inner join optionlist on students.studcode = optionlist.studcode ) inner join options on optionlist.optionsid = options.optionsid where blockid=" & IIf(lB = "S", blocksid, blockid) & ") as q1 on students.studcode=q1.studcode where " & IIf(yr = 7, "", " currentstudent =true and ") & " registrationgroup like '" & yr - 1 & "%' and q1.optionsid is null order by surname,forename", dcSchool, 1, lStudents)
         Else
 
             pnlClasses.Controls.Clear()
@@ -85,7 +85,7 @@ Public Class frmTimetablingClasses
             ' stay in creation order, and nothing else may be added to the panel.
             ReDim lClassStudents(numsubs)
             For a As Integer = 1 To numsubs
-                lClassStudents(a) = New List(Of Integer)
+                lClassStudents(a) = New List(Of String)
 
                 ' Generated names carry role and option ID: box lB & id, add button lB & "P" & id,
                 ' none/all "N"/"A" & id, combo "C" & id, list lB & "LB" & id. The handlers recover
@@ -163,12 +163,12 @@ Public Class frmTimetablingClasses
                 lbo.IntegralHeight = False
                 lbo.CheckOnClick = True
                 Dim clbOption As CheckedListBox = lbo
-                FillListControlwithID(clbOption, "Select students.studcode , ucase(students.surname) & ', ' & students.forename, q1.optionsid from students left join (select  optionlist.studcode, options.* from (students inner join optionlist on students.studcode = optionlist.studcode) inner join options on optionlist.optionsid = options.optionsid where blockid=" & IIf(lB = "S", blocksid, blockid) & ") as q1 on students.studcode=q1.studcode where " & IIf(yr = 7, "", " currentstudent =true and ") & " registrationgroup like '" & yr - 1 & "%' and q1.optionsid = " & dcOptions.Rows(a - 1)("optionsID") & " order by surname,forename", dcSchool, 1, lClassStudents(a))
+                FillListControlwithStringID(clbOption, "Select students.studcode , ucase(students.surname) & ', ' & students.forename, q1.optionsid from students left join (select  optionlist.studcode, options.* from (students inner join optionlist on students.studcode = optionlist.studcode) inner join options on optionlist.optionsid = options.optionsid where blockid=" & IIf(lB = "S", blocksid, blockid) & ") as q1 on students.studcode=q1.studcode where " & IIf(yr = 7, "", " currentstudent =true and ") & " registrationgroup like '" & yr - 1 & "%' and q1.optionsid = " & dcOptions.Rows(a - 1)("optionsID") & " order by surname,forename", dcSchool, 1, lClassStudents(a))
 
                 aButton4.Text = "Select All " & clbOption.Items.Count
             Next
             ' Unassigned pupils are those of the year with no option row in this block.
-            FillListControlwithID(clbStudents, "Select students.studcode , ucase(students.surname) & ', ' & students.forename, q1.optionsid from students left join (select  options.optionsid,students.studcode from (students inner join optionlist on students.studcode = optionlist.studcode) inner join options on optionlist.optionsid = options.optionsid where options.blockid=" & IIf(lB = "S", blocksid, blockid) & ") as q1 on students.studcode=q1.studcode where " & IIf(yr = 7, "", " students.currentstudent = true and ") & " students.registrationgroup like '" & yr - 1 & "%' and q1.optionsid is null order by students.surname,students.forename", dcSchool, 1, lStudents)
+            FillListControlwithStringID(clbStudents, "Select students.studcode , ucase(students.surname) & ', ' & students.forename, q1.optionsid from students left join (select  options.optionsid,students.studcode from (students inner join optionlist on students.studcode = optionlist.studcode) inner join options on optionlist.optionsid = options.optionsid where options.blockid=" & IIf(lB = "S", blocksid, blockid) & ") as q1 on students.studcode=q1.studcode where " & IIf(yr = 7, "", " students.currentstudent = true and ") & " students.registrationgroup like '" & yr - 1 & "%' and q1.optionsid is null order by students.surname,students.forename", dcSchool, 1, lStudents)
         End If
     End Sub
 
@@ -213,13 +213,13 @@ Public Class frmTimetablingClasses
                 For cscount As Integer = 0 To clbStudents.Items.Count - 1
                     If clbStudents.GetItemChecked(cscount) Then
 
-                        Dim studcode As Integer = lStudents(cscount)
+                        Dim studcode As String = lStudents(cscount)
                         If ok = "S" Then
 
                             ' For a superblock, the pupil gets one row per block: the option with
                             ' the clicked set's item in each.
                             For Each dcRow As Data.DataRow In dcClasses.Rows
-                                ExecuteQuery("insert into  optionlist (optionsid,studcode) values (" & dcRow.Item("optionsid") & "," & studcode & ")", dcSchool, False)
+                                ExecuteQuery("insert into  optionlist (optionsid,studcode) values (" & dcRow.Item("optionsid") & "," & ToSqLTextOLE(studcode, "String") & ")", dcSchool, False)
                             Next
                         Else
 
@@ -249,7 +249,7 @@ Public Class frmTimetablingClasses
                                 If DirectCast(g.Controls("SLB" & Mid(g.Name, 2)), CheckedListBox).GetItemChecked(cscount) Then
 
 
-                                    Dim studcode As Integer = lClassStudents(studentcounter)(cscount)
+                                    Dim studcode As String = lClassStudents(studentcounter)(cscount)
                                     For crow As Integer = 0 To dcClasses.Rows.Count - 1
                                         ' A checked pupil with no row for the source option in
                                         ' this block gets a new row. Otherwise the existing row is
@@ -270,7 +270,7 @@ Public Class frmTimetablingClasses
                     Else
                         For cscount As Integer = 0 To DirectCast(g.Controls("BLB" & Mid(g.Name, 2)), CheckedListBox).Items.Count - 1
                             If DirectCast(g.Controls("BLB" & Mid(g.Name, 2)), CheckedListBox).GetItemChecked(cscount) Then
-                                Dim studcode As Integer = lClassStudents(studentcounter)(cscount)
+                                Dim studcode As String = lClassStudents(studentcounter)(cscount)
                                 ' Checked pupils in the clicked set itself are rewritten to the
                                 ' same option, so they stay where they are.
                                 ExecuteQuery("update optionlist set optionsid=" & clsscode & " where studcode=" & ToSqLTextOLE(studcode, "String") & " AND optionsid=" & groupoptionid, dcSchool, False)
@@ -361,7 +361,7 @@ Public Class frmTimetablingClasses
                     If DirectCast(g.Controls(lB & "LB" & Mid(g.Name, 2)), CheckedListBox).GetItemChecked(cscount) Then
 
 
-                        Dim studcode As Integer = lClassStudents(studentcounter)(cscount)
+                        Dim studcode As String = lClassStudents(studentcounter)(cscount)
                         For Each drow As Data.DataRow In dcClasses.Rows
                             ExecuteQuery("delete from optionlist where studcode=" & ToSqLTextOLE(studcode, "String") & " AND optionsid=" & drow("optionsid"), dcSchool, False)
                         Next
@@ -374,7 +374,7 @@ Public Class frmTimetablingClasses
 
                     If DirectCast(g.Controls(lB & "LB" & Mid(g.Name, 2)), CheckedListBox).GetItemChecked(cscount) Then
 
-                        Dim studcode As Integer = lClassStudents(studentcounter)(cscount)
+                        Dim studcode As String = lClassStudents(studentcounter)(cscount)
                         ExecuteQuery("delete from optionlist  where studcode=" & ToSqLTextOLE(studcode, "String") & " AND optionsid=" & clsscode, dcSchool, False)
                     End If
 

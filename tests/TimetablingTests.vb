@@ -251,7 +251,7 @@ Public Class TimetablingTests
     <Fact>
     Public Sub J41ClassesFillsASetFromAFormGroupAndByTickingAndRemovesPupils()
         TestDatabase.Fresh()
-        TestDatabase.Exec("Insert into students (studcode,forename,surname,registrationgroup,currentstudent) values (1001,'Ann','Able','9A',true),(1002,'Bob','Best','9A',true),(1003,'Cy','Cole','9B',true)")
+        TestDatabase.Exec("Insert into students (studcode,forename,surname,registrationgroup,currentstudent) values ('00101','Ann','Able','9A',true),('00102','Bob','Best','9A',true),('00103','Cy','Cole','9B',true)")
         TestDatabase.Exec("Insert into blocks (blocksid,byear,description,superblockid,fixed) values (1,10,'X1',0,true)")
         TestDatabase.Exec("Insert into options (optionsid,blockid,item,subject) values (1,1,1,'Maths'),(2,1,2,'French')")
         Dim f As SAForm = Open("frmTimetablingClasses")
