@@ -127,7 +127,7 @@ Partial Public Class frmTimetablingSummary
             dlg.Width = TextRenderer.MeasureText(dlg.Text, dlg.Font).Width + 80
             ' Only responsibilities already held are listed. lRes is refilled, so its indices
             ' match this dialog.
-            FillListControlwithID(dlg.clbList, "select * from responsibility left join (SELECT     Responsibilities.STFFCODE, Responsibilities.ResponsibilityID FROM Responsibilities WHERE     (Responsibilities.STFFCODE = N" & ToSqLTextOLE(StaffCode, "String") & ")) as q1 on Responsibility.ResponsibilityID=q1.ResponsibilityID where q1.STFFCODE is not null ", dcSchool, 1, lRes)
+            FillListControlwithID(dlg.clbList, "select * from responsibility left join (SELECT     Responsibilities.STFFCODE, Responsibilities.ResponsibilityID FROM Responsibilities WHERE     (Responsibilities.STFFCODE = " & ToSqLTextOLE(StaffCode, "String") & ")) as q1 on Responsibility.ResponsibilityID=q1.ResponsibilityID where q1.STFFCODE is not null ", dcSchool, 1, lRes)
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If dlg.clbList.CheckedItems.Count > 0 Then
                     Dim chosen As Integer

@@ -367,6 +367,12 @@ Public Class TimetablingTests
                                    End Sub)
         Run(f, "mnuAddResponsibility_Click", f, EventArgs.Empty)
         Assert.Equal("Head of Year", CType(Ctl(f, "dgvResponsibilities"), DataGridView)(0, 0).Value)
+        OnDialog(Of dlgClassesAdd)(Sub(d)
+                                       d.clbList.SetItemChecked(0, True)
+                                       d.OK_Button.PerformClick()
+                                   End Sub)
+        Run(f, "mnuRemoveResponsibility_Click", f, EventArgs.Empty)
+        Assert.Equal(0, Database.FindRecords("Select * from responsibilities", Database.dcSchool))
 
         Dim lstRooms As ListBox = Ctl(f, "lstRooms")
         lstRooms.SelectedIndex = lstRooms.FindString("R1:")
