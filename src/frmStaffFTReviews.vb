@@ -103,7 +103,7 @@ Public Class frmStaffFTReviews
             Case "S", "Y", "A"
                 Dim f10B As New Font("Verdana", 10, FontStyle.Bold)
                 With lstRounds
-                    currentyear = Val(Mid(currentclass, 1, 2))
+                    currentyear = Val(Mid(currentform, 1, 2))
                     ' currentround is the ID of the newest round that has started on the menu date
                     ' and covers this year group. Years holds slash-delimited year numbers, and
                     ' Val takes the leading digits of the group: for example, group "10B" gives
@@ -119,7 +119,7 @@ Public Class frmStaffFTReviews
 
                     End If
                 End With
-                lblReview.Text = "Round " & Database.LookUpInfo("Select (HTRRound & ': ' & startdate & ' - ' & enddate) as d  from HTRDates where  startdate<=#" & Format(frmMenu.calDate.Value, "yyyy-MM-dd") & "# AND  enddate>=#" & Format(frmMenu.calDate.Value, "yyyy-MM-dd") & "# AND Years like '%/" & Val(Mid(currentclass, 1, 2)) & "/%'  order by startdate", 0, 0, Database.dcSchool)
+                lblReview.Text = "Round " & Database.LookUpInfo("Select (HTRRound & ': ' & startdate & ' - ' & enddate) as d  from HTRDates where  startdate<=#" & Format(frmMenu.calDate.Value, "yyyy-MM-dd") & "# AND  enddate>=#" & Format(frmMenu.calDate.Value, "yyyy-MM-dd") & "# AND Years like '%/" & Val(Mid(currentform, 1, 2)) & "/%'  order by startdate", 0, 0, Database.dcSchool)
                 frmMenu.tsProgress.Maximum = 7
                 frmMenu.tsProgress.Value = 1
 

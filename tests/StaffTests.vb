@@ -245,6 +245,7 @@ Public Class StaffTests
         Exec("Update HTRs set Effort = Null")
         Menu.calDate.Value = Day
         Dim f As frmStaffFTReviews = Open(25)
+        Assert.StartsWith("Round 1: ", f.lblReview.Text)
         f.chkLock.Checked = False
         Dim g As DataGridView = f.dgvReviews
         Dim effort As Integer = g.Columns("Effort").Index, subj As Integer = g.Columns("Subject").Index
