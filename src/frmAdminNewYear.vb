@@ -59,7 +59,7 @@ Public Class frmAdminNewYear
         Database.FillListControlwithStringID(lstLight, "select distinct q1.STUDCODE,q1.Fullname " & _
                                                         ",q1.Surname, q1.Forename, q1.MiddleNames , q1.RegistrationGroup," & _
                                                         Database.SQLVal("q1.RegistrationGroup", 0) & _
-                                                        "  from (SELECT     Students.RegistrationGroup, Students.Surname+ ', ' + Students.Forename + mid(' ' + Students.MiddleNames+' ',1,2) + ' (' + RegistrationGroup +')'  as  Fullname,Students.Surname,Students.Forename, Students.STUDCODE, Students.MiddleNames, Days.Week, Days.[DAY], Days.DAYID, " & _
+                                                        "  from (SELECT     Students.RegistrationGroup, Students.Surname& ', ' & Students.Forename & mid(' ' & Students.MiddleNames&' ',1,2) & ' (' & RegistrationGroup &')'  as  Fullname,Students.Surname,Students.Forename, Students.STUDCODE, Students.MiddleNames, Days.Week, Days.[DAY], Days.DAYID, " & _
                         "        Lessons.Lesson " & _
                         "FROM        Lessons INNER JOIN Days ON Lessons.PatternID = Days.LessonPatternID , " & _
                         "Students " & _
@@ -77,7 +77,7 @@ Public Class frmAdminNewYear
 
         ' Grouping by student, day and period with a count above one finds students timetabled
         ' into two classes in the same slot.
-        Database.FillListControlwithStringID(lstStudentClash, "SELECT     distinct reps.STUDCODE,Students.Surname+ ', ' + Students.Forename + mid(' ' + Students.MiddleNames+' ',1,2) as Fullname,Surname, Forename, MiddleNames , RegistrationGroup FROM      (   Students INNER JOIN Reps ON Students.STUDCODE = Reps.STUDCODE) INNER JOIN Timetable ON Reps.CLSSCODE = Timetable.CLSSCODE GROUP BY Reps.STUDCODE, Timetable.[DAY], Timetable.PERIOD,Surname, Forename, MiddleNames , RegistrationGroup HAVING      (COUNT(Reps.STUDCODE) > 1) order by RegistrationGroup,Surname,Forename" _
+        Database.FillListControlwithStringID(lstStudentClash, "SELECT     distinct reps.STUDCODE,Students.Surname& ', ' & Students.Forename & mid(' ' & Students.MiddleNames&' ',1,2) as Fullname,Surname, Forename, MiddleNames , RegistrationGroup FROM      (   Students INNER JOIN Reps ON Students.STUDCODE = Reps.STUDCODE) INNER JOIN Timetable ON Reps.CLSSCODE = Timetable.CLSSCODE GROUP BY Reps.STUDCODE, Timetable.[DAY], Timetable.PERIOD,Surname, Forename, MiddleNames , RegistrationGroup HAVING      (COUNT(Reps.STUDCODE) > 1) order by RegistrationGroup,Surname,Forename" _
                                             , Database.dcSchool, 1, lClashStudents)
 
     End Sub
@@ -85,7 +85,7 @@ Public Class frmAdminNewYear
     Private Sub FillProblemsClashStaff()
 
         ' This is the same check for staff, limited to teaching staff.
-        Database.FillListControlwithStringID(lstStaffClash, "SELECT     distinct classes.STffCODE,Surname+ ', ' + Forename + ' (' + classes.stffcode + ')' as Fullname,Surname, Forename,staff.teaching FROM     (    Staff INNER JOIN classes ON staff.stffCODE = classes.STffCODE) INNER JOIN Timetable ON classes.CLSSCODE = Timetable.CLSSCODE GROUP BY classes.STffcODE, Timetable.[DAY], Timetable.PERIOD,Surname, Forename, staff.teaching HAVING      (COUNT(classes.STffCODE) > 1) and staff.teaching = true order by Surname,Forename" _
+        Database.FillListControlwithStringID(lstStaffClash, "SELECT     distinct classes.STffCODE,Surname& ', ' & Forename & ' (' & classes.stffcode & ')' as Fullname,Surname, Forename,staff.teaching FROM     (    Staff INNER JOIN classes ON staff.stffCODE = classes.STffCODE) INNER JOIN Timetable ON classes.CLSSCODE = Timetable.CLSSCODE GROUP BY classes.STffcODE, Timetable.[DAY], Timetable.PERIOD,Surname, Forename, staff.teaching HAVING      (COUNT(classes.STffCODE) > 1) and staff.teaching = true order by Surname,Forename" _
                                             , Database.dcSchool, 1, lClashStaff)
     End Sub
 

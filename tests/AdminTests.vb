@@ -272,6 +272,7 @@ Public Class AdminTests
         TestDatabase.Exec("Insert into classes (clsscode, subject, stffcode) values ('07MA1AB','Maths','AB'),('07EN1AB','English','AB')")
         TestDatabase.Exec("Insert into reps (studcode, clsscode) values ('S1','07MA1AB'),('S1','07EN1AB')")
         TestDatabase.Exec("Insert into timetable ([day], period, room, clsscode) values (1,1,'R1','07MA1AB'),(1,1,'R1','07EN1AB')")
+        TestDatabase.Exec("Update students set middlenames = Null")
         Dim f As frmAdminNewYear = Open(m, "frmAdminNewYear")
         Assert.Equal("Able, Ann", Items(f.lstStudentClash.Items).Trim)
         Assert.Equal("Bell, Ann (AB)", Items(f.lstStaffClash.Items))
