@@ -24,7 +24,7 @@ Partial Public Class frmAdminCOLLECT
         sourceLevels.SetValue("_ASC_", 2)
         sourceLevels.SetValue(txtLA.Text, 3)
         sourceLevels.SetValue("LL05_", 4)
-        sourceLevels.SetValue(Format(txtMessageNo.Text, "000"), 5)
+        sourceLevels.SetValue(Format(Val(txtMessageNo.Text), "000"), 5)
         sourceLevels.SetValue(".XML", 6)
 
         PlascCD.FileName = String.Concat(sourceLevels)

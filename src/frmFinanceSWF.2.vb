@@ -9,7 +9,7 @@ Partial Public Class frmFinanceSWF
         Dim DSL As New DataTable
 
         ' This is the suggested file name. The user can change it in the dialog.
-        PlascCD.FileName = txtLA.Text & txtEstab.Text & "_SWF_" & txtLA.Text & "LL05_" & Format(txtMessageNo.Text, "000") & ".XML"
+        PlascCD.FileName = txtLA.Text & txtEstab.Text & "_SWF_" & txtLA.Text & "LL05_" & Format(Val(txtMessageNo.Text), "000") & ".XML"
         PlascCD.DefaultExt = ".XML"
         PlascCD.Filter = "XML Return|*.XML"
         Dim saveResult As System.Windows.Forms.DialogResult = PlascCD.ShowDialog()

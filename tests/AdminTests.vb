@@ -140,6 +140,7 @@ Public Class AdminTests
         Type(f.txtLA, "123", f.txtEstab)
         Type(f.txtEstab, "4567", f.txtYear)
         Type(f.txtYear, "2024", f.txtLA)
+        Type(f.txtMessageNo, "7", f.txtLA)
         f.cmbTerm.Focus() : f.cmbTerm.Text = "SPR" : f.txtLA.Focus() : Application.DoEvents()
         Assert.Equal("Test School|123|4567|2024|SPR|1|1", Rows("select SchoolName, LEA, Estab, Year, Term, DayNumber, LessonNumber from COLLECT"))
 
@@ -169,7 +170,7 @@ Public Class AdminTests
         Answer(Sub() f.butCOLLECT.PerformClick(), "Save", "OK")
         Dim xml As String = IO.File.ReadAllText(f.PlascCD.FileName).Replace(vbCr, "")
         IO.File.Delete(f.PlascCD.FileName)
-        Assert.EndsWith("1234567_ASC_123LL05_000.XML", f.PlascCD.FileName)
+        Assert.EndsWith("1234567_ASC_123LL05_007.XML", f.PlascCD.FileName)
         Assert.Contains("<SchoolName>Test School</SchoolName>", xml)
         Assert.Contains("<ClassName>07MA1TT</ClassName>" & vbLf & "<Teachers>1</Teachers>" & vbLf & "<NonTeachers>3</NonTeachers>", xml)
         Assert.Contains("<Category>FIXD</Category>", xml)

@@ -143,7 +143,9 @@ Public Class StaffTests
         Assert.Equal("TCHR7", Finance("Select RoleIdentifier, StaffNumber from Roles"))
         Assert.Equal("Head of Science", Finance("Select Post from Vacancies"))
         Assert.Equal("2024", Finance("Select Year from Plasc"))
+        f.txtMessageNo.Text = "7"
         Answering(DialogResult.Yes, Sub() f.butCOLLECT.PerformClick())
+        Assert.EndsWith("LL05_007.XML", f.PlascCD.FileName)
         Dim xml As String = IO.File.ReadAllText(f.PlascCD.FileName)
         Assert.Contains("<BasePay>16000</BasePay>", xml)
         Assert.Contains("<RoleIdentifier>TCHR</RoleIdentifier>", xml)
