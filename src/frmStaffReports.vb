@@ -317,7 +317,7 @@ Public Class frmStaffReports
         If Me.scRepsForms.Panel2Collapsed Then
             Database.FillTable(Me.dgvAttendance, "SELECT      ClassAttendance.Attendance,COUNT (ClassAttendance.ClassAttendanceID) AS Total " & _
             "FROM         ClassAttendance INNER JOIN ((Reps INNER JOIN Timetable ON Reps.CLSSCODE = Timetable.CLSSCODE) INNER JOIN TimetableDates ON Timetable.DAY = TimetableDates.DAYID) ON ClassAttendance.STUDCODE = Reps.STUDCODE " & _
-            "AND ClassAttendance.AttDate = TimetableDates.SchoolDate And ClassAttendance.Period = Timetable.PERIOd where ClassAttendance.studcode=" & ToSqLTextOLE(currentstudent, "String") & " and reps.CLSSCODE=" & ToSqLTextOLE(currentclass, "String") & " GROUP BY ClassAttendance.STUDCODE, ClassAttendance.Attendance,  reps.clsscode", dcSchool)
+            "AND ClassAttendance.AttDate = TimetableDates.SchoolDate And ClassAttendance.Period = Timetable.PERIOd where ClassAttendance.studcode=" & ToSqLTextOLE(currentstudent, "String") & " and reps.CLSSCODE=" & ToSqLTextOLE(currentclass, "String") & " and TimetableDates.Sessions='AM' GROUP BY ClassAttendance.STUDCODE, ClassAttendance.Attendance,  reps.clsscode", dcSchool)
 
         Else
             Database.FillTable(Me.dgvAttendance, "SELECT      Attendance.Attendance as Code, COUNT(TimetableDates.SchoolDate) AS [No] " & _
@@ -888,7 +888,7 @@ Public Class frmStaffReports
     Private Sub lstSubjects_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstSubjects.SelectedIndexChanged
         Database.FillTable(Me.dgvSubjectAttendance, "SELECT      ClassAttendance.Attendance as Att,COUNT (ClassAttendance.ClassAttendanceID) AS Total " & _
             "FROM        ( ClassAttendance INNER JOIN ((Reps INNER JOIN Timetable ON Reps.CLSSCODE = Timetable.CLSSCODE) INNER JOIN TimetableDates ON Timetable.DAY = TimetableDates.DAYID) ON ClassAttendance.STUDCODE = Reps.STUDCODE " & _
-            "AND ClassAttendance.AttDate = TimetableDates.SchoolDate And ClassAttendance.Period = Timetable.PERIOd) where ClassAttendance.studcode=" & Database.ToSqLTextOLE(currentstudent, "String") & " and reps.CLSSCODE=" & ToSqLTextOLE(Database.LookUpInfo("Select clsscode from classes where classesid = " & Me.sublist(Me.lstSubjects.SelectedIndex), 0, 0, dcSchool), "String") & "" & " and (ClassAttendance.Attendance)>'' GROUP BY ClassAttendance.STUDCODE, ClassAttendance.Attendance,  reps.clsscode", dcSchool)
+            "AND ClassAttendance.AttDate = TimetableDates.SchoolDate And ClassAttendance.Period = Timetable.PERIOd) where ClassAttendance.studcode=" & Database.ToSqLTextOLE(currentstudent, "String") & " and reps.CLSSCODE=" & ToSqLTextOLE(Database.LookUpInfo("Select clsscode from classes where classesid = " & Me.sublist(Me.lstSubjects.SelectedIndex), 0, 0, dcSchool), "String") & "" & " and (ClassAttendance.Attendance)>'' and TimetableDates.Sessions='AM' GROUP BY ClassAttendance.STUDCODE, ClassAttendance.Attendance,  reps.clsscode", dcSchool)
 
         Dim t As DataTable = GetDatabaseTable("SELECT  reps.* from reps where studcode=" & Database.ToSqLTextOLE(currentstudent, "String") & " and reps.CLSSCODE=" & ToSqLTextOLE(Database.LookUpInfo("Select clsscode from classes where classesid = " & Me.sublist(Me.lstSubjects.SelectedIndex), 0, 0, dcSchool), "String") & "", dcSchool)
         If t.Rows.Count > 0 Then

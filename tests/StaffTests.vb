@@ -329,6 +329,41 @@ Public Class StaffTests
         f.Close()
     End Sub
 
+    ''' <summary>Pupil 1001 late to English (lesson 1 of day 1) on a day with AM and PM rows; year y's English (priority 0) and tutor class (priority 200) of TT, with 1001 in both through table.</summary>
+    Private Shared Sub LessonAttendance(ByVal y As String, ByVal table As String)
+        Pupils()
+        Exec("Insert into Classes (CLSSCODE, Subject, STFFCODE, Report, Priority) values ('" & y & "En1', 'English', 'TT', 1, 0), ('" & y & "Tu', 'Tutor', 'TT', 1, 200)")
+        Exec("Insert into " & table & " (STUDCODE, CLSSCODE) values ('1001', '" & y & "En1'), ('1001', '" & y & "Tu')")
+        Exec("Insert into Timetable (DAY, PERIOD, CLSSCODE) values (1, 1, '" & y & "En1')")
+        Exec("Insert into TimetableDates (SchoolDate, Sessions, DAYID) values (#2024-11-13#, 'AM', 1), (#2024-11-13#, 'PM', 1)")
+        Exec("Insert into ClassAttendance (STUDCODE, AttDate, Period, Attendance) values ('1001', #2024-11-13#, 1, 'L')")
+    End Sub
+
+    ''' <summary>The grid's rows, each as its cells run together, joined by commas.</summary>
+    Private Shared Function Cells(ByVal g As DataGridView) As String
+        Return String.Join(",", g.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))))
+    End Function
+
+    <Fact>
+    Public Sub J67_LessonAttendanceCountedOnceInTheSubjectAndTutorViews()
+        LessonAttendance("7", "Reps")
+        Dim f As frmStaffReports = Open(28)
+        Assert.Equal("L1", Cells(f.dgvAttendance))
+        f.cmbClasses.SelectedIndex = 1
+        Assert.Equal("L1", Cells(f.dgvSubjectAttendance))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub J68_LessonAttendanceCountedOnceInTheSubjectAndTutorViews()
+        LessonAttendance("12", "UCAS")
+        Dim f As frmStaffUCAS = Open(32)
+        Assert.Equal("L1", Cells(f.dgvAttendance))
+        f.cmbClasses.SelectedIndex = 1
+        Assert.Equal("L1", Cells(f.dgvSubjectAttendance))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub J70_CausesForConcernFiltered()
         Pupils()
