@@ -23,6 +23,9 @@ Partial Public Class frmFinanceSWF
             AddHandler c.CheckedChanged, AddressOf chkEmployees_CheckedChanged
         Next
         AddHandler lstStaff.SelectedIndexChanged, AddressOf lstStaff_SelectedIndexChanged
+        ' Mono's ListBox throws when an item is selected while it shows no whole row (in a window
+        ' smaller than the form), and then on every refill; the list keeps one row.
+        lstStaff.MinimumSize = New Size(0, lstStaff.ItemHeight + 4)
         AddHandler dgvAbsence.CancelRowEdit, AddressOf dgvAbsence_CancelRowEdit
         AddHandler dgvAbsence.DataError, AddressOf dgvAbsence_DataError
         AddHandler dgvAbsence.NewRowNeeded, AddressOf dgvAbsence_NewRowNeeded

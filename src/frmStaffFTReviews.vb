@@ -42,6 +42,9 @@ Public Class frmStaffFTReviews
     End Sub
     Private Sub frmStaffReviews_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.ResizeRedraw = True
+        ' Mono's ListBox throws when an item is selected while it shows no whole row (in a window
+        ' smaller than the form), and then on every refill; the list keeps one row.
+        lstStudent.MinimumSize = New Size(0, lstStudent.ItemHeight + 4)
 
         Database.FillListControl(cmbForm, "Select distinct  RegGroup," + Database.SQLVal("reggroup", 0) + " from RegistrationGroup order by " + Database.SQLVal("reggroup", 0) + " , reggroup", Database.dcSchool, 0)
         Dim WarningString As String = "Unrecognised Problem. Exiting"

@@ -150,6 +150,13 @@ Public Class StaffTests
         Assert.Contains("<BasePay>16000</BasePay>", xml)
         Assert.Contains("<RoleIdentifier>TCHR</RoleIdentifier>", xml)
         Assert.Contains("<VacancyPost>Head of Science</VacancyPost>", xml)
+        ' About the size the program's window under Xvfb gives the screen: the staff list shows no whole row.
+        f.ClientSize = New Size(900, 400)
+        f.TabControl1.SelectedTab = f.tbStaff
+        f.chkTeachers.Checked = False
+        Assert.Equal({"Help, Hal"}, f.lstStaff.Items.Cast(Of String).ToArray)
+        f.chkTeachers.Checked = True
+        Assert.Equal("Help, Hal", f.lstStaff.SelectedItem)
         f.Close()
     End Sub
 
@@ -261,6 +268,19 @@ Public Class StaffTests
         Assert.Equal("No homework", concern)
         f.Close()
     End Sub
+    <Fact>
+    Public Sub J61_HeadOfYearPicksAnotherFormInAWindowTooSmallForTheList()
+        Pupils()
+        Exec("Insert into RegistrationGroup (RegGroup, STFFCODE) values ('7B', 'UU')")
+        Exec("Insert into Students (STUDCODE, Forename, Surname, RegistrationGroup, CurrentStudent) values ('1004', 'Di', 'Dale', '7B', 1)")
+        Dim f As frmStaffFTReviews = Open(26)
+        ' About the size the program's window under Xvfb gives the screen: the pupil list shows no whole row.
+        f.ClientSize = New Size(900, 400)
+        f.cmbForm.SelectedItem = "7B"
+        Assert.Equal("Di Dale", f.lstStudent.SelectedItem)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub J64_StrandDescriptorLinkAddedAndEditedAndStrandsImportedFromASheet()
         TestDatabase.Fresh()
