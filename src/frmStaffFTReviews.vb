@@ -42,6 +42,9 @@ Public Class frmStaffFTReviews
     End Sub
     Private Sub frmStaffReviews_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.ResizeRedraw = True
+        ' Mono's ListBox throws when an item is selected while it shows no whole row (in a window
+        ' smaller than the form), and then on every refill; the list keeps one row.
+        lstStudent.MinimumSize = New Size(0, lstStudent.ItemHeight + 4)
 
         Database.FillListControl(cmbForm, "Select distinct  RegGroup," + Database.SQLVal("reggroup", 0) + " from RegistrationGroup order by " + Database.SQLVal("reggroup", 0) + " , reggroup", Database.dcSchool, 0)
         Dim WarningString As String = "Unrecognised Problem. Exiting"
@@ -103,7 +106,7 @@ Public Class frmStaffFTReviews
             Case "S", "Y", "A"
                 Dim f10B As New Font("Verdana", 10, FontStyle.Bold)
                 With lstRounds
-                    currentyear = Val(Mid(currentclass, 1, 2))
+                    currentyear = Val(Mid(currentform, 1, 2))
                     ' currentround is the ID of the newest round that has started on the menu date
                     ' and covers this year group. Years holds slash-delimited year numbers, and
                     ' Val takes the leading digits of the group: for example, group "10B" gives
@@ -119,7 +122,7 @@ Public Class frmStaffFTReviews
 
                     End If
                 End With
-                lblReview.Text = "Round " & Database.LookUpInfo("Select (HTRRound & ': ' & startdate & ' - ' & enddate) as d  from HTRDates where  startdate<=#" & Format(frmMenu.calDate.Value, "yyyy-MM-dd") & "# AND  enddate>=#" & Format(frmMenu.calDate.Value, "yyyy-MM-dd") & "# AND Years like '%/" & Val(Mid(currentclass, 1, 2)) & "/%'  order by startdate", 0, 0, Database.dcSchool)
+                lblReview.Text = "Round " & Database.LookUpInfo("Select (HTRRound & ': ' & startdate & ' - ' & enddate) as d  from HTRDates where  startdate<=#" & Format(frmMenu.calDate.Value, "yyyy-MM-dd") & "# AND  enddate>=#" & Format(frmMenu.calDate.Value, "yyyy-MM-dd") & "# AND Years like '%/" & Val(Mid(currentform, 1, 2)) & "/%'  order by startdate", 0, 0, Database.dcSchool)
                 frmMenu.tsProgress.Maximum = 7
                 frmMenu.tsProgress.Value = 1
 

@@ -143,11 +143,20 @@ Public Class StaffTests
         Assert.Equal("TCHR7", Finance("Select RoleIdentifier, StaffNumber from Roles"))
         Assert.Equal("Head of Science", Finance("Select Post from Vacancies"))
         Assert.Equal("2024", Finance("Select Year from Plasc"))
+        f.txtMessageNo.Text = "7"
         Answering(DialogResult.Yes, Sub() f.butCOLLECT.PerformClick())
+        Assert.EndsWith("LL05_007.XML", f.PlascCD.FileName)
         Dim xml As String = IO.File.ReadAllText(f.PlascCD.FileName)
         Assert.Contains("<BasePay>16000</BasePay>", xml)
         Assert.Contains("<RoleIdentifier>TCHR</RoleIdentifier>", xml)
         Assert.Contains("<VacancyPost>Head of Science</VacancyPost>", xml)
+        ' About the size the program's window under Xvfb gives the screen: the staff list shows no whole row.
+        f.ClientSize = New Size(900, 400)
+        f.TabControl1.SelectedTab = f.tbStaff
+        f.chkTeachers.Checked = False
+        Assert.Equal({"Help, Hal"}, f.lstStaff.Items.Cast(Of String).ToArray)
+        f.chkTeachers.Checked = True
+        Assert.Equal("Help, Hal", f.lstStaff.SelectedItem)
         f.Close()
     End Sub
 
@@ -245,6 +254,7 @@ Public Class StaffTests
         Exec("Update HTRs set Effort = Null")
         Menu.calDate.Value = Day
         Dim f As frmStaffFTReviews = Open(25)
+        Assert.StartsWith("Round 1: ", f.lblReview.Text)
         f.chkLock.Checked = False
         Dim g As DataGridView = f.dgvReviews
         Dim effort As Integer = g.Columns("Effort").Index, subj As Integer = g.Columns("Subject").Index
@@ -258,6 +268,19 @@ Public Class StaffTests
         Assert.Equal("No homework", concern)
         f.Close()
     End Sub
+    <Fact>
+    Public Sub J61_HeadOfYearPicksAnotherFormInAWindowTooSmallForTheList()
+        Pupils()
+        Exec("Insert into RegistrationGroup (RegGroup, STFFCODE) values ('7B', 'UU')")
+        Exec("Insert into Students (STUDCODE, Forename, Surname, RegistrationGroup, CurrentStudent) values ('1004', 'Di', 'Dale', '7B', 1)")
+        Dim f As frmStaffFTReviews = Open(26)
+        ' About the size the program's window under Xvfb gives the screen: the pupil list shows no whole row.
+        f.ClientSize = New Size(900, 400)
+        f.cmbForm.SelectedItem = "7B"
+        Assert.Equal("Di Dale", f.lstStudent.SelectedItem)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub J64_StrandDescriptorLinkAddedAndEditedAndStrandsImportedFromASheet()
         TestDatabase.Fresh()
@@ -323,6 +346,41 @@ Public Class StaffTests
         f.txtReports2.Text = "A keen and careful reader."
         Raise(f.txtReports2, "OnValidated", EventArgs.Empty)
         Assert.Equal("A*A keen and careful reader.", Marks("Select Attainment, Comment from UCAS"))
+        f.Close()
+    End Sub
+
+    ''' <summary>Pupil 1001 late to English (lesson 1 of day 1) on a day with AM and PM rows; year y's English (priority 0) and tutor class (priority 200) of TT, with 1001 in both through table.</summary>
+    Private Shared Sub LessonAttendance(ByVal y As String, ByVal table As String)
+        Pupils()
+        Exec("Insert into Classes (CLSSCODE, Subject, STFFCODE, Report, Priority) values ('" & y & "En1', 'English', 'TT', 1, 0), ('" & y & "Tu', 'Tutor', 'TT', 1, 200)")
+        Exec("Insert into " & table & " (STUDCODE, CLSSCODE) values ('1001', '" & y & "En1'), ('1001', '" & y & "Tu')")
+        Exec("Insert into Timetable (DAY, PERIOD, CLSSCODE) values (1, 1, '" & y & "En1')")
+        Exec("Insert into TimetableDates (SchoolDate, Sessions, DAYID) values (#2024-11-13#, 'AM', 1), (#2024-11-13#, 'PM', 1)")
+        Exec("Insert into ClassAttendance (STUDCODE, AttDate, Period, Attendance) values ('1001', #2024-11-13#, 1, 'L')")
+    End Sub
+
+    ''' <summary>The grid's rows, each as its cells run together, joined by commas.</summary>
+    Private Shared Function Cells(ByVal g As DataGridView) As String
+        Return String.Join(",", g.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))))
+    End Function
+
+    <Fact>
+    Public Sub J67_LessonAttendanceCountedOnceInTheSubjectAndTutorViews()
+        LessonAttendance("7", "Reps")
+        Dim f As frmStaffReports = Open(28)
+        Assert.Equal("L1", Cells(f.dgvAttendance))
+        f.cmbClasses.SelectedIndex = 1
+        Assert.Equal("L1", Cells(f.dgvSubjectAttendance))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub J68_LessonAttendanceCountedOnceInTheSubjectAndTutorViews()
+        LessonAttendance("12", "UCAS")
+        Dim f As frmStaffUCAS = Open(32)
+        Assert.Equal("L1", Cells(f.dgvAttendance))
+        f.cmbClasses.SelectedIndex = 1
+        Assert.Equal("L1", Cells(f.dgvSubjectAttendance))
         f.Close()
     End Sub
 

@@ -207,6 +207,13 @@ Public Class TimetablingTests
         Pick({"P1"}, "Remove Blocks")
         Assert.Equal(0, Database.FindRecords("Select * from newtt where sid=1", Database.dcSchool))
         Assert.Equal(2, Database.FindRecords("Select * from newtt", Database.dcSchool))
+
+        TestDatabase.Exec("Insert into optionsplit (optionsplitid,optionsid,stffcode,lessons) values (1,1,'AB',2)")
+        g.ClearSelection()
+        g("P3", 0).Selected = True
+        Run(f, "dgvBlocks_CellMouseUp", g, MouseAt(g, "P3", 0))
+        Dim preview = CType(Ctl(f, "pnlBlocks"), Panel).Controls.OfType(Of DataGridView)
+        Assert.Contains("Ma" & vbCrLf & "AB" & vbCrLf & "2", preview.SelectMany(Function(b) b.Columns.Cast(Of DataGridViewColumn)).Select(Function(c) c.HeaderText))
         f.Close()
     End Sub
 
@@ -244,7 +251,7 @@ Public Class TimetablingTests
     <Fact>
     Public Sub J41ClassesFillsASetFromAFormGroupAndByTickingAndRemovesPupils()
         TestDatabase.Fresh()
-        TestDatabase.Exec("Insert into students (studcode,forename,surname,registrationgroup,currentstudent) values (1001,'Ann','Able','9A',true),(1002,'Bob','Best','9A',true),(1003,'Cy','Cole','9B',true)")
+        TestDatabase.Exec("Insert into students (studcode,forename,surname,registrationgroup,currentstudent) values ('00101','Ann','Able','9A',true),('00102','Bob','Best','9A',true),('00103','Cy','Cole','9B',true)")
         TestDatabase.Exec("Insert into blocks (blocksid,byear,description,superblockid,fixed) values (1,10,'X1',0,true)")
         TestDatabase.Exec("Insert into options (optionsid,blockid,item,subject) values (1,1,1,'Maths'),(2,1,2,'French')")
         Dim f As SAForm = Open("frmTimetablingClasses")
@@ -360,6 +367,12 @@ Public Class TimetablingTests
                                    End Sub)
         Run(f, "mnuAddResponsibility_Click", f, EventArgs.Empty)
         Assert.Equal("Head of Year", CType(Ctl(f, "dgvResponsibilities"), DataGridView)(0, 0).Value)
+        OnDialog(Of dlgClassesAdd)(Sub(d)
+                                       d.clbList.SetItemChecked(0, True)
+                                       d.OK_Button.PerformClick()
+                                   End Sub)
+        Run(f, "mnuRemoveResponsibility_Click", f, EventArgs.Empty)
+        Assert.Equal(0, Database.FindRecords("Select * from responsibilities", Database.dcSchool))
 
         Dim lstRooms As ListBox = Ctl(f, "lstRooms")
         lstRooms.SelectedIndex = lstRooms.FindString("R1:")
