@@ -368,6 +368,7 @@ Public Class StaffTests
     Public Sub J67_LessonAttendanceCountedOnceInTheSubjectAndTutorViews()
         LessonAttendance("7", "Reps")
         Dim f As frmStaffReports = Open(28)
+        Assert.EndsWith("pictures\blank.gif", f.imgStudent.ImageLocation)
         Assert.Equal("L1", Cells(f.dgvAttendance))
         f.cmbClasses.SelectedIndex = 1
         Assert.Equal("L1", Cells(f.dgvSubjectAttendance))
@@ -378,6 +379,7 @@ Public Class StaffTests
     Public Sub J68_LessonAttendanceCountedOnceInTheSubjectAndTutorViews()
         LessonAttendance("12", "UCAS")
         Dim f As frmStaffUCAS = Open(32)
+        Assert.EndsWith("pictures\blank.gif", f.imgStudent.ImageLocation)
         Assert.Equal("L1", Cells(f.dgvAttendance))
         f.cmbClasses.SelectedIndex = 1
         Assert.Equal("L1", Cells(f.dgvSubjectAttendance))
