@@ -266,6 +266,7 @@ Partial Module Database
     End Function
     Public Function AddChildWindow(ByVal f As Object, ByVal I As Integer)
         f.Name = "Child" & (frmMenu.MdiChildren.Length - 1).ToString
+        AddHandler CType(f, Form).FormClosing, Sub(s, e) If Not e.Cancel Then RemoveChildWindow(s)
 
         Dim oPic As PictureBox
         oPic = New PictureBox
@@ -296,6 +297,7 @@ Partial Module Database
     End Function
     Public Function AddChildWindow(ByVal f As Object, ByVal I As Image)
         f.Name = "Child" & (frmMenu.MdiChildren.Length - 1).ToString
+        AddHandler CType(f, Form).FormClosing, Sub(s, e) If Not e.Cancel Then RemoveChildWindow(s)
 
         Dim oPic As PictureBox
         oPic = New PictureBox

@@ -52,10 +52,17 @@ Public Class StartTests
         Assert.Equal(row("Flags") & "", child.StartFlag)
         Assert.True(m.gbOpen.Controls.Count > 0)
         Assert.True(m.MenuStrip1.Enabled)
+        ' Closing the first of two screens takes its icon off the bar; the other's moves up and goes with Close All.
+        Dim row2 As DataRow = MenuRow("frmClassesStudents")
+        m.MenuClick(New ToolStripMenuItem With {.Name = row2("newMenusID").ToString, .Text = row2("Caption").ToString}, EventArgs.Empty)
+        child.Activate()
+        m.MenuClick(New ToolStripMenuItem With {.Text = "Close"}, EventArgs.Empty)
+        Assert.Single(m.gbOpen.Controls)
         m.MenuClick(New ToolStripMenuItem With {.Text = "&Cascade"}, EventArgs.Empty)
         m.MenuClick(New ToolStripMenuItem With {.Text = "Close All"}, EventArgs.Empty)
         Application.DoEvents()
         Assert.Empty(m.MdiChildren)
+        Assert.Empty(m.gbOpen.Controls)
         m.Hide()
     End Sub
 
