@@ -265,6 +265,7 @@ Partial Module Database
         Return True
     End Function
     Public Function AddChildWindow(ByVal f As Object, ByVal I As Integer)
+        If CType(f, Form).IsDisposed Then Return False
         f.Name = "Child" & (frmMenu.MdiChildren.Length - 1).ToString
         AddHandler CType(f, Form).FormClosing, Sub(s, e) If Not e.Cancel Then RemoveChildWindow(s)
 
@@ -296,6 +297,7 @@ Partial Module Database
         Return True
     End Function
     Public Function AddChildWindow(ByVal f As Object, ByVal I As Image)
+        If CType(f, Form).IsDisposed Then Return False
         f.Name = "Child" & (frmMenu.MdiChildren.Length - 1).ToString
         AddHandler CType(f, Form).FormClosing, Sub(s, e) If Not e.Cancel Then RemoveChildWindow(s)
 

@@ -67,6 +67,20 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub AScreenThatClosesItselfOnOpeningLeavesNoIcon()
+        Dim m As frmMenu = ShowMenu()
+        Dim ok As EventHandler = Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList.ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+        AddHandler Application.Idle, ok
+        Dim row As DataRow = MenuRow("frmStaffKAs")
+        m.MenuClick(New ToolStripMenuItem With {.Name = row("newMenusID").ToString, .Text = row("Caption").ToString}, EventArgs.Empty)
+        Application.DoEvents()
+        RemoveHandler Application.Idle, ok
+        Assert.Empty(m.MdiChildren)
+        Assert.Empty(m.gbOpen.Controls)
+        m.Hide()
+    End Sub
+
+    <Fact>
     Public Sub WorkingDateRefreshesAnOpenRegister()
         Dim m As frmMenu = ShowMenu()
         TestDatabase.Exec("Insert into TimetableDates (SchoolDate, DAYID, Sessions) values (#2026-01-05#, 1, 2)")
