@@ -373,21 +373,21 @@ Public Class DialogWord
 
                         Select Case CType(MainForm, frmStaffUCAS).StartFlag
                             Case "A"
-                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( UCAS.clsscode LIKE '[0-9]%' , 'Year ' & val(mid(reps.clsscode,1,2)) &' ' , ''   )  " &
+                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( UCAS.clsscode LIKE '[0-9]%' , 'Year ' & val(mid(UCAS.clsscode,1,2)) &' ' , ''   )  " &
                             " & subject &' (' & UCAS.clsscode & ')',classes.clsscode,classes.subject from classes inner join UCAS on classes.clsscode=UCAS.clsscode where  classes.report=true order by classes.subject, classes.clsscode",
                                      dcSchool, 1, listIDs)
                             Case "F"
-                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( clsscode LIKE '[0-9]%' , 'Year ' & val(mid(reps.clsscode,1,2)) &' ' , ''   ) " &
+                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( clsscode LIKE '[0-9]%' , 'Year ' & val(mid(classes.clsscode,1,2)) &' ' , ''   ) " &
                             " & CLASSES.subject &' (' & clsscode & ')',classes.clsscode from (Classes inner join subjects on classes.subject=subjects.subject) " &
                             "inner join faculties on subjects.faculty=faculties.facultyname where [report] = true  AND faculties.headID = " & ToSqLTextOLE(stffcode, "String") & "  order by classes.clsscode",
                                      dcSchool, 1, listIDs)
                             Case "D"
-                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( clsscode LIKE '[0-9]%' , 'Year ' & val(mid(reps.clsscode,1,2)) &' ' , ''   )   " &
+                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( clsscode LIKE '[0-9]%' , 'Year ' & val(mid(classes.clsscode,1,2)) &' ' , ''   )   " &
                             " & CLASSES.subject &' (' & clsscode & ')',classes.clsscode from (Classes inner join subjects on classes.subject = subjects.subject) " &
                             "inner join departments on subjects.department=departments.departmentname where [report] = true AND departments.headID = " & ToSqLTextOLE(stffcode, "String") & " order by classes.clsscode",
                                      dcSchool, 1, listIDs)
                             Case "S"
-                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( UCAS.clsscode LIKE '[0-9]%' , 'Year ' & val(mid(reps.clsscode,1,2)) &' ' , ''   )    & subject &' (' & UCAS.clsscode & ')',classes.clsscode " &
+                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( UCAS.clsscode LIKE '[0-9]%' , 'Year ' & val(mid(UCAS.clsscode,1,2)) &' ' , ''   )    & subject &' (' & UCAS.clsscode & ')',classes.clsscode " &
                                         "from classes inner join UCAS on classes.clsscode=UCAS.clsscode " &
                                         "where stffcode =  " & ToSqLTextOLE(stffcode, "String") & " AND classes.report=true order by classes.clsscode",
                                                       dcSchool, 1, listIDs)
@@ -405,7 +405,7 @@ Public Class DialogWord
                         gbItems.Text = "FT Subject Reports"
                         clbItems.Items.Clear()
                         FillListControlwithID(clbItems,
-                                       "  Select distinct  classesid, iif( UCAS.clsscode LIKE '[0-9]%'  , 'Year ' + val(mid(reps.clsscode,1,2)) +' ' , ''   )    " &
+                                       "  Select distinct  classesid, iif( UCAS.clsscode LIKE '[0-9]%'  , 'Year ' + val(mid(UCAS.clsscode,1,2)) +' ' , ''   )    " &
                         "+ subject +' (' + UCAS.clsscode + ')',classes.clsscode " &
                         "from classes inner join UCAS " &
                         "on classes.clsscode=UCAS.clsscode " &

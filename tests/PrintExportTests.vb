@@ -7,8 +7,9 @@ Public Class PrintExportTests
     ''' Opens the screen in the menu window, presses the toolbar's Print / Word / Excel caption and, once DialogWord is
     ''' shown, presses its OK (after <paramref name="before"/>); returns the dialog.
     ''' </summary>
-    Private Shared Function Export(ByVal m As frmMenu, ByVal screen As String, ByVal caption As String, Optional ByVal before As Action(Of DialogWord) = Nothing) As DialogWord
+    Private Shared Function Export(ByVal m As frmMenu, ByVal screen As String, ByVal caption As String, Optional ByVal before As Action(Of DialogWord) = Nothing, Optional ByVal flag As String = "") As DialogWord
         Dim f As SAForm = CType(CreateForm(screen, "F"), SAForm)
+        f.StartFlag = flag
         f.MdiParent = m
         f.Show()
         Dim d As DialogWord = Nothing
@@ -53,6 +54,21 @@ Public Class PrintExportTests
             Dim tb As Word.Table = doc.Tables(1)
             Assert.Equal({"Student Name", "JONES, Bob ", "SMITH, Ann "}, {tb.Cell(1, 1).Range.Text, tb.Cell(2, 1).Range.Text, tb.Cell(3, 1).Range.Text})
             Assert.Equal("7Y", tb.Cell(2, 2).Range.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WordListsTheUcasClassesWithTheOneShownTicked()
+        TestDatabase.Fresh()
+        Database.stffcode = "ABC"
+        TestDatabase.Exec("Insert into classes (clsscode, subject, stffcode, report) values ('12Ma1', 'Maths', 'ABC', 1), ('12Ph1', 'Physics', 'ABC', 1)")
+        TestDatabase.Exec("Insert into students (studcode, surname, forename, currentstudent) values ('00001', 'Smith', 'Ann', 1)")
+        TestDatabase.Exec("Insert into UCAS (studcode, clsscode) values ('00001', '12Ma1'), ('00001', '12Ph1')")
+        Using m As New frmMenu
+            m.Show()
+            Dim d As DialogWord = Export(m, "frmStaffUCAS", "... to Word", flag:="S")
+            Assert.Equal({"Year 12 Maths (12Ma1)", "Year 12 Physics (12Ph1)"}, d.clbItems.Items.Cast(Of String))
+            Assert.Equal({"Year 12 Maths (12Ma1)"}, d.clbItems.CheckedItems.Cast(Of String))
         End Using
     End Sub
 
