@@ -30,7 +30,7 @@ Partial Public Class DialogWord
             Exit Sub
         End If
         ' Screens that can't show the items one by one put out the grid they show, once.
-        If Array.IndexOf({"frmStaffTimetable", "frmRoomTimetable", "frmClassesStudents", "frmStudentsShow", "frmStaffReports", "frmStaffKASetup", "frmTimetablingSummary"}, frmSource) < 0 Then items.RemoveRange(1, items.Count - 1)
+        If Array.IndexOf({"frmStaffTimetable", "frmRoomTimetable", "frmClassesStudents", "frmStudentsShow", "frmStaffReports", "frmStaffKASetup", "frmTimetablingSummary", "frmAdmissionsSeatingPlans", "frmAdmissionsRoomTemplates"}, frmSource) < 0 Then items.RemoveRange(1, items.Count - 1)
         PrintingFlag = True
         OK_Button.Enabled = False
         pbPages.Maximum = items.Count
@@ -76,6 +76,8 @@ Partial Public Class DialogWord
                 Return If(CType(SubForm, frmClassesStudents).currentclass > "", CType(SubForm, frmClassesStudents).currentclass & ":", "")
             Case "frmStudentsShow"
                 Return CType(SubForm, frmStudentsShow).UcStudents.lstStudents.SelectedItem & ""
+            Case "frmAdmissionsSeatingPlans"
+                Return CType(SubForm, frmAdmissionsSeatingPlans).lstRooms.Text
         End Select
         Return ""
     End Function
@@ -108,6 +110,11 @@ Partial Public Class DialogWord
                 End With
             Case "frmPastoralCFC"
                 Return CType(SubForm, frmPastoralCFC).dgvCFC
+            Case "frmAdmissionsSeatingPlans"
+                With CType(SubForm, frmAdmissionsSeatingPlans)
+                    If .lstRooms.Items.IndexOf(x) >= 0 Then .lstRooms.SelectedIndex = .lstRooms.Items.IndexOf(x)
+                    Return .dgvSeats
+                End With
         End Select
         Return LargestGrid(SubForm)
     End Function
@@ -124,6 +131,8 @@ Partial Public Class DialogWord
                 t = ReportTable(x)
             Case "frmStaffKASetup"
                 t = KATable(x)
+            Case "frmAdmissionsRoomTemplates"
+                t = TemplateTable(x)
         End Select
         If t Is Nothing Then t = GridTable(ShowItem(x))
         If t.TableName = "" Then t.TableName = IIf(TypeDescription > "", TypeDescription, cmbWhat.Text) & ": " & x
@@ -197,9 +206,21 @@ Partial Public Class DialogWord
         Return tb
     End Function
 
+    ''' <summary>The layout the room templates screen shows for a template, for a room (its template's), or for every room of the school (the summary).</summary>
+    Private Function TemplateTable(ByVal x As String) As DataTable
+        Dim layout As String = "Templates.[Columns], Templates.[Rows], Templates.StartRow as [Start Row], Templates.StartCol as [Start Col]"
+        If TypeDescription = "Template" Then Return Query(dcAdmissions, "Select TemplateName as Name, " & layout & " from Templates where TemplateName = ?", x)
+        Return Query(dcAdmissions, "Select Rooms.Room, Templates.TemplateName as Template, " & layout & " from Rooms inner join Templates on Rooms.Template = Templates.TemplatesID " &
+                     "where Rooms.School = ? and (Rooms.Room = ? or ? = '') order by Rooms.Room", CType(SubForm, frmAdmissionsRoomTemplates).currentschool, x, x)
+    End Function
+
     Private Function Query(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Return Query(dcSchool, sql, values)
+    End Function
+
+    Private Function Query(ByVal c As OleDbConnection, ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
         Dim tb As New DataTable
-        Using da As New OleDbDataAdapter(sql, dcSchool)
+        Using da As New OleDbDataAdapter(sql, c)
             For Each v As Object In values
                 da.SelectCommand.Parameters.AddWithValue("?", v)
             Next

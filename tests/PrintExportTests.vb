@@ -91,6 +91,28 @@ Public Class PrintExportTests
     End Sub
 
     <Fact>
+    Public Sub SeatingPlansAndRoomTemplatesPutOutEachTickedRoom()
+        TestDatabase.Fresh()
+        Dim a As Action(Of String) = Sub(sql) Assert.True(Database.ExecuteQuery(sql, Database.dcAdmissions).Success, sql)
+        a("Insert into Templates (TemplatesID, TemplateName, Columns, Rows, StartRow, StartCol) values (1, 'Pairs', 2, 1, 1, 1), (2, 'Row', 3, 1, 1, 1)")
+        a("Insert into Rooms (Room, Description, School, FillOrder, Template) values ('H1', 'Main Hall', 'SGS', 1, 1), ('L2', 'Library', 'SGS', 2, 2)")
+        a("Insert into aspnet_Children (FirstName, LastName, TestAt, TimeRequired) values ('Ann', 'Ash', 'SGS', 'AM'), ('Bob', 'Birch', 'SGS', 'AM'), ('Cy', 'Cole', 'SGS', 'AM')")
+        Dim all As Action(Of DialogWord) = Sub(x)
+                                               x.chkRevealList.Checked = True
+                                               x.butAll.PerformClick()
+                                           End Sub
+        Using m As New frmMenu
+            m.Show()
+            Dim doc As Word.Document = CType(Field(Export(m, "frmAdmissionsSeatingPlans", "... to Word", all), "oDoc"), Word.Document)
+            Assert.Equal(2, doc.Tables.Count)
+            Assert.Equal({"Ash, Ann (1)", "Birch, Bob (2)", "Cole, Cy (3)"}, {doc.Tables(1).Cell(2, 1).Range.Text, doc.Tables(1).Cell(2, 2).Range.Text, doc.Tables(2).Cell(2, 1).Range.Text})
+            Dim book As Excel.Workbook = CType(Field(Export(m, "frmAdmissionsRoomTemplates", "... to Excel", all), "oBook"), Excel.Workbook)
+            Dim sheet As Excel.Worksheet = book.Worksheets(2)
+            Assert.Equal({"Room: L2", "Template", "Row", "3"}, {sheet.Cells(1, 1).Value, sheet.Cells(2, 2).Value, sheet.Cells(3, 2).Value, CStr(sheet.Cells(3, 3).Value)})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintDrawsTheStaffTimetableOnThePickedPrinter()
         TestDatabase.Fresh()
         TestDatabase.Exec("Insert into staff (stffcode, surname, forename, teaching) values ('ABC', 'Brown', 'Cal', 1)")
