@@ -265,7 +265,9 @@ Partial Module Database
         Return True
     End Function
     Public Function AddChildWindow(ByVal f As Object, ByVal I As Integer)
+        If CType(f, Form).IsDisposed Then Return False
         f.Name = "Child" & (frmMenu.MdiChildren.Length - 1).ToString
+        AddHandler CType(f, Form).FormClosing, Sub(s, e) If Not e.Cancel Then RemoveChildWindow(s)
 
         Dim oPic As PictureBox
         oPic = New PictureBox
@@ -295,7 +297,9 @@ Partial Module Database
         Return True
     End Function
     Public Function AddChildWindow(ByVal f As Object, ByVal I As Image)
+        If CType(f, Form).IsDisposed Then Return False
         f.Name = "Child" & (frmMenu.MdiChildren.Length - 1).ToString
+        AddHandler CType(f, Form).FormClosing, Sub(s, e) If Not e.Cancel Then RemoveChildWindow(s)
 
         Dim oPic As PictureBox
         oPic = New PictureBox

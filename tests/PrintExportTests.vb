@@ -7,8 +7,9 @@ Public Class PrintExportTests
     ''' Opens the screen in the menu window, presses the toolbar's Print / Word / Excel caption and, once DialogWord is
     ''' shown, presses its OK (after <paramref name="before"/>); returns the dialog.
     ''' </summary>
-    Private Shared Function Export(ByVal m As frmMenu, ByVal screen As String, ByVal caption As String, Optional ByVal before As Action(Of DialogWord) = Nothing) As DialogWord
+    Private Shared Function Export(ByVal m As frmMenu, ByVal screen As String, ByVal caption As String, Optional ByVal before As Action(Of DialogWord) = Nothing, Optional ByVal flag As String = "") As DialogWord
         Dim f As SAForm = CType(CreateForm(screen, "F"), SAForm)
+        f.StartFlag = flag
         f.MdiParent = m
         f.Show()
         Dim d As DialogWord = Nothing
@@ -57,6 +58,21 @@ Public Class PrintExportTests
     End Sub
 
     <Fact>
+    Public Sub WordListsTheUcasClassesWithTheOneShownTicked()
+        TestDatabase.Fresh()
+        Database.stffcode = "ABC"
+        TestDatabase.Exec("Insert into classes (clsscode, subject, stffcode, report) values ('12Ma1', 'Maths', 'ABC', 1), ('12Ph1', 'Physics', 'ABC', 1)")
+        TestDatabase.Exec("Insert into students (studcode, surname, forename, currentstudent) values ('00001', 'Smith', 'Ann', 1)")
+        TestDatabase.Exec("Insert into UCAS (studcode, clsscode) values ('00001', '12Ma1'), ('00001', '12Ph1')")
+        Using m As New frmMenu
+            m.Show()
+            Dim d As DialogWord = Export(m, "frmStaffUCAS", "... to Word", flag:="S")
+            Assert.Equal({"Year 12 Maths (12Ma1)", "Year 12 Physics (12Ph1)"}, d.clbItems.Items.Cast(Of String))
+            Assert.Equal({"Year 12 Maths (12Ma1)"}, d.clbItems.CheckedItems.Cast(Of String))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExcelPutsOutTheCausesForConcernThroughTheScreensOwnSheet()
         TestDatabase.Fresh()
         TestDatabase.Exec("Insert into students (studcode, surname, forename, registrationgroup, currentstudent) values ('00001', 'Smith', 'Ann', '9X', 1)")
@@ -71,6 +87,28 @@ Public Class PrintExportTests
             Dim sheet As Excel.Worksheet = book.Worksheets(1)
             Assert.StartsWith("CFCs as of ", CStr(sheet.Cells(1, 1).Value))
             Assert.Equal({"Student Code", "00001", "CFC", "Homework missing"}, {sheet.Cells(2, 1).Value, sheet.Cells(3, 1).Value, sheet.Cells(2, 8).Value, sheet.Cells(3, 8).Value})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SeatingPlansAndRoomTemplatesPutOutEachTickedRoom()
+        TestDatabase.Fresh()
+        Dim a As Action(Of String) = Sub(sql) Assert.True(Database.ExecuteQuery(sql, Database.dcAdmissions).Success, sql)
+        a("Insert into Templates (TemplatesID, TemplateName, Columns, Rows, StartRow, StartCol) values (1, 'Pairs', 2, 1, 1, 1), (2, 'Row', 3, 1, 1, 1)")
+        a("Insert into Rooms (Room, Description, School, FillOrder, Template) values ('H1', 'Main Hall', 'SGS', 1, 1), ('L2', 'Library', 'SGS', 2, 2)")
+        a("Insert into aspnet_Children (FirstName, LastName, TestAt, TimeRequired) values ('Ann', 'Ash', 'SGS', 'AM'), ('Bob', 'Birch', 'SGS', 'AM'), ('Cy', 'Cole', 'SGS', 'AM')")
+        Dim all As Action(Of DialogWord) = Sub(x)
+                                               x.chkRevealList.Checked = True
+                                               x.butAll.PerformClick()
+                                           End Sub
+        Using m As New frmMenu
+            m.Show()
+            Dim doc As Word.Document = CType(Field(Export(m, "frmAdmissionsSeatingPlans", "... to Word", all), "oDoc"), Word.Document)
+            Assert.Equal(2, doc.Tables.Count)
+            Assert.Equal({"Ash, Ann (1)", "Birch, Bob (2)", "Cole, Cy (3)"}, {doc.Tables(1).Cell(2, 1).Range.Text, doc.Tables(1).Cell(2, 2).Range.Text, doc.Tables(2).Cell(2, 1).Range.Text})
+            Dim book As Excel.Workbook = CType(Field(Export(m, "frmAdmissionsRoomTemplates", "... to Excel", all), "oBook"), Excel.Workbook)
+            Dim sheet As Excel.Worksheet = book.Worksheets(2)
+            Assert.Equal({"Room: L2", "Template", "Row", "3"}, {sheet.Cells(1, 1).Value, sheet.Cells(2, 2).Value, sheet.Cells(3, 2).Value, CStr(sheet.Cells(3, 3).Value)})
         End Using
     End Sub
 
