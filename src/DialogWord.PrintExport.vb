@@ -30,7 +30,7 @@ Partial Public Class DialogWord
             Exit Sub
         End If
         ' Screens that can't show the items one by one put out the grid they show, once.
-        If Array.IndexOf({"frmStaffTimetable", "frmRoomTimetable", "frmClassesStudents", "frmStudentsShow", "frmStaffReports", "frmStaffKASetup", "frmTimetablingSummary", "frmAdmissionsSeatingPlans", "frmAdmissionsRoomTemplates"}, frmSource) < 0 Then items.RemoveRange(1, items.Count - 1)
+        If Array.IndexOf({"frmStaffTimetable", "frmRoomTimetable", "frmClassesStudents", "frmStudentsShow", "frmStaffReports", "frmStaffKASetup", "frmTimetablingSummary", "frmStaffUCAS", "frmAdmissionsSeatingPlans", "frmAdmissionsRoomTemplates"}, frmSource) < 0 Then items.RemoveRange(1, items.Count - 1)
         PrintingFlag = True
         OK_Button.Enabled = False
         pbPages.Maximum = items.Count
@@ -127,7 +127,7 @@ Partial Public Class DialogWord
                 CType(SubForm, frmPastoralCFC).CreatePrintData(Me, x)
             Case "frmTimetablingSummary"
                 CType(SubForm, frmTimetablingSummary).CreatePrintData(Me, x)
-            Case "frmStaffReports"
+            Case "frmStaffReports", "frmStaffUCAS"
                 t = ReportTable(x)
             Case "frmStaffKASetup"
                 t = KATable(x)
@@ -168,22 +168,28 @@ Partial Public Class DialogWord
         Return best
     End Function
 
-    ''' <summary>Draft reports of a class (all fields or just the comments), FT subject reports of a tutor group, or a statement bank.</summary>
+    ''' <summary>
+    ''' Draft reports or UCAS references of a class (all fields or just the comments), FT subject reports or references of a
+    ''' tutor group, or a statement bank. UCAS references offer the same choices but Statements, and hold a predicted grade and a comment.
+    ''' </summary>
     Private Function ReportTable(ByVal x As String) As DataTable
+        Dim r As String = IIf(frmSource = "frmStaffUCAS", "UCAS", "reps")
+        Dim w As Integer = cmbWhat.SelectedIndex + IIf(r = "UCAS" And cmbWhat.SelectedIndex >= 2, 1, 0)
         Dim name As String = "students.forename & iif(students.middlenames > '', ' ' & left(students.middlenames, 1), '') & ' ' & students.surname & ' (' & students.studcode & ')' as Student"
         Dim code As String = Mid(x, InStrRev(x, "(") + 1, Len(x) - InStrRev(x, "(") - 1)
         ' The grade boxes the screen shows for the class's year: KS3 in year 9, TG and PG from year 10.
         Dim y As Integer = Val(Mid(code, 1, 2))
-        Dim fields As String = IIf(cmbWhat.SelectedIndex = 1 Or cmbWhat.SelectedIndex = 4, "", "reps.Attainment as CAP, reps.Effort, reps.Exam, " & IIf(y = 9, "reps.AT_Level as [KS3 TA], ", "") & IIf(y >= 10, "reps.TG, reps.PG, ", "")) & "reps.Comment"
-        Select Case cmbWhat.SelectedIndex
+        Dim grades As String = IIf(r = "UCAS", "UCAS.Attainment as [Predicted Grade], ", "reps.Attainment as CAP, reps.Effort, reps.Exam, " & IIf(y = 9, "reps.AT_Level as [KS3 TA], ", "") & IIf(y >= 10, "reps.TG, reps.PG, ", ""))
+        Dim fields As String = IIf(w = 1 Or w = 4, "", grades) & r & ".Comment"
+        Select Case w
             Case 2
                 Return Query("Select orderno as [No], statement as Statement from statements where categoryid = ? order by orderno", listIDs(clbItems.Items.IndexOf(x)))
             Case 3, 4
-                Return Query("Select " & name & ", classes.subject & ' (' & classes.stffcode & ')' as Subject, " & fields & " from (reps inner join classes on reps.clsscode = classes.clsscode) inner join students on reps.studcode = students.studcode " &
-                             "where reps.studcode in (select studcode from reps where clsscode = ?) and classes.report = true and classes.priority < (select priority from classes where clsscode = ?) and students.currentstudent = true " &
+                Return Query("Select " & name & ", classes.subject & ' (' & classes.stffcode & ')' as Subject, " & fields & " from (" & r & " inner join classes on " & r & ".clsscode = classes.clsscode) inner join students on " & r & ".studcode = students.studcode " &
+                             "where " & r & ".studcode in (select studcode from " & r & " where clsscode = ?) and classes.report = true and classes.priority < (select priority from classes where clsscode = ?) and students.currentstudent = true " &
                              "order by students.surname, students.forename, students.middlenames, classes.subject", code, code)
         End Select
-        Return Query("Select " & name & ", " & fields & " from reps inner join students on reps.studcode = students.studcode where reps.clsscode = ? and students.currentstudent = true " &
+        Return Query("Select " & name & ", " & fields & " from " & r & " inner join students on " & r & ".studcode = students.studcode where " & r & ".clsscode = ? and students.currentstudent = true " &
                      "order by students.surname, students.forename, students.middlenames", code)
     End Function
 

@@ -58,17 +58,20 @@ Public Class PrintExportTests
     End Sub
 
     <Fact>
-    Public Sub WordListsTheUcasClassesWithTheOneShownTicked()
+    Public Sub WordListsTheUcasClassesWithTheOneShownTickedAndPutsOutItsReferences()
         TestDatabase.Fresh()
         Database.stffcode = "ABC"
         TestDatabase.Exec("Insert into classes (clsscode, subject, stffcode, report) values ('12Ma1', 'Maths', 'ABC', 1), ('12Ph1', 'Physics', 'ABC', 1)")
         TestDatabase.Exec("Insert into students (studcode, surname, forename, currentstudent) values ('00001', 'Smith', 'Ann', 1)")
-        TestDatabase.Exec("Insert into UCAS (studcode, clsscode) values ('00001', '12Ma1'), ('00001', '12Ph1')")
+        TestDatabase.Exec("Insert into UCAS (studcode, clsscode, attainment, comment) values ('00001', '12Ma1', 'A', ''), ('00001', '12Ph1', 'B', '')")
         Using m As New frmMenu
             m.Show()
             Dim d As DialogWord = Export(m, "frmStaffUCAS", "... to Word", flag:="S")
             Assert.Equal({"Year 12 Maths (12Ma1)", "Year 12 Physics (12Ph1)"}, d.clbItems.Items.Cast(Of String))
             Assert.Equal({"Year 12 Maths (12Ma1)"}, d.clbItems.CheckedItems.Cast(Of String))
+            Dim tb As Word.Table = CType(Field(d, "oDoc"), Word.Document).Tables(1)
+            Assert.Equal({"Student", "Predicted Grade", "Comment"}, {tb.Cell(1, 1).Range.Text, tb.Cell(1, 2).Range.Text, tb.Cell(1, 3).Range.Text})
+            Assert.Equal({"Ann Smith (00001)", "A"}, {tb.Cell(2, 1).Range.Text, tb.Cell(2, 2).Range.Text})
         End Using
     End Sub
 
