@@ -4,6 +4,7 @@ Partial Public Class frmSetupWizard
 
     Private Sub LoadDayGrid()
         'Load up with current information.
+        dgvDays.CurrentCell = Nothing
         dgvDays.Columns.Clear()
         dgvDays.Columns.Add("DaysID", "DaysID")
         dgvDays.Columns("DaysID").Visible = False

@@ -252,7 +252,6 @@ Public Class SetupTests
         Assert.Equal({"Standard Day", "Late Start"}, f.dgvDays.Columns.Cast(Of DataGridViewColumn).Skip(3).Select(Function(c) c.HeaderText))
         f.dgvDays.CurrentCell = f.dgvDays(4, 1)
         Raise(f.dgvDays, "OnCellContentClick", New DataGridViewCellEventArgs(4, 1))
-        f.dgvDays.CurrentCell = Nothing
         Assert.Equal("2", Look("Select lessonpatternid from days where dayid = 2"))
         Questions(Sub(d)
                       d.q(0).TextBox1.Text = "2"
