@@ -9,17 +9,20 @@ Partial Public Class frmSetupBasics
             ExecuteQuery("Update Days set DayID=" & ToSqLTextOLE(sender.text, "Integer") & " WHERE daysid = " & dgvDays.CurrentRow.Cells("DAysID").Value, dcSchool, False)
 
         ElseIf sender.name = "txtWeek" Then
+            ' CreateWeek reloads the grid, so the day's row is kept by its DaysID.
+            Dim daysid As Object = dgvDays.CurrentRow.Cells("DAysID").Value
             ' need to check weekcode in table
             If FindRecords("Select * from weeks where weekcode=" & ToSqLTextOLE(sender.text, "String"), dcSchool) = 0 Then
                 CreateWeek(sender.text)
-                If FindRecords("Select * from weeks where weekname=" & ToSqLTextOLE(sender.text, "String"), dcSchool) = 0 Then
+                If FindRecords("Select * from weeks where weekcode=" & ToSqLTextOLE(sender.text, "String"), dcSchool) = 0 Then
                     ' error creating week so exit
                     Exit Sub
                 End If
 
 
             End If
-            ExecuteQuery("Update Days set Week=" & ToSqLTextOLE(sender.text, "String") & " WHERE daysid = " & dgvDays.CurrentRow.Cells("DAysID").Value, dcSchool, False)
+            ExecuteQuery("Update Days set Week=" & ToSqLTextOLE(sender.text, "String") & " WHERE daysid = " & daysid, dcSchool, False)
+            dgvDays.CurrentCell = dgvDays.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("DAysID").Value = daysid).Cells("Day")
         Else  ' day or daynumber
             ' Mid(name, 4) strips the "txt" prefix to get the column name, so txtDayNumber updates
             ' [DayNumber] as an Integer and txtDay updates [Day] as a String.

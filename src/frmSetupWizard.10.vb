@@ -250,7 +250,7 @@ Partial Public Class frmSetupWizard
 
                 If Not .OptionList.Contains(tx.q(3).FinalValue) Then
                     CreateWeek(tx.q(3).FinalValue)
-                    If Database.FindRecords("Select * from weeks where weekname=" & Database.ToSqLTextOLE(tx.q(3).FinalValue, "String"), Database.dcSchool) > 0 Then
+                    If Database.FindRecords("Select * from weeks where weekcode=" & Database.ToSqLTextOLE(tx.q(3).FinalValue, "String"), Database.dcSchool) > 0 Then
                         Database.ExecuteQuery("Insert into terms (" & _
                                "StartDate," & _
                                "Finishdate," & _

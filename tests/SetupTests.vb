@@ -444,6 +444,10 @@ Public Class SetupTests
         Assert.Equal("Wednesday", f.txtDay.Text)
         Leave(f.txtDayNumber, "6")
         Assert.Equal("Wednesday 6", Rows("Select * from days where dayid = 3", Function(r) r("Day") & " " & r("DayNumber")))
+        Answer = Nothing
+        Leave(f.txtWeek, "Z")
+        Assert.Equal("Monday 1 Wednesday Z", Rows("Select * from days where dayid in (1,3) order by dayid", Function(r) r("Day") & " " & r("Week")))
+        Assert.Equal("Wednesday Z", f.dgvDays.CurrentRow.Cells("Day").Value)
         f.tbSetup.SelectedTab = f.tbTerms
         f.dtpFrom.Value = New Date(2025, 9, 1)
         f.dtpTo.Value = New Date(2025, 9, 2)
