@@ -200,14 +200,14 @@ Public Class frmSetupCTFExport
         dt = GetDatabaseTable("Select * from FSM where STUDCODE =" & ToSqLTextOLE(oStudCode, "String") & " ORDER BY FSMFROMDATE ", dcSchool)
         If dt.Rows.Count > 0 Then
           sw.WriteLine("<FSMhistory>")
-          sw.WriteLine("<FSMreviewDate>" & dtStudent.Rows(0)("FSMreviewDate") & "</FSMreviewDate>")
+          sw.WriteLine("<FSMreviewDate>" & String.Format("{0:yyyy-MM-dd}", dtStudent.Rows(0)("FSMreviewDate")) & "</FSMreviewDate>")
 
           For n As Integer = 0 To dt.Rows.Count - 1
             sw.WriteLine("<FSMinstance>")
-            sw.WriteLine("<FSMstartDate>" & dt.Rows(n)("FSMFromDAte") & "</FSMstartDate>")
+            sw.WriteLine("<FSMstartDate>" & String.Format("{0:yyyy-MM-dd}", dt.Rows(n)("FSMFromDAte")) & "</FSMstartDate>")
             ' An empty end date leaves out FSMendDate, so the instance stays open-ended.
             If dt.Rows(n)("FSMToDAte") & "" > "" Then
-              sw.WriteLine("<FSMendDate>" & dt.Rows(n)("FSMToDAte") & "</FSMendDate>")
+              sw.WriteLine("<FSMendDate>" & String.Format("{0:yyyy-MM-dd}", dt.Rows(n)("FSMToDAte")) & "</FSMendDate>")
             End If
             ' Every free-meal instance is written with the same country.
             sw.WriteLine("<UKcountry>ENG</UKcountry>")
