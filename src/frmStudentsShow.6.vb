@@ -56,7 +56,7 @@ Partial Public Class frmStudentsShow
                    & "AND REPS.STUDCODE = " & ToSqLTextOLE(Studcode, "String") & " AND lessons.description=" & ToSqLTextOLE(Me.lstLocationLessons.Text, "String"), 0, 0, dcSchool))
         ' The roster is chosen by this text, so its format decides which class the new form opens
         ' on.
-        cname = CStr(LookUpInfo("Select  clsscode &  ':  ' &  iif(" & SQLVal("clsscode", 2) & " =0 ,  '' , 'Y' ,  ) & " & SQLVal("clsscode", 2) & " & ' ' &  subject &  ' (' &  stffcode &  ')'  from classes  where clsscode = " & ToSqLTextOLE(cc, "String"), 0, 0, dcSchool))
+        cname = CStr(LookUpInfo("Select  clsscode &  ':  ' &  iif(" & SQLVal("clsscode", 2) & " =0 ,  '' , 'Y' & " & SQLVal("clsscode", 2) & " & ' ' ) &  subject &  ' (' &  stffcode &  ')'  from classes  where clsscode = " & ToSqLTextOLE(cc, "String"), 0, 0, dcSchool))
         newtab = New frmClassesStudents
         newtab.MdiParent = frmMenu
         newtab.Show()

@@ -291,6 +291,10 @@ Public Class StudentsTests
         Dim f = Open(tab:="tabFind")
         Assert.Equal("Lesson 1", f.lstLocationLessons.Text)
         Assert.Equal("Maths in Room One (R1)", f.llblMap.Text)
+        Raise(f.llblMap, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.llblMap.Links(0)))
+        Dim c As frmClassesStudents = Menu().MdiChildren.OfType(Of frmClassesStudents).First
+        Assert.Equal("7A/Ma:  Y7 Maths (T1)", c.cmbClass.Text)
+        c.Close()
         Assert.True(f.pbStudent.Visible)
         SetDay(Day.AddDays(1))
         Assert.Equal("No lesson", f.llblMap.Text)
