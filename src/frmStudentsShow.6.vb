@@ -282,7 +282,7 @@ Partial Public Class frmStudentsShow
 
         ' The folder is RegistrationGroup\surname-forename-initial\ under PastoralRoot. The added
         ' space makes the initial a space when there are no middle names.
-        FileRoot = CStr(PastoralRoot & "\" & LookUpInfo("Select Registrationgroup  + '\' + surname + '-' + forename + '-' + mid(middlenames +' ' , 1,1) + '\' from students where studcode = " & ToSqLTextOLE(Studcode, "String"), 0, 0, dcSchool))
+        FileRoot = CStr(PastoralRoot & IO.Path.DirectorySeparatorChar & LookUpInfo("Select Registrationgroup  + '" & IO.Path.DirectorySeparatorChar & "' + surname + '-' + forename + '-' + mid(middlenames +' ' , 1,1) + '" & IO.Path.DirectorySeparatorChar & "' from students where studcode = " & ToSqLTextOLE(Studcode, "String"), 0, 0, dcSchool))
         lstFiles.Items.Clear()
         If IO.Directory.Exists(FileRoot) Then
             lstFiles.Items.AddRange(IO.Directory.GetFiles(FileRoot))
