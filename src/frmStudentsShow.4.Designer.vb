@@ -32,6 +32,7 @@ Partial Class frmStudentsShow
         '
         Me.cmbSR.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbSR.FormattingEnabled = True
+        Me.cmbSR.Items.AddRange(New Object() {"", "Meeting", "Phone Call", "Letter", "Email", "Observation", "Review", "Referral", "Other"})
         Me.cmbSR.Location = New System.Drawing.Point(15, 428)
         Me.cmbSR.Name = "cmbSR"
         Me.cmbSR.Size = New System.Drawing.Size(127, 21)

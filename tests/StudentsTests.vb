@@ -236,9 +236,15 @@ Public Class StudentsTests
         f.txtSR.Text = "Met parents"
         Raise(f.txtSR, "OnValidated")
         Assert.Equal(1, Count("Select * from senrecord where recorddetails = 'Met parents' and mainstaff = 'T1'"))
+        f.cmbSR.Text = "Meeting"
+        Raise(f.cmbSR, "OnValidated")
+        Assert.Equal(1, Count("Select * from senrecord where recordtype = 'Meeting'"))
         TestDatabase.Exec("Insert into staffroles (stffcode,role) values ('T1','HT')")
         f.tabStudents.SelectedTab = f.tabHP : f.tabStudents.SelectedTab = f.tabSENEvents
         Assert.Equal(2, f.lstRecords.Items.Count)
+        Assert.Equal("", f.cmbSR.Text)
+        f.lstRecords.SelectedIndex = 1
+        Assert.Equal("Meeting", f.cmbSR.Text)
         f.lstRecords.SelectedIndex = 0
         f.chkSLTLock.Checked = True
         TestDatabase.Exec("Update staffroles set role = 'HOY'")
