@@ -211,10 +211,14 @@ Public Class StudentsTests
     Public Sub J17_HousePointsAreAwardedOnSchoolDaysAndRemoved()
         Seed()
         Dim f = Open(tab:="tabHP")
+        ' The points (pie and bar) the chart was last asked to repaint with.
+        Dim drawn As Integer = -1
+        AddHandler f.chtHP.Invalidated, Sub() drawn = f.chtHP.Series.Sum(Function(x) x.Points.Count)
         f.txtComment.Text = "Great work"
         f.butHPadd.PerformClick()
         Assert.Equal("House Points this year: 1", f.gbHP.Text)
         Assert.Equal(1, f.chtHP.Series("Group").Points.Count)
+        Assert.Equal(2, drawn)
         SetDay(New Date(2025, 1, 11))
         f.txtComment.Text = "Weekend"
         f.butHPadd.PerformClick()
@@ -223,6 +227,7 @@ Public Class StudentsTests
         Raise(f.dgvHPs, "OnCellContentClick", New DataGridViewCellEventArgs(0, 0))
         f.butHPsRemove.PerformClick()
         Assert.Equal(0, Count("Select * from formfile"))
+        Assert.Equal(0, drawn)
         f.Close()
     End Sub
 

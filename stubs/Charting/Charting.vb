@@ -47,9 +47,30 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Secondary = 1
     End Enum
 
+    ''' <summary>A list that tells its chart of every change, so that the chart repaints as the real control does.</summary>
+    Public Class ChartElementCollection(Of T)
+        Inherits Collection(Of T)
+        Friend Changed As Action
+
+        Protected Overrides Sub InsertItem(index As Integer, item As T)
+            MyBase.InsertItem(index, item)
+            Changed?.Invoke()
+        End Sub
+
+        Protected Overrides Sub RemoveItem(index As Integer)
+            MyBase.RemoveItem(index)
+            Changed?.Invoke()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            Changed?.Invoke()
+        End Sub
+    End Class
+
     ''' <summary>A list whose items are also found by Name; adding a name already there throws, as in the real control.</summary>
     Public Class ChartNamedElementCollection(Of T As ChartNamedElement)
-        Inherits Collection(Of T)
+        Inherits ChartElementCollection(Of T)
 
         Default Public Overloads ReadOnly Property Item(name As String) As T
             Get
@@ -151,7 +172,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class DataPointCollection
-        Inherits Collection(Of DataPoint)
+        Inherits ChartElementCollection(Of DataPoint)
 
         Public Overloads Function Add(ParamArray y As Double()) As DataPoint
             Dim p As New DataPoint(Count + 1, If(y.Length > 0, y(0), 0))
@@ -201,6 +222,12 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
     Public Class SeriesCollection
         Inherits ChartNamedElementCollection(Of Series)
 
+        ''' <summary>A series' points tell the chart of their changes too.</summary>
+        Protected Overrides Sub InsertItem(index As Integer, item As Series)
+            item.Points.Changed = Sub() Changed?.Invoke()
+            MyBase.InsertItem(index, item)
+        End Sub
+
         Public Overloads Function Add(name As String) As Series
             Dim s As New Series(name)
             Add(s)
@@ -223,6 +250,9 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         Public Sub New()
             SetStyle(ControlStyles.SupportsTransparentBackColor Or ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
+            ChartAreas.Changed = AddressOf Invalidate
+            Series.Changed = AddressOf Invalidate
+            Titles.Changed = AddressOf Invalidate
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
