@@ -56,7 +56,7 @@ Partial Public Class frmStudentsShow
                    & "AND REPS.STUDCODE = " & ToSqLTextOLE(Studcode, "String") & " AND lessons.description=" & ToSqLTextOLE(Me.lstLocationLessons.Text, "String"), 0, 0, dcSchool))
         ' The roster is chosen by this text, so its format decides which class the new form opens
         ' on.
-        cname = CStr(LookUpInfo("Select  clsscode &  ':  ' &  iif(" & SQLVal("clsscode", 2) & " =0 ,  '' , 'Y' ,  ) & " & SQLVal("clsscode", 2) & " & ' ' &  subject &  ' (' &  stffcode &  ')'  from classes  where clsscode = " & ToSqLTextOLE(cc, "String"), 0, 0, dcSchool))
+        cname = CStr(LookUpInfo("Select  clsscode &  ':  ' &  iif(" & SQLVal("clsscode", 2) & " =0 ,  '' , 'Y' & " & SQLVal("clsscode", 2) & " & ' ' ) &  subject &  ' (' &  stffcode &  ')'  from classes  where clsscode = " & ToSqLTextOLE(cc, "String"), 0, 0, dcSchool))
         newtab = New frmClassesStudents
         newtab.MdiParent = frmMenu
         newtab.Show()
@@ -282,7 +282,7 @@ Partial Public Class frmStudentsShow
 
         ' The folder is RegistrationGroup\surname-forename-initial\ under PastoralRoot. The added
         ' space makes the initial a space when there are no middle names.
-        FileRoot = CStr(PastoralRoot & "\" & LookUpInfo("Select Registrationgroup  + '\' + surname + '-' + forename + '-' + mid(middlenames +' ' , 1,1) + '\' from students where studcode = " & ToSqLTextOLE(Studcode, "String"), 0, 0, dcSchool))
+        FileRoot = CStr(PastoralRoot & IO.Path.DirectorySeparatorChar & LookUpInfo("Select Registrationgroup  + '" & IO.Path.DirectorySeparatorChar & "' + surname + '-' + forename + '-' + mid(middlenames +' ' , 1,1) + '" & IO.Path.DirectorySeparatorChar & "' from students where studcode = " & ToSqLTextOLE(Studcode, "String"), 0, 0, dcSchool))
         lstFiles.Items.Clear()
         If IO.Directory.Exists(FileRoot) Then
             lstFiles.Items.AddRange(IO.Directory.GetFiles(FileRoot))

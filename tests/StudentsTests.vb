@@ -211,10 +211,14 @@ Public Class StudentsTests
     Public Sub J17_HousePointsAreAwardedOnSchoolDaysAndRemoved()
         Seed()
         Dim f = Open(tab:="tabHP")
+        ' The points (pie and bar) the chart was last asked to repaint with.
+        Dim drawn As Integer = -1
+        AddHandler f.chtHP.Invalidated, Sub() drawn = f.chtHP.Series.Sum(Function(x) x.Points.Count)
         f.txtComment.Text = "Great work"
         f.butHPadd.PerformClick()
         Assert.Equal("House Points this year: 1", f.gbHP.Text)
         Assert.Equal(1, f.chtHP.Series("Group").Points.Count)
+        Assert.Equal(2, drawn)
         SetDay(New Date(2025, 1, 11))
         f.txtComment.Text = "Weekend"
         f.butHPadd.PerformClick()
@@ -223,6 +227,7 @@ Public Class StudentsTests
         Raise(f.dgvHPs, "OnCellContentClick", New DataGridViewCellEventArgs(0, 0))
         f.butHPsRemove.PerformClick()
         Assert.Equal(0, Count("Select * from formfile"))
+        Assert.Equal(0, drawn)
         f.Close()
     End Sub
 
@@ -236,9 +241,15 @@ Public Class StudentsTests
         f.txtSR.Text = "Met parents"
         Raise(f.txtSR, "OnValidated")
         Assert.Equal(1, Count("Select * from senrecord where recorddetails = 'Met parents' and mainstaff = 'T1'"))
+        f.cmbSR.Text = "Meeting"
+        Raise(f.cmbSR, "OnValidated")
+        Assert.Equal(1, Count("Select * from senrecord where recordtype = 'Meeting'"))
         TestDatabase.Exec("Insert into staffroles (stffcode,role) values ('T1','HT')")
         f.tabStudents.SelectedTab = f.tabHP : f.tabStudents.SelectedTab = f.tabSENEvents
         Assert.Equal(2, f.lstRecords.Items.Count)
+        Assert.Equal("", f.cmbSR.Text)
+        f.lstRecords.SelectedIndex = 1
+        Assert.Equal("Meeting", f.cmbSR.Text)
         f.lstRecords.SelectedIndex = 0
         f.chkSLTLock.Checked = True
         TestDatabase.Exec("Update staffroles set role = 'HOY'")
@@ -291,6 +302,10 @@ Public Class StudentsTests
         Dim f = Open(tab:="tabFind")
         Assert.Equal("Lesson 1", f.lstLocationLessons.Text)
         Assert.Equal("Maths in Room One (R1)", f.llblMap.Text)
+        Raise(f.llblMap, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.llblMap.Links(0)))
+        Dim c As frmClassesStudents = Menu().MdiChildren.OfType(Of frmClassesStudents).First
+        Assert.Equal("7A/Ma:  Y7 Maths (T1)", c.cmbClass.Text)
+        c.Close()
         Assert.True(f.pbStudent.Visible)
         SetDay(Day.AddDays(1))
         Assert.Equal("No lesson", f.llblMap.Text)
