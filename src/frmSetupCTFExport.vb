@@ -197,17 +197,17 @@ Public Class frmSetupCTFExport
         sw.WriteLine("</BasicDetails>")
 
         ' Free School Meals History
-        dt = GetDatabaseTable("Select * from FSM where STUDCODE =" & ToSqLTextOLE(oStudCode, "String") & " ORDER BY FSMFROMDATE ", dcSchool)
+        dt = GetDatabaseTable("Select * from FSM where STUDCODE =" & ToSqLTextOLE(oStudCode, "String") & " ORDER BY StartDate ", dcSchool)
         If dt.Rows.Count > 0 Then
           sw.WriteLine("<FSMhistory>")
           sw.WriteLine("<FSMreviewDate>" & String.Format("{0:yyyy-MM-dd}", dtStudent.Rows(0)("FSMreviewDate")) & "</FSMreviewDate>")
 
           For n As Integer = 0 To dt.Rows.Count - 1
             sw.WriteLine("<FSMinstance>")
-            sw.WriteLine("<FSMstartDate>" & String.Format("{0:yyyy-MM-dd}", dt.Rows(n)("FSMFromDAte")) & "</FSMstartDate>")
+            sw.WriteLine("<FSMstartDate>" & String.Format("{0:yyyy-MM-dd}", dt.Rows(n)("StartDate")) & "</FSMstartDate>")
             ' An empty end date leaves out FSMendDate, so the instance stays open-ended.
-            If dt.Rows(n)("FSMToDAte") & "" > "" Then
-              sw.WriteLine("<FSMendDate>" & String.Format("{0:yyyy-MM-dd}", dt.Rows(n)("FSMToDAte")) & "</FSMendDate>")
+            If dt.Rows(n)("FinishDate") & "" > "" Then
+              sw.WriteLine("<FSMendDate>" & String.Format("{0:yyyy-MM-dd}", dt.Rows(n)("FinishDate")) & "</FSMendDate>")
             End If
             ' Every free-meal instance is written with the same country.
             sw.WriteLine("<UKcountry>ENG</UKcountry>")

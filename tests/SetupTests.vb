@@ -506,7 +506,7 @@ Public Class SetupTests
         Dim f = Open(Of frmSetupCTFExport)("frmSetupCTFExport", "Update currentschool set lea = 383, schoolnumber = 4999, schoolname = 'Our School'",
                                             "Insert into schoollist (lea,leaname,estab,schoolname) values (383,'Leeds',4001,'Leeds High'),(380,'Bradford',4100,'Brad Acad')",
                                             "Insert into students (studcode,forename,surname,registrationgroup,currentstudent,dob,upn,senstage,provision1) values ('1','Ann','Smith','7A',1,'2012-03-04 00:00:00','A1','S','SpLD'),('2','Ben','Jones','7A',1,'2012-05-06 00:00:00','B2',null,null),('3','Cy','Lee','7B',1,'2012-01-01 00:00:00','C3',null,null)",
-                                            "Insert into fsm (studcode,fsmfromdate,fsmtodate) values ('1','2024-09-01 00:00:00','2025-07-18 00:00:00')", "Update students set fsmreviewdate = '2025-09-01 00:00:00' where studcode = '1'", "Insert into contacts (studcode,priority,surname,relationship) values ('1',1,'Smith','MOTHER')")
+                                            "Insert into fsm (studcode,startdate,finishdate) values ('1','2024-09-01 00:00:00','2025-07-18 00:00:00')", "Update students set fsmreviewdate = '2025-09-01 00:00:00' where studcode = '1'", "Insert into contacts (studcode,priority,surname,relationship) values ('1',1,'Smith','MOTHER')")
         f.cmbLA.SelectedIndex = f.cmbLA.FindString("383")
         f.cmbSchool.SelectedIndex = f.cmbSchool.FindString("4001")
         With f.UcStudents.clbStudents
