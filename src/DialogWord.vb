@@ -119,9 +119,9 @@ Public Class DialogWord
         gr.FillRectangle(whiteBrush, r)
         Dim y, x As Integer
         Dim ddtlessons, ddtBookings As DataTable
-        ' The layout is chosen by the type name of MainForm's active MDI child, so one must be
-        ' open. Only frmRoomBooking gets a drawn grid. Any other form prints a picture loaded from
-        ' a path relative to the current working directory.
+        ' The layout is chosen by frmSource. frmRoomBooking gets a drawn grid and the screens listed
+        ' below their rows; any other form prints a picture loaded from a path relative to the
+        ' current working directory.
         Select Case frmSource
             Case "frmRoomBooking"
                 ' The first column lists the lessons of pattern 1 in lesson order, one 100 x 50

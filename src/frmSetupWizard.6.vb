@@ -18,8 +18,8 @@ Partial Public Class frmSetupWizard
         Dim chk As New DataGridViewCheckBoxColumn
         Dim lgDays As DataTable = GetDatabaseTable("Select * from LessonPattern order by LessonPatternID", dcSchool)
         For Each drwPatterns As DataRow In lgDays.Rows
-            ' Each pattern gets its own copy of the one template column. The copy is named by
-            ' LessonPatternID and titled by its description.
+            ' Each pattern gets its own check box column, named by LessonPatternID and titled by
+            ' its description.
             Dim chkClone As DataGridViewCheckBoxColumn = New DataGridViewCheckBoxColumn
             chkClone.Name = CStr(drwPatterns("LessonPatternID"))
             chkClone.HeaderText = CStr(drwPatterns("PatternDescription"))
