@@ -71,14 +71,10 @@ Public Class StudentsTests
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
             If Not frm.Modal Then Continue For
             If fill IsNot Nothing Then fill(frm)
-            Dim b As Button = AllControls(frm).OfType(Of Button).FirstOrDefault(Function(x) x.Name = "OK_Button" Or {"OK", "Yes"}.Contains(x.Text.Replace("&", "")))
+            Dim b As Button = All(frm).OfType(Of Button).FirstOrDefault(Function(x) x.Name = "OK_Button" Or {"OK", "Yes"}.Contains(x.Text.Replace("&", "")))
             If b IsNot Nothing Then b.PerformClick() Else frm.Close()
         Next
     End Sub
-
-    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
 
     Private Shared Function Look(sql As String) As Object
         Return Database.LookUpInfo(sql, 0, 0, Database.dcSchool)
