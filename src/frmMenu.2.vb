@@ -70,7 +70,7 @@ Partial Public Class frmMenu
     Private Sub frmMenu_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Activated fires every time the window regains focus. closingflag makes the close-file
         ' sequence start only once.
-        If File.Exists(Application.StartupPath + "\close.xxx") And closingflag = False Then
+        If File.Exists(Application.StartupPath + "\close.xxx".Replace("\", IO.Path.DirectorySeparatorChar)) And closingflag = False Then
             closingflag = True
             lblMessages.Text = "Application Closing. Please try again in 20 minutes"
             lblMessages.TextAlign = ContentAlignment.MiddleCenter

@@ -130,7 +130,7 @@ Partial Public Class frmMenu
 
         ' And binds tighter than Or, so an expired licence triggers this even when closingflag is
         ' already set.
-        If File.Exists(Application.StartupPath & "\close.xxx") And Not closingflag Or Now.Date > LicenceDate Then
+        If File.Exists(Application.StartupPath & "\close.xxx".Replace("\", IO.Path.DirectorySeparatorChar)) And Not closingflag Or Now.Date > LicenceDate Then
             closingflag = True
             If Now.Date > LicenceDate Then
                 lblMessages.Text = "Demo Version has expired. Please go to www.licence-shop.example to purchase a full version"

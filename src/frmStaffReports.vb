@@ -708,8 +708,8 @@ Public Class frmStaffReports
             ' sorted again afterwards.
             ReDim Preserve frmMenu.strDictArray((frmMenu.strDictArray.Length))
             frmMenu.strDictArray(frmMenu.strDictArray.Length - 1) = StrConv(currentword, VbStrConv.Lowercase)
-            Dim myfile As New StreamWriter(".\dictionary3.txt", True)
-            myfile.WriteLine(StrConv(currentword, VbStrConv.Lowercase))
+            Dim myfile As New StreamWriter(".\dictionary3.txt".Replace("\", IO.Path.DirectorySeparatorChar), True)
+            myfile.Write(StrConv(currentword, VbStrConv.Lowercase) & vbCrLf)
             myfile.Close()
             Array.Sort(frmMenu.strDictArray)
             Dim m As New System.Windows.Forms.MouseEventArgs(CType(1, Windows.Forms.MouseButtons), 1, 0, 0, 0)

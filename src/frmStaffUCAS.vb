@@ -712,9 +712,9 @@ Public Class frmStaffUCAS
         If currentword > "" And Not SpellCheck(currentword) Then
             ReDim Preserve frmMenu.strDictArray(0 To frmMenu.strDictArray.Length)
             frmMenu.strDictArray(frmMenu.strDictArray.Length - 1) = StrConv(currentword, vbLowerCase)
-            Dim objWriter As New System.IO.StreamWriter(".\dictionary3.txt", True)
+            Dim objWriter As New System.IO.StreamWriter(".\dictionary3.txt".Replace("\", IO.Path.DirectorySeparatorChar), True)
 
-            objWriter.WriteLine(StrConv(currentword, vbLowerCase))
+            objWriter.Write(StrConv(currentword, vbLowerCase) & vbCrLf)
             objWriter.Close()
             System.Array.Sort(frmMenu.strDictArray)
             Dim tempargs As New System.Windows.Forms.MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)

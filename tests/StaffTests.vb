@@ -302,6 +302,14 @@ Public Class StaffTests
         f.Close()
     End Sub
 
+    ''' <summary>Waits while frmMenu loads the word lists in the background (a shown frmMenu starts it).</summary>
+    Private Shared Sub WordListsLoaded()
+        Dim waited As Date = Now
+        While Menu.BackgroundWorker1.IsBusy AndAlso Now - waited < TimeSpan.FromSeconds(60)
+            Application.DoEvents()
+        End While
+    End Sub
+
     <Fact>
     Public Sub J67_ReportWrittenWithAStatementAndAMisspeltWordMarkedAndReplaced()
         Pupils()
@@ -309,11 +317,7 @@ Public Class StaffTests
         Exec("Insert into Reps (STUDCODE, CLSSCODE) values ('1001', '7En1')")
         Exec("Insert into StatementCategory (StatementCategory, STFFCODE) values ('Praise', 'TT')")
         Exec("Insert into Statements (CategoryID, Statement, STFFCODE, OrderNo) values (1, ' FFF reads widely.', 'TT', 1)")
-        ' A shown frmMenu may still be loading the real word lists in the background; let it finish first.
-        Dim waited As Date = Now
-        While Menu.BackgroundWorker1.IsBusy AndAlso Now - waited < TimeSpan.FromSeconds(60)
-            Application.DoEvents()
-        End While
+        WordListsLoaded()
         Application.DoEvents()
         Menu.strDictArray = {Nothing, "good", "has", "made", "progress", "she", "very"}
         Dim f As frmStaffReports = Open(28)
@@ -347,6 +351,39 @@ Public Class StaffTests
         Raise(f.txtReports2, "OnValidated", EventArgs.Empty)
         Assert.Equal("A*A keen and careful reader.", Marks("Select Attainment, Comment from UCAS"))
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub J67_J68_WordsAddedFromTheSpellingMenusAreLinesOfDictionary3AndKnownAtTheNextStart()
+        Pupils()
+        Exec("Insert into Classes (CLSSCODE, Subject, STFFCODE, Report) values ('7En1', 'English', 'TT', 1), ('12En1', 'English', 'TT', 1)")
+        Exec("Insert into Reps (STUDCODE, CLSSCODE) values ('1001', '7En1'), ('1001', '12En1')")
+        Exec("Insert into UCAS (STUDCODE, CLSSCODE) values ('1001', '12En1')")
+        WordListsLoaded()
+        Dim dictionary3 As String = IO.Path.Combine(Application.StartupPath, "dictionary3.txt")
+        Dim before As String = IO.File.ReadAllText(dictionary3)
+        Try
+            Menu.strDictArray = {Nothing, "good"}
+            Dim r As frmStaffReports = Open(28)
+            r.txtReports4.Text = "good zyxwords"
+            r.txtReports4.Select(7, 0)
+            r.miAdd.PerformClick()
+            r.Close()
+            Dim u As frmStaffUCAS = Open(32)
+            u.txtReports2.Text = "qqvtest good"
+            u.txtReports2.Select(2, 0)
+            u.miAdd.PerformClick()
+            u.Close()
+            Assert.Equal(before & "zyxwords" & vbCrLf & "qqvtest" & vbCrLf, IO.File.ReadAllText(dictionary3))
+            ' The next start reads the word lists again.
+            Menu.strDictArray = {Nothing}
+            Menu.BackgroundWorker1.RunWorkerAsync()
+            WordListsLoaded()
+            Assert.Contains("zyxwords", Menu.strDictArray)
+            Assert.Contains("qqvtest", Menu.strDictArray)
+        Finally
+            IO.File.WriteAllText(dictionary3, before)
+        End Try
     End Sub
 
     ''' <summary>Pupil 1001 late to English (lesson 1 of day 1) on a day with AM and PM rows; year y's English (priority 0) and tutor class (priority 200) of TT, with 1001 in both through table.</summary>

@@ -81,6 +81,31 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub CloseFileInTheProgramsFolderStartsTheClosingOnActivationAndOnTheStatusTimer()
+        Dim m As frmMenu = ShowMenu()
+        Dim closeFile As String = IO.Path.Combine(Application.StartupPath, "close.xxx")
+        Dim closing As Reflection.FieldInfo = GetType(frmMenu).GetField("closingflag", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        IO.File.WriteAllText(closeFile, "")
+        Try
+            ' tmrClose ends the process on its second tick, so it is stopped before anything else runs.
+            For Each start As Action In {Sub() TestDatabase.Raise(m, "OnActivated"), Sub() TestDatabase.Raise(m.tmrMessages, "OnTick")}
+                closing.SetValue(m, False)
+                m.lblMessages.Text = ""
+                start()
+                Dim started As Boolean = m.tmrClose.Enabled
+                m.tmrClose.Enabled = False
+                Assert.True(started)
+                Assert.Equal("Application Closing. Please try again in 20 minutes", m.lblMessages.Text)
+            Next
+        Finally
+            m.tmrClose.Enabled = False
+            IO.File.Delete(closeFile)
+            closing.SetValue(m, False)
+        End Try
+        m.Hide()
+    End Sub
+
+    <Fact>
     Public Sub WorkingDateRefreshesAnOpenRegister()
         Dim m As frmMenu = ShowMenu()
         TestDatabase.Exec("Insert into TimetableDates (SchoolDate, DAYID, Sessions) values (#2026-01-05#, 1, 2)")
