@@ -241,9 +241,9 @@ Public Class frmClassesStudents
                 ' compared case-insensitively. Otherwise blank.gif is used.
                 Try ' Mono's PictureBox refuses a new load while the last is still under way.
                 If StrConv(tmptable.Rows(i).Item("Photo") & "", VbStrConv.Uppercase) > "" AndAlso StrConv(Dir(Database.ProgramLocation & "\pictures\".Replace("\", IO.Path.DirectorySeparatorChar) & tmptable.Rows(i).Item("Photo")), VbStrConv.Uppercase) = StrConv(tmptable.Rows(i).Item("Photo") & "", VbStrConv.Uppercase) Then
-                    CType(Me.tlpPhotos.Controls("pbphoto" & (i - Me.vsbPhoto.Value).ToString), PictureBox).ImageLocation = Database.ProgramLocation & "\pictures\" & tmptable.Rows(i).Item("Photo")
+                    CType(Me.tlpPhotos.Controls("pbphoto" & (i - Me.vsbPhoto.Value).ToString), PictureBox).ImageLocation = Database.ProgramLocation & "\pictures\".Replace("\", IO.Path.DirectorySeparatorChar) & tmptable.Rows(i).Item("Photo")
                 Else
-                    CType(Me.tlpPhotos.Controls("pbphoto" & (i - Me.vsbPhoto.Value).ToString), PictureBox).ImageLocation = Database.ProgramLocation & "\pictures\blank.gif"
+                    CType(Me.tlpPhotos.Controls("pbphoto" & (i - Me.vsbPhoto.Value).ToString), PictureBox).ImageLocation = Database.ProgramLocation & "\pictures\blank.gif".Replace("\", IO.Path.DirectorySeparatorChar)
                 End If
                 Catch ex As NotSupportedException
                 End Try

@@ -276,9 +276,9 @@ Public Class frmStaffReports
         ' Dir returns the file name only when the photo exists under pictures. It is compared with
         ' the stored name without regard to case, and a missing file shows blank.gif.
         If StrConv(Dir(ProgramLocation & "\pictures\".Replace("\", IO.Path.DirectorySeparatorChar) & Database.LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool)), VbStrConv.Uppercase) = StrConv(Database.LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool) & "", VbStrConv.Uppercase) Then
-            Me.imgStudent.ImageLocation = ProgramLocation & "\pictures\" & Database.LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool)
+            Me.imgStudent.ImageLocation = ProgramLocation & "\pictures\".Replace("\", IO.Path.DirectorySeparatorChar) & Database.LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool)
         Else
-            Me.imgStudent.ImageLocation = ProgramLocation & "\pictures\blank.gif"
+            Me.imgStudent.ImageLocation = ProgramLocation & "\pictures\blank.gif".Replace("\", IO.Path.DirectorySeparatorChar)
         End If
     End Sub
     ''' <summary>

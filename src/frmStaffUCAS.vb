@@ -276,9 +276,9 @@ Public Class frmStaffUCAS
         ' Dir returns the file name only if the file exists, so a case-insensitive match confirms
         ' the photo is on disk. An empty photo value never matches, so blank.gif is shown instead.
         If StrConv(Dir(ProgramLocation & "\pictures\".Replace("\", IO.Path.DirectorySeparatorChar) & LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool)), VbStrConv.Uppercase) = StrConv(LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool) & "", VbStrConv.Uppercase) Then
-            imgStudent.ImageLocation = ProgramLocation & "\pictures\" & LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool)
+            imgStudent.ImageLocation = ProgramLocation & "\pictures\".Replace("\", IO.Path.DirectorySeparatorChar) & LookUpInfo("select photo from students where studcode=" & ToSqLTextOLE(t.Rows(0).Item("STUDCODE") & "", "String"), 0, 0, dcSchool)
         Else
-            imgStudent.ImageLocation = ProgramLocation & "\pictures\blank.gif"
+            imgStudent.ImageLocation = ProgramLocation & "\pictures\blank.gif".Replace("\", IO.Path.DirectorySeparatorChar)
         End If
     End Sub
 

@@ -310,8 +310,9 @@ Public Class AdminTests
         Assert.Equal("Rose Cottage" & vbLf & "Town" & vbCrLf & "|R7|US1", f.dgvList(3, 0).Value & "|" & f.dgvList(4, 0).Value & "|" & f.dgvList(5, 0).Value)
         Assert.StartsWith("Mother: Mrs Pam Able", f.dgvList(6, 0).Value)
         Assert.Equal({"Ann Able", "Ben Best", ""}, {f.lblName0.Text, f.lblName1.Text, f.lblName2.Text})
-        Assert.EndsWith("pictures\s1.png", f.pbphoto0.ImageLocation)
-        Assert.EndsWith("pictures\blank.gif", f.pbphoto1.ImageLocation)
+        ' The screen's own loads run in the background; Load reads the same ImageLocation at once.
+        f.pbphoto0.Load() : f.pbphoto1.Load()
+        Assert.Equal({New Size(4, 5), New Size(1, 1)}, {f.pbphoto0.Image.Size, f.pbphoto1.Image.Size})
         CloseAll(m)
     End Sub
 

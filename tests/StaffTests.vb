@@ -405,7 +405,8 @@ Public Class StaffTests
     Public Sub J67_LessonAttendanceCountedOnceInTheSubjectAndTutorViews()
         LessonAttendance("7", "Reps")
         Dim f As frmStaffReports = Open(28)
-        Assert.EndsWith("pictures\blank.gif", f.imgStudent.ImageLocation)
+        f.imgStudent.Load()
+        Assert.Equal(New Size(1, 1), f.imgStudent.Image.Size)
         Assert.Equal("L1", Cells(f.dgvAttendance))
         f.cmbClasses.SelectedIndex = 1
         Assert.Equal("L1", Cells(f.dgvSubjectAttendance))
@@ -416,7 +417,8 @@ Public Class StaffTests
     Public Sub J68_LessonAttendanceCountedOnceInTheSubjectAndTutorViews()
         LessonAttendance("12", "UCAS")
         Dim f As frmStaffUCAS = Open(32)
-        Assert.EndsWith("pictures\blank.gif", f.imgStudent.ImageLocation)
+        f.imgStudent.Load()
+        Assert.Equal(New Size(1, 1), f.imgStudent.Image.Size)
         Assert.Equal("L1", Cells(f.dgvAttendance))
         f.cmbClasses.SelectedIndex = 1
         Assert.Equal("L1", Cells(f.dgvSubjectAttendance))
