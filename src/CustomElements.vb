@@ -13,10 +13,10 @@ Module CustomElements
         Inherits DataGridViewComboBoxCell
         Implements IDataGridViewEditingCell
         ''' <summary>
-        ''' This one flag backs both EditingCellFormattedValue and EditingCellValueChanged, so
-        ''' setting either one also changes the other.
+        ''' This flag backs EditingCellFormattedValue; intValChanged backs EditingCellValueChanged.
         ''' </summary>
         Dim intVal As Boolean
+        Dim intValChanged As Boolean
         Dim intmaxDisplayedItems As Int32
         Public Function GetEditingCellFormattedValue(ByVal context As DataGridViewDataErrorContexts) As Object Implements IDataGridViewEditingCell.GetEditingCellFormattedValue
             Return ""
@@ -55,10 +55,10 @@ Module CustomElements
 
         Public Property EditingCellValueChanged() As Boolean Implements System.Windows.Forms.IDataGridViewEditingCell.EditingCellValueChanged
             Get
-                Return intVal
+                Return intValChanged
             End Get
             Set(ByVal Value As Boolean)
-                intVal = Value
+                intValChanged = Value
             End Set
         End Property
     End Class
