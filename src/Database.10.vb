@@ -16,7 +16,7 @@ Partial Module Database
         dt = GetDatabaseTable("Select * from AbsenceReasonsList where code =" & ToSqLTextOLE(c, "String"), dcSchool)
         ' A missing or empty row gives "". "Counted" is checked first, so an uncounted code gives
         ' "" even if it is flagged absent or late.
-        If dt Is Nothing Or dt.Rows.Count = 0 Then
+        If dt Is Nothing OrElse dt.Rows.Count = 0 Then
             Return ""
 
         End If
@@ -70,7 +70,7 @@ Partial Module Database
         Dim dt As DataTable
         dt = GetDatabaseTable(SQL, dc)
         PivotHeaders = ""
-        If dt Is Nothing Or dt.Rows.Count = 0 Then
+        If dt Is Nothing OrElse dt.Rows.Count = 0 Then
             Return ""
         End If
         For i As Integer = 0 To dt.Rows.Count - 1
@@ -92,7 +92,7 @@ Partial Module Database
         Dim dt As DataTable
         dt = GetDatabaseTable(SQL, dc)
         PivotHeaders = ""
-        If dt Is Nothing Or dt.Rows.Count = 0 Then
+        If dt Is Nothing OrElse dt.Rows.Count = 0 Then
             Return ""
         End If
         For i As Integer = 0 To dt.Rows.Count - 1
@@ -136,7 +136,7 @@ Partial Module Database
             End If
 
             For i As Integer = 0 To ClipRows.Length - 1
-                If g.Rows.Count - iRow < ClipRows.Length - 1 Then
+                If g.Rows.Count - iRow < ClipRows.Length Then
                     MsgBox("Not enough rows to paste into")
                     Return False
                 End If
