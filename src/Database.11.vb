@@ -45,7 +45,7 @@ Partial Module Database
                     ' This relies on the query ordering rows by Year then KAIndex, so the nth
                     ' assessment of a year labels column "<Year>KA<n>". Columns are 1-based within
                     ' each year.
-                    If dgvKA.Columns.Contains(row("Year") & "KA" & currentKAused) Then
+                    If row("Year") <> totalyearsused OrElse dgvKA.Columns.Contains(row("Year") & "KA" & currentKAused) Then
 
                         If row("Year") = totalyearsused Then
                             dgvKA.Columns.Item(row("Year") & "KA" & currentKAused).HeaderText = row("Label") & " "
@@ -131,7 +131,7 @@ Partial Module Database
                     Dim years(13) As Integer
                     years(6) = dgvKA.Columns.Item("Pre").Index
                     For i As Integer = 7 To 11
-                        years(i) = dgvKA.Columns.Item("Y" & i).Index
+                        If dgvKA.Columns.Contains("Y" & i) Then years(i) = dgvKA.Columns.Item("Y" & i).Index
                     Next
                     Dim basestart As Integer = dgvKA.Columns.Item("Pre").Index + 1
                     Dim target1 As Integer = dgvKA.Columns.Item("Y9").Index
@@ -227,7 +227,7 @@ Partial Module Database
 
 
                     Dim endTarget As Single
-                    If target & "" = "" Then
+                    If target = 0 Then
                         target = ks3gr + 6 '6 points per level
                         endTarget = ks3gr + 12
                     Else
@@ -280,7 +280,7 @@ Partial Module Database
                 End With
             End If
             ' A column name whose text after the first character is numeric is treated as a KADID.
-            If IsNumeric(Mid(dgvKA.Columns.Item(e.ColumnIndex).Name, 2)) Then
+            If e.ColumnIndex >= 0 AndAlso IsNumeric(Mid(dgvKA.Columns.Item(e.ColumnIndex).Name, 2)) Then
                 lblDescription.Text = LookUpInfo("Select Description from KAD where KADID=" & ToSqLTextOLE(Mid(dgvKA.Columns.Item(e.ColumnIndex).Name, 2), "Integer"), 0, 0, dcSchool) & ""
             Else
                 lblDescription.Text = ""
@@ -412,7 +412,7 @@ Partial Module Database
 
             End With
         End With
-        If IsNumeric(Mid(dgvKA.Columns.Item(e.ColumnIndex).Name, 2)) Then
+        If e.ColumnIndex >= 0 AndAlso IsNumeric(Mid(dgvKA.Columns.Item(e.ColumnIndex).Name, 2)) Then
             lblDescription.Text = LookUpInfo("Select Description from KAD where KADID=" & ToSqLTextOLE(Mid(dgvKA.Columns.Item(e.ColumnIndex).Name, 2), "Integer"), 0, 0, dcSchool) & ""
         Else
             lblDescription.Text = ""

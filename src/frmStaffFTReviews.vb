@@ -374,7 +374,7 @@ Public Class frmStaffFTReviews
     Private Sub dgvReviews_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvReviews.CellClick
         ' Only a "Y" cell opens the dialog. The row's class code and cfcround pick the HTRs
         ' record.
-        If dgvReviews.Columns.Item(e.ColumnIndex).Name = "CFC" And dgvReviews.CurrentCell.Value & "" = "Y" Then
+        If e.ColumnIndex >= 0 AndAlso dgvReviews.Columns.Item(e.ColumnIndex).Name = "CFC" And dgvReviews.CurrentCell.Value & "" = "Y" Then
             Dim classcode As String = dgvReviews.CurrentRow.Cells("clsscode").Value & ""
             Dim dt As DataTable = GetDatabaseTable("Select * from HTRs where datesID = " & cfcround & " AND Clsscode = '" & Replace(classcode, "'", "''") & "' AND STUDCODE ='" & Replace(currentstudent, "'", "''") & "'", Database.dcSchool)
             If dt.Rows.Count > 0 Then
