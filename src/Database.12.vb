@@ -137,9 +137,8 @@ Partial Module Database
         Dim result As String = ""
         Dim IV As String = ""
         Try
-            Dim b64arr As Object = ciphertext.Split("=")
-            IV = b64arr(0) ' split returns a string array
-            ciphertext = b64arr(2)
+            IV = ciphertext.Substring(0, 24) ' the Base64-encoded 16-byte IV, padding included
+            ciphertext = ciphertext.Substring(24)
 
             aesAlg.Key = SHA256.ComputeHash(ASCIIEncoding.ASCII.GetBytes(key))
             aesAlg.IV = Convert.FromBase64String(IV)
@@ -222,7 +221,7 @@ Partial Module Database
 
         Public Function Encrypt(ByVal message As String)
 
-            Dim data As Byte() = System.Text.Encoding.Unicode.GetBytes("HelloThere")
+            Dim data As Byte() = System.Text.Encoding.Unicode.GetBytes(message)
 
 
             Dim rsaProvider As New Cryptography.RSACryptoServiceProvider(cspParam)
@@ -231,16 +230,16 @@ Partial Module Database
 
             Dim encryptedData As Byte() = rsaProvider.Encrypt(data, False)
 
-            Return System.Text.Encoding.Unicode.GetString(encryptedData)
+            Return Convert.ToBase64String(encryptedData)
         End Function
 
         Public Function Decrypt(ByVal message As String)
 
             Dim rsaProvider As New Cryptography.RSACryptoServiceProvider(cspParam)
 
-            rsaProvider.FromXmlString(publicKey)
+            rsaProvider.FromXmlString(privateKey)
 
-            Dim decryptedData As Byte() = rsaProvider.Decrypt(Text.Encoding.Unicode.GetBytes(message), False)
+            Dim decryptedData As Byte() = rsaProvider.Decrypt(Convert.FromBase64String(message), False)
 
             Return System.Text.Encoding.Unicode.GetString(decryptedData)
 
