@@ -114,7 +114,7 @@ Partial Module Database
                     dgvBookings.Rows(k - 1).Cells(("Lessons") & TotalLessons).Value = dtLessons.Rows(k - 1).Item("Code")
                     If dtLessons.Rows(k - 1).Item("BreakPeriod") Then
                         dgvBookings.Rows(k - 1).Cells(("Lessons") & TotalLessons).Style = stBreaks
-                        breaklines.Add(k - 1)
+                        If Not breaklines.Contains(k - 1) Then breaklines.Add(k - 1)
                     Else
                         ' The toggle counts only teaching lessons, so break rows do not break the
                         ' alternation, and the first lesson gets stLessonsAlternate. The day
@@ -260,8 +260,8 @@ Partial Module Database
         For i = 0 To dgvBookings.Rows.Count - 1
             ' Break rows get half a share of the height. For example, with height 600, header 40,
             ' 8 rows and 2 break entries, 0.98 × (600 − 80) = 509.6 is spread over 8 − 1 = 7
-            ' shares. A lesson row is then about 73 and a break row about 36. Each pattern with a
-            ' break at a row adds its own entry to breaklines, so repeats also count.
+            ' shares. A lesson row is then about 73 and a break row about 36. A row that is a break
+            ' in several patterns has only one entry in breaklines.
             dgvBookings.Rows(i).Height = (IIf(breaklines.Contains(i), 0.5, 1) * 0.98 * (dgvBookings.Height - dgvBookings.ColumnHeadersHeight * 2)) / (dgvBookings.Rows.Count - 0.5 * breaklines.Count)
         Next
 
