@@ -37,7 +37,7 @@ Partial Module Database
                         End If
                         ' Only assessments with a level add their weighting, so unmarked ones do
                         ' not dilute the average.
-                        If rst.Rows(i)("KALevel") & "" > "" Then TotalWeighting += rst.Rows(i)("Weighting")
+                        If rst.Rows(i)("KALevel") & "" > "" AndAlso rst.Rows(i)("Weighting") & "" <> "" Then TotalWeighting += rst.Rows(i)("Weighting")
                     Next
                     ' With no weighted, levelled results the cell stays blank rather than dividing
                     ' by zero.
@@ -135,11 +135,13 @@ Z:      ColumnCount += 1
                              " AND (Reps.STUDCODE = " & ToSqLTextOLE(code, "String") & ") ORDER BY Timetable.PERIOD", dcSchool)
         End Select
         Dim j As Integer = 0
+        Dim dayLessons As DataTable = tmp
         For i = 0 To dgvBookings.Rows.Count - 1
+            tmp = dayLessons.Clone() : For Each r As DataRow In dayLessons.Select("period = " & (i + 1)) : tmp.ImportRow(r) : Next
             If tmp.Rows.Count > 0 AndAlso tmp.Rows(j)("period") = i + 1 Then GoTo Y
             ' Cells go back to empty with the default style because a refresh reuses the same
             ' column, and old values and styles would otherwise remain.
-            dgvBookings.Rows(i).Cells(ColumnCount - 1).Value = "" : dgvBookings.Rows(i).Cells(ColumnCount - 1).Style = dgvBookings.DefaultCellStyle
+            dgvBookings.Rows(i).Cells(ColumnCount - 1).Value = "" : dgvBookings.Rows(i).Cells(ColumnCount - 1).Style = New DataGridViewCellStyle(dgvBookings.DefaultCellStyle)
 Y:          With dgvBookings.Rows(i).Cells(ColumnCount - 1)
                 Select Case tmp.Rows.Count
                     Case 0 'empty
