@@ -148,8 +148,10 @@ Partial Module Database
                         timeTable(datecount, period).Descriptor = IIf(Val(Mid(Row("clsscode"), 1, 2)) > 0 And Val(Mid(Row("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(Row("clsscode"), 1, 2)) & vbCrLf, "") & Row("subject") & vbCrLf & Row("stffcode") & vbCrLf & "(" & Row("CLSSCODE") & ")"
                     Else
                         timeTable(datecount, period).Descriptor = IIf(Val(Mid(Row("clsscode"), 1, 2)) > 0 And Val(Mid(Row("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(Row("clsscode"), 1, 2)) & vbCrLf, "") & Row("Code") & vbCrLf & Row("stffcode") & vbCrLf & "(" & Row("CLSSCODE") & ")"
-                        timeTable(datecount, period).backcolour = Color.FromArgb(Val(Row("BackColour") & ""))
-                        timeTable(datecount, period).fontcolour = Color.FromArgb(Val(Row("FontColour") & ""))
+                        If Not IsDBNull(Row("backcolour")) Then
+                            timeTable(datecount, period).backcolour = Color.FromArgb(Val(Row("BackColour") & ""))
+                            timeTable(datecount, period).fontcolour = Color.FromArgb(Val(Row("FontColour") & ""))
+                        End If
                     End If
                 Else
                     timeTable(datecount, period).Descriptor = "CLASH"
