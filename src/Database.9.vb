@@ -137,8 +137,8 @@ Partial Module Database
                                         If .Item("code") & "" = "" Then
                                             CellRollItem(.Item("DAYID"), BRoomloop).Descriptor = IIf(Val(Mid(.Item("clsscode"), 1, 2)) > 0 And Val(Mid(.Item("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(.Item("clsscode"), 1, 2)) & vbCrLf, "") & .Item("subject") & vbCrLf & .Item("stffcode") & vbCrLf & "(" & .Item("CLSSCODE") & ")"
                                         Else
+                                            CellRollItem(.Item("DAYID"), BRoomloop).Descriptor = IIf(Val(Mid(.Item("clsscode"), 1, 2)) > 0 And Val(Mid(.Item("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(.Item("clsscode"), 1, 2)) & vbCrLf, "") & .Item("Code") & vbCrLf & .Item("stffcode") & vbCrLf & "(" & .Item("CLSSCODE") & ")"
                                             If Not IsDBNull(.Item("backcolour")) Then
-                                                CellRollItem(.Item("DAYID"), BRoomloop).Descriptor = IIf(Val(Mid(.Item("clsscode"), 1, 2)) > 0 And Val(Mid(.Item("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(.Item("clsscode"), 1, 2)) & vbCrLf, "") & .Item("Code") & vbCrLf & .Item("stffcode") & vbCrLf & "(" & .Item("CLSSCODE") & ")"
                                                 CellRollItem(.Item("DAYID"), BRoomloop).backcolour = System.Drawing.Color.FromArgb(CInt(Val(.Item("BackColour") & "")))
                                                 CellRollItem(.Item("DAYID"), BRoomloop).fontcolour = System.Drawing.Color.FromArgb(CInt(Val(.Item("FontColour") & "")))
                                             End If
@@ -190,8 +190,10 @@ Partial Module Database
                                         CellRollItem(bb, BRoomloop).Descriptor = IIf(Val(Mid(.Item("clsscode"), 1, 2)) > 0 And Val(Mid(.Item("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(.Item("clsscode"), 1, 2)) & vbCrLf, "") & .Item("subject") & vbCrLf & .Item("stffcode") & vbCrLf & "(" & .Item("CLSSCODE") & ")"
                                     Else
                                         CellRollItem(bb, BRoomloop).Descriptor = IIf(Val(Mid(.Item("clsscode"), 1, 2)) > 0 And Val(Mid(.Item("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(.Item("clsscode"), 1, 2)) & vbCrLf, "") & .Item("Code") & vbCrLf & .Item("stffcode") & vbCrLf & "(" & .Item("CLSSCODE") & ")"
-                                        CellRollItem(bb, BRoomloop).backcolour = System.Drawing.Color.FromArgb(CInt(Val(.Item("BackColour") & "")))
-                                        CellRollItem(bb, BRoomloop).fontcolour = System.Drawing.Color.FromArgb(CInt(Val(.Item("FontColour") & "")))
+                                        If Not IsDBNull(.Item("backcolour")) Then
+                                            CellRollItem(bb, BRoomloop).backcolour = System.Drawing.Color.FromArgb(CInt(Val(.Item("BackColour") & "")))
+                                            CellRollItem(bb, BRoomloop).fontcolour = System.Drawing.Color.FromArgb(CInt(Val(.Item("FontColour") & "")))
+                                        End If
                                     End If
                                 Else
                                     'there is a clash
