@@ -71,13 +71,17 @@ Partial Module Database
         ' Loads in the Database after start up
 
         FileOpen(1, "DatabaseLocation.txt", OpenMode.Input)
-        Dim S1 As String = LineInput(1)
-        Dim S2 As String = LineInput(1)
-        Dim S4 As String = LineInput(1)
-        Dim S3 As String = LineInput(1)
-        ProgramLocation = LineInput(1)
-        AdmissionPictures = LineInput(1)
-        FileClose(1)
+        Dim S1, S2, S3, S4 As String
+        Try
+            S1 = LineInput(1)
+            S2 = LineInput(1)
+            S4 = LineInput(1)
+            S3 = LineInput(1)
+            ProgramLocation = LineInput(1)
+            AdmissionPictures = LineInput(1)
+        Finally
+            FileClose(1)
+        End Try
 
 
         'Construct school connection & try to open it
@@ -301,11 +305,17 @@ Partial Module Database
         Dim da As SqlClient.SqlDataAdapter
         Dim dt As DataTable
         Try
-            da = New SqlClient.SqlDataAdapter("select * from [" & t & "]", dcSchool.ConnectionString)
+            da = New SqlClient.SqlDataAdapter("select * from [" & t & "]", dc)
             dt = Nothing
             dt = New DataTable
             da.UpdateCommand = New SqlClient.SqlCommand(SQL, dc)
-            da.Update(dt)
+            Dim wasClosed As Boolean = (dc.State = ConnectionState.Closed)
+            If wasClosed Then dc.Open()
+            Try
+                da.UpdateCommand.ExecuteNonQuery()
+            Finally
+                If wasClosed Then dc.Close()
+            End Try
             Return "Done"
         Catch ex As Exception
             Err.Clear()
@@ -321,7 +331,13 @@ Partial Module Database
             dt = Nothing
             dt = New DataTable
             da.UpdateCommand = New System.Data.OleDb.OleDbCommand(SQL, dc)
-            da.Update(dt)
+            Dim wasClosed As Boolean = (dc.State = ConnectionState.Closed)
+            If wasClosed Then dc.Open()
+            Try
+                da.UpdateCommand.ExecuteNonQuery()
+            Finally
+                If wasClosed Then dc.Close()
+            End Try
             Return "Done"
         Catch ex As Exception
             Err.Clear()
@@ -397,15 +413,15 @@ Partial Module Database
         For c As Integer = 0 To dt1.Columns.Count - 1
             ' Set the command to exclude the key field
             If PK <> dt1.Columns(c).ToString Then
+                If Not CreateInsertCommand.EndsWith("(") Then CreateInsertCommand = CreateInsertCommand & ", "
                 CreateInsertCommand = CreateInsertCommand & "[" & dt1.Columns(c).ToString & "] "
-                If c < dt1.Columns.Count - 1 Then CreateInsertCommand = CreateInsertCommand & ", "
             End If
         Next
         CreateInsertCommand = CreateInsertCommand & ") VALUES ("
         For c As Integer = 0 To dt1.Columns.Count - 1
             If PK <> dt1.Columns(c).ToString Then
+                If Not CreateInsertCommand.EndsWith("(") Then CreateInsertCommand = CreateInsertCommand & ","
                 CreateInsertCommand = CreateInsertCommand & "? "
-                If c < dt1.Columns.Count - 1 Then CreateInsertCommand = CreateInsertCommand & ","
             End If
         Next
         CreateInsertCommand = CreateInsertCommand & ")"
@@ -470,6 +486,7 @@ Partial Module Database
                 Next
             End With
         End If
+        Return True
     End Function
     Public Function FillListControl(ByVal Control As Control, ByVal SQL As String, ByVal dc As System.Data.OleDb.OleDbConnection, ByVal FieldName As String, ByVal ParamArray ExtraItems() As String) As Boolean
         ' Fill any list object with data
@@ -492,6 +509,7 @@ Partial Module Database
                 Next
             End With
         End If
+        Return True
     End Function
     ''' <summary>
     ''' l is cleared before the query, so a failed query leaves it empty. l(i) holds column 0 of
@@ -526,6 +544,7 @@ Partial Module Database
                     Next
                 End With
             End If
+            Return True
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
