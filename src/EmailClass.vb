@@ -36,7 +36,7 @@ Public Class EmailClass
         repCC.AddRange(cc.Split(";"c))
         repBCC.AddRange(bcc.Split(";"c))
         Dim attachments() As String = att.Split(";"c)
-        Dim message As New MailMessage
+        Using message As New MailMessage
         ' The staff e-mail for stfflogincode is used as the SMTP user name on the authenticated
         ' path.
         UserEmail = Database.LookUpInfo("Select email from staff where [login]=" & (Database.ToSqLTextOLE(stfflogincode, "String") & ""), 0, 0, Database.dcSchool) & ""
@@ -123,6 +123,7 @@ Public Class EmailClass
 
         ' Send blocks until the server answers, and any failure propagates to the caller.
         _smtpClient.Send(message)
+        End Using
     End Sub
 
 End Class
