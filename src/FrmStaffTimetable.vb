@@ -155,8 +155,13 @@ Public Class frmStaffTimetable
     Private Sub rbCode_Click(sender As Object, e As EventArgs) Handles rbDesc.Click, rbCode.Click
 
         Dim selText As String = cmbStaff.Text
+        If StartFlag = "A" Then
+            FillListControl(cmbStaff, "select distinct staff.stffcode + ': ' +surname + ', ' + forename   ,surname,forename,staff.stffcode FROM         " & _
+                                        "Staff   order by " & IIf((sender Is rbDesc), " SURNAME ,FORENAME ", " staff.stffcode "), dcSchool, 0)
+        Else
         FillListControl(cmbStaff, "select distinct staff.stffcode + ': ' +surname + ', ' + forename   ,surname,forename,staff.stffcode FROM     " & _
                                         "(    Staff INNER JOIN classes ON staff.stffCODE = classes.STffCODE)  INNER JOIN Timetable ON classes.CLSSCODE = Timetable.CLSSCODE GROUP BY Staff.STFFCODE, Timetable.DAY, Timetable.PERIOD,Surname, Forename, staff.teaching HAVING      " & IIf(chkClashFilter.Checked, " (COUNT(classes.STffCODE) > 1) and ", "") & " staff.teaching = true order by " & IIf((sender Is rbDesc), " SURNAME ,FORENAME ", " staff.stffcode "), dcSchool, 0)
+        End If
 
         cmbStaff.Text = selText
 
@@ -271,7 +276,7 @@ Public Class frmStaffTimetable
                     ' Starts a drag. Every class in the pressed slot is recorded in TSlots, and
                     ' the floating button shows the cell text.
                     dt = GetDatabaseTable("SELECT classes.clsscode,timetable.room,classes.subject from timetable inner join classes on timetable.clsscode=classes.clsscode where stffcode = " & ToSqLTextOLE(Staffcode, "String") & " AND [day] = " & Mid(dgvBookings.Columns(e.ColumnIndex).Name, 2) & " AND period = " & AdjustForBreaks(e.RowIndex, chkHideBreaks.Checked, dgvBookings.Columns(e.ColumnIndex).Name.Substring(1)), dcSchool)
-                    Array.Clear(TSlots, 0, 5)
+                    Array.Clear(TSlots, 0, 6)
                     For rowIcount = 0 To dt.Rows.Count - 1
                         TSlots(rowIcount).DayNumber = dgvBookings.Columns(e.ColumnIndex).Name.Substring(1)
                         TSlots(rowIcount).Period = AdjustForBreaks(e.RowIndex, chkHideBreaks.Checked, dgvBookings.Columns(e.ColumnIndex).Name.Substring(1))
@@ -341,7 +346,7 @@ Public Class frmStaffTimetable
         If StartFlag = "A" Then
             If butMove.Visible Then
                 ' Keeps the floating button under the pointer while dragging.
-                butMove.Location = New Point(e.X - 10, e.Y - 10)
+                butMove.Location = New Point(MousePosition.X - Me.Left - 10, MousePosition.Y - Me.Top - 10)
             End If
         End If
 
@@ -369,12 +374,12 @@ Public Class frmStaffTimetable
                 End If
 
         End If
-        Array.Clear(TSlots, 0, 5)
+        Array.Clear(TSlots, 0, 6)
         gbChoice.Visible = False
     End Sub
 
     Private Sub butMoveCancel_Click(sender As Object, e As EventArgs) Handles butMoveCancel.Click
-        Array.Clear(TSlots, 0, 5)
+        Array.Clear(TSlots, 0, 6)
         gbChoice.Visible = False
     End Sub
 
@@ -398,6 +403,7 @@ Public Class frmStaffTimetable
             lstDetails.SelectedIndex = 0
         End If
         If lstDetails.SelectedIndex >= 0 Then
+            If lstRooms.SelectedIndex < 0 Then Exit Sub
             ' Index 0 is "No Room", which leaves the room code empty.
             If lstRooms.SelectedIndex <> 0 Then
                 sNewRoom = LookUpInfo("Select roomcode from rooms where roomsid=" & rl(lstRooms.SelectedIndex - 1), 0, 0, dcSchool) & ""
