@@ -174,7 +174,7 @@ Partial Class dlgAdmissionsAddApplicant
         Me.txtCCounty.Name = "txtCCounty"
         Me.txtCCounty.Size = New System.Drawing.Size(221, 22)
         Me.txtCCounty.TabIndex = 21
-        Me.txtCCounty.Tag = "postcode/t"
+        Me.txtCCounty.Tag = "county/t"
         '
         'txtCTown
         '
@@ -184,7 +184,7 @@ Partial Class dlgAdmissionsAddApplicant
         Me.txtCTown.Name = "txtCTown"
         Me.txtCTown.Size = New System.Drawing.Size(221, 22)
         Me.txtCTown.TabIndex = 20
-        Me.txtCTown.Tag = "postcode/t"
+        Me.txtCTown.Tag = "town/t"
         '
         'rbMale
         '
