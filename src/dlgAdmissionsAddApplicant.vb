@@ -24,7 +24,7 @@ Public Class dlgAdmissionsAddApplicant
                 curAppId = Database.LookUpInfo("Select ApplicationID from aspnet_Applications", 0, 0, Database.dcAdmissions)
 
                 'Make their usename
-                If Not curAppId.ToString Is Nothing Then
+                If Not curAppId.Equals(Guid.Empty) Then
                     ' The username is the only key used to read the new user back below. For
                     ' example, "Ann" "Smith" entered on 4 March at 09:05:07 gives
                     ' "AnnSmith43T957". The parts are not zero-padded and carry no year.
@@ -44,7 +44,7 @@ Public Class dlgAdmissionsAddApplicant
                     ' be inserted first.
                     curUserId = Database.LookUpInfo("Select userid from aspnet_users where username= " & Database.ToSqLTextOLE(username, "String"), 0, 0, Database.dcAdmissions)
 
-                    If curUserId.ToString Is Nothing Then
+                    If curUserId.Equals(Guid.Empty) Then
                         MsgBox("Failed to create USER")
                         Exit Sub
                     End If
