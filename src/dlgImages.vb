@@ -4,6 +4,7 @@ Public Class dlgImages
     ''' </summary>
     Public image As Integer
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        If lvImages.SelectedIndices.Count = 0 Then Return
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -14,9 +15,8 @@ Public Class dlgImages
     End Sub
 
     Private Sub lvImages_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles lvImages.ItemSelectionChanged
-        ' This event also fires on deselection, so image can hold an item that is no longer
-        ' selected.
-        image = e.ItemIndex
+        ' This event also fires on deselection; only a selection updates image.
+        If e.IsSelected Then image = e.ItemIndex
     End Sub
 
     Private Sub lvImages_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvImages.MouseDoubleClick
