@@ -70,7 +70,7 @@ Partial Public Class frmAdminCOLLECT
                     ' The match is made on the "day week" text, not the id. A Daynumber of 0 or
                     ' less, or text not in the list, falls back to the first day. That fallback is
                     ' then saved as the new DayNumber.
-                    If dInit.Rows(0).Item("Daynumber") > 0 Then ' there is a dayid in the extract.
+                    If Not IsDBNull(dInit.Rows(0).Item("Daynumber")) AndAlso dInit.Rows(0).Item("Daynumber") > 0 Then ' there is a dayid in the extract.
                         css = Database.LookUpInfo("Select [day] + ' ' + week from days where dayid= " & dInit.Rows(0).Item("Daynumber"), 0, 0, dcSchool)
                         If cmbDays.Items.Contains(css) Then
 
