@@ -351,14 +351,19 @@ Public Class frmAdminClasses
             MsgBox("No Class Name Entered")
         ElseIf cmbStaff.Text = "" Then
             MsgBox("No Staff Assigned to Class")
+        ElseIf FindRecords("Select * from classes where clsscode = " & ToSqLTextOLE(txtClassName.Text, "String"), dcschool) > 0 Then
+            MsgBox("Class code " & txtClassName.Text & " is already in use")
         Else
-            ExecuteQuery("Insert Into classes (clsscode,subject,stffcode,priority) VALUES (" & ToSqLTextOLE(txtClassName.Text, "String") & "," & ToSqLTextOLE(cmbSubject2.Text, "String") & "," & ToSqLTextOLE(Mid(cmbStaff.Text, InStrRev(cmbStaff.Text, "(") + 1, InStrRev(cmbStaff.Text, ")") - InStrRev(cmbStaff.Text, "(") - 1), "String") & "," & LookUpInfo("Select priority from subjects where subject =" & ToSqLTextOLE(cmbSubject2.Text, "String"), 0, 0, dcschool) & ")", dcschool, False)
-            ' Memberships are copied from the class shown in the grid, not from the subject or
-            ' staff chosen for the new class.
-            dTable = GetDatabaseTable("Select * from reps where clsscode= " & ToSqLTextOLE(currentclass, "String"), dcschool)
-            For Each dRow In dTable.Rows
-                ExecuteQuery("Insert Into reps (clsscode,studcode) VALUES (" & ToSqLTextOLE(txtClassName.Text, "String") & "," & ToSqLTextOLE(dRow("Studcode").ToString, "String") & ")", dcschool, False)
-            Next
+            If ExecuteQuery("Insert Into classes (clsscode,subject,stffcode,priority) VALUES (" & ToSqLTextOLE(txtClassName.Text, "String") & "," & ToSqLTextOLE(cmbSubject2.Text, "String") & "," & ToSqLTextOLE(Mid(cmbStaff.Text, InStrRev(cmbStaff.Text, "(") + 1, InStrRev(cmbStaff.Text, ")") - InStrRev(cmbStaff.Text, "(") - 1), "String") & "," & LookUpInfo("Select priority from subjects where subject =" & ToSqLTextOLE(cmbSubject2.Text, "String"), 0, 0, dcschool) & ")", dcschool, False).Success Then
+                ' Memberships are copied from the class shown in the grid, not from the subject or
+                ' staff chosen for the new class.
+                dTable = GetDatabaseTable("Select * from reps where clsscode= " & ToSqLTextOLE(currentclass, "String"), dcschool)
+                For Each dRow In dTable.Rows
+                    ExecuteQuery("Insert Into reps (clsscode,studcode) VALUES (" & ToSqLTextOLE(txtClassName.Text, "String") & "," & ToSqLTextOLE(dRow("Studcode").ToString, "String") & ")", dcschool, False)
+                Next
+            Else
+                MsgBox("Class could not be created")
+            End If
             ' The year refresh resets the subject to the first entry, so the previous subject is
             ' put back if it is still listed.
             rep = cmbSubject.Text
@@ -582,6 +587,10 @@ Public Class frmAdminClasses
             ' moves the class to another year.
             If Not newclsscode.StartsWith(Mid(currentclass, 1, 2)) Then
                 If MsgBox(newclsscode & " and " & currentclass & " do not have the same year prefix. Are you sure?", vbQuestion + vbYesNo + vbCritical + vbDefaultButton2, "Unusual code change") = vbNo Then Exit Sub
+            End If
+            If StrComp(newclsscode, currentclass, CompareMethod.Text) <> 0 AndAlso FindRecords("Select * from classes where clsscode = " & ToSqLTextOLE(newclsscode, "String"), dcschool) > 0 Then
+                MsgBox("Class code " & newclsscode & " is already in use")
+                Exit Sub
             End If
             ' This updates the same tables as the staff change rename.
             For Each tname In {"Classes", "Reps", "Timetable", "FormFile", "HTRs"}
