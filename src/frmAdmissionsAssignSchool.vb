@@ -196,11 +196,11 @@ Public Class frmAdmissionsAssignSchool
                 If Redraw Then
                     PictureBox1.Controls("P" & Trim(postcode)).Location = New Point((PictureBox1.Width * (adTable.Rows(0)("E") - TLe)) / (BRe - TLe), (PictureBox1.Height * (TLn - adTable.Rows(0)("N"))) / (TLn - BRn))
 
-                    If PictureBox1.Controls("P" & Trim(postcode)).Right > PictureBox1.Right Then
+                    If PictureBox1.Controls("P" & Trim(postcode)).Right > PictureBox1.Width Then
                         PictureBox1.Controls("P" & Trim(postcode)).Location = New Point(PictureBox1.Width - PictureBox1.Controls("P" & Trim(postcode)).Width, PictureBox1.Controls("P" & Trim(postcode)).Top)
                     End If
 
-                    If PictureBox1.Controls("P" & Trim(postcode)).Left < PictureBox1.Left Then
+                    If PictureBox1.Controls("P" & Trim(postcode)).Left < 0 Then
                         PictureBox1.Controls("P" & Trim(postcode)).Location = New Point(0, PictureBox1.Controls("P" & Trim(postcode)).Top)
                     End If
 
@@ -333,7 +333,7 @@ Public Class frmAdmissionsAssignSchool
                     .Rows(.Rows.Count - 1).Cells("Photo").Value = ngo("HasPhoto") & ""
                     If FemApps.Contains(ngo("CandidateID")) Then
                         .Rows(.Rows.Count - 1).ReadOnly = True
-                        .Rows(.Rows.Count - 1).Cells(1).Style.ForeColor = Color.LightGray
+                        .Rows(.Rows.Count - 1).Cells("Name").Style.ForeColor = Color.LightGray
                     End If
                 Next
             Next
@@ -377,7 +377,7 @@ Public Class frmAdmissionsAssignSchool
                 .Rows(.Rows.Count - 1).Cells("TestCentre").Value = ngo("TestAt") & ""
                 .Rows(.Rows.Count - 1).Cells("Photo").Value = ngo("HasPhoto") & ""
 
-                .Rows(.Rows.Count - 1).Cells(1).Style.ForeColor = Color.DarkRed
+                .Rows(.Rows.Count - 1).Cells("Name").Style.ForeColor = Color.DarkRed
             Next
             ' The title shows the rows of this filter. SelList and selectedcount stay as they
             ' were, so the next marker click rebuilds the list from the ticked areas.
@@ -516,7 +516,7 @@ Public Class frmAdmissionsAssignSchool
                         Case 1
                             ' A TestAt that matches none of the four codes, including an empty
                             ' one, sets no colour, so the marker keeps its previous colour.
-                            Dim lookup = LookUpInfo("Select  TestAt +'', Count(aspnet_children.candidateid),left(aspnet_Children.AddressPostcode + '',4) as p  FROM aspnet_children inner join aspnet_Membership on aspnet_children.userid = aspnet_Membership.userid group by aspnet_children.appactive,Reservedate,TestAt + '',left(aspnet_Children.AddressPostcode + '',4) having  left(aspnet_Children.AddressPostcode + '',4) =" & ToSqLTextOLE(postcode, "String") & " AND aspnet_Children.AppActive = true  and Reservedate=0", 0, 0, dcAdmissions) & ""
+                            Dim lookup = LookUpInfo("Select  TestAt +'', Count(aspnet_children.candidateid),left(aspnet_Children.AddressPostcode + '',4) as p  FROM aspnet_children inner join aspnet_Membership on aspnet_children.userid = aspnet_Membership.userid " & IIf(chkUnAssigned.Checked, " WHERE (TestAt ='' or TestAt is null) ", "") & " group by aspnet_children.appactive,Reservedate,TestAt + '',left(aspnet_Children.AddressPostcode + '',4) having  left(aspnet_Children.AddressPostcode + '',4) =" & ToSqLTextOLE(postcode, "String") & " AND aspnet_Children.AppActive = true  and Reservedate=0", 0, 0, dcAdmissions) & ""
                             If lookup = "SGS" Then
                                 obj.BackColor = Color.IndianRed
                             ElseIf lookup = "GHS" Then
