@@ -9,6 +9,7 @@ Public Class frmAdmissionsEmailCentre
 
     Private Sub frmAdmissionsEmailCentre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
+        If Me.chkFilterFields.Items.Count = 0 Then
         Dim tbl As DataTable = GetDatabaseTable("Select * from aspnet_Children", dcAdmissions)
         Dim column As DataColumn
         For Each column In tbl.Columns
@@ -27,6 +28,7 @@ Public Class frmAdmissionsEmailCentre
             Me.chkFilterFields.Items.Add("Parent: " & column3.ColumnName)
             Me.chkEmailFields.Items.Add("Parent: " & column3.ColumnName)
         Next
+        End If
         FillListControl(lstOptions, "SELECT    description from messages order by displayorder", dcAdmissions, 0)
         If lstOptions.Items.Count > 0 Then
             lstOptions.Text = lstOptions.Items(0)
@@ -56,7 +58,8 @@ Public Class frmAdmissionsEmailCentre
         If emailpassword > "" Then emailpassword = evbeTo.DecodeEmail(emailpassword)
         Dim EmailErrors As String = ""
 
-        CType(sender, Button).Enabled = False
+        butSendAll.Enabled = False
+        butSendUnsent.Enabled = False
         Me.ProgressBar1.Maximum = lstApplicants.CheckedItems.Count
         Dim messageno As Integer = LookUpInfo("Select MessagesID from Messages where Description = " & ToSqLTextOLE(lstOptions.Text, "String"), 0, 0, dcAdmissions)
 
@@ -129,7 +132,8 @@ Public Class frmAdmissionsEmailCentre
         If EmailErrors > "" Then
             MsgBox(EmailErrors)
         End If
-        CType(sender, Button).Enabled = True
+        butSendAll.Enabled = True
+        butSendUnsent.Enabled = True
 
     End Sub
 
@@ -242,7 +246,7 @@ Public Class frmAdmissionsEmailCentre
                 k = 1
 
                 emailText = txtMessage.Text
-                While InStr(k, emailText, "<", vbTextCompare)
+                While InStr(k, emailText, "<", vbTextCompare) > 0 AndAlso InStr(InStr(k, emailText, "<", vbTextCompare), emailText, ">", vbTextCompare) > 0
                     Dim textTerm As String
                     Dim newIndex As Integer = InStr(k, emailText, ">", vbTextCompare) + 1
 
@@ -251,7 +255,7 @@ Public Class frmAdmissionsEmailCentre
                         If StrConv(txtFilter.Text(), VbStrConv.Uppercase).Contains("SECONDEXAMDAYNUMBER") Then
                             emailText = Mid(emailText, 1, InStr(k, emailText, "<", vbTextCompare) - 1) & LookUpInfo("Select " & textTerm & " from rooms where room= " & ToSqLTextOLE(Mid(tbl2.Rows(0).Item("SecondExamdaynumber") & "", 2, 2), "String") & " and school = 'SGS'", 0, 0, dcAdmissions) & Mid(emailText, InStr(k, emailText, ">", vbTextCompare) + 1)
                         Else
-                            emailText = Mid(emailText, 1, InStr(k, emailText, "<", vbTextCompare) - 1) & LookUpInfo("Select " & textTerm & " from rooms where room= " & ToSqLTextOLE(Mid(tbl2.Rows(0).Item("Examdaynumber"), 2, 2), "String") & " and school = '" & chars(CInt(Mid(tbl2.Rows(0).Item("Examdaynumber"), 1, 1))) & "'", 0, 0, dcAdmissions) & Mid(emailText, InStr(k, emailText, ">", vbTextCompare) + 1)
+                            emailText = Mid(emailText, 1, InStr(k, emailText, "<", vbTextCompare) - 1) & LookUpInfo("Select " & textTerm & " from rooms where room= " & ToSqLTextOLE(Mid(tbl2.Rows(0).Item("Examdaynumber") & "", 2, 2), "String") & " and school = '" & chars(CInt(Val(Mid(tbl2.Rows(0).Item("Examdaynumber") & "", 1, 1)))) & "'", 0, 0, dcAdmissions) & Mid(emailText, InStr(k, emailText, ">", vbTextCompare) + 1)
                         End If
                     Else
                         If tbl2.Columns.Contains(textTerm) Then
