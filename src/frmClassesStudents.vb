@@ -156,6 +156,7 @@ Public Class frmClassesStudents
         ' Clearing first removes extra and Parent columns left over from the previous fill.
         Me.dgvList.Columns.Clear()
         Database.FillJustTable(Me.dgvList, fields, Database.dcSchool)
+        dgvList_RowsAdded(Me.dgvList, New DataGridViewRowsAddedEventArgs(0, 0))
         If Not Me.dgvList.Columns("Address") Is Nothing Then
             Me.dgvList.Columns("Address").DefaultCellStyle.WrapMode = DataGridViewTriState.True
         End If
@@ -256,7 +257,7 @@ Public Class frmClassesStudents
 
     End Sub
 
-    Private Sub tbClasses_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbClasses.TabIndexChanged
+    Private Sub tbClasses_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbClasses.SelectedIndexChanged
         cmbClass_SelectedIndexChanged(sender, e)
     End Sub
 
