@@ -14,13 +14,13 @@ Partial Public Class frmFinanceSWF
         PlascCD.Filter = "XML Return|*.XML"
         Dim saveResult As System.Windows.Forms.DialogResult = PlascCD.ShowDialog()
         Beep()
-        On Error GoTo 0
         ' A cancelled dialog or an empty name exits before the output file is opened, so no
         ' partial file is left behind.
         If saveResult <> System.Windows.Forms.DialogResult.OK Or PlascCD.FileName = "" Then
             Exit Sub
         End If
-        Dim File As New System.IO.StreamWriter(PlascCD.FileName)
+        Dim File As New System.IO.StreamWriter(PlascCD.FileName, False, Encoding.GetEncoding("ISO-8859-1"))
+        Try
 
         lblProgress.Text = "Writing School Data"
         lblProgress.Refresh()
@@ -84,18 +84,18 @@ Partial Public Class frmFinanceSWF
                     File.WriteLine("<StaffDetails>")
                     File.WriteLine("<TeacherNumber>" & DSV.Rows(i).Item("Dfes Number") & "</TeacherNumber>")
                     File.WriteLine("<StaffMemberName>")
-                    File.WriteLine("<PersonFamilyName>" & DSV.Rows(i).Item("Surname") & "</PersonFamilyName>")
+                    File.WriteLine("<PersonFamilyName>" & XmlText(DSV.Rows(i).Item("Surname")) & "</PersonFamilyName>")
                     File.WriteLine("<GivenNames>")
                     File.WriteLine("<GivenName>")
-                    File.WriteLine("<PersonGivenName>" & DSV.Rows(i).Item("FORENAMES") & "</PersonGivenName>")
+                    File.WriteLine("<PersonGivenName>" & XmlText(DSV.Rows(i).Item("FORENAMES")) & "</PersonGivenName>")
                     File.WriteLine("</GivenName>")
                     File.WriteLine("<GivenName>")
-                    File.WriteLine("<PersonGivenName>" & DSV.Rows(i).Item("Middle name") & "</PersonGivenName>")
+                    File.WriteLine("<PersonGivenName>" & XmlText(DSV.Rows(i).Item("Middle name")) & "</PersonGivenName>")
                     File.WriteLine("</GivenName>")
                     File.WriteLine("</GivenNames>")
                     File.WriteLine("</StaffMemberName>")
                     File.WriteLine("<FormerFamilyNames>")
-                    File.WriteLine("<PersonFamilyName>" & DSV.Rows(i).Item("FormerSurname") & "</PersonFamilyName>")
+                    File.WriteLine("<PersonFamilyName>" & XmlText(DSV.Rows(i).Item("FormerSurname")) & "</PersonFamilyName>")
                     File.WriteLine("</FormerFamilyNames>")
                     File.WriteLine("<NINumber>" & DSV.Rows(i).Item("NI Number") & "</NINumber>")
                     File.WriteLine("<GenderCurrent>" & DSV.Rows(i).Item("Gender") & "</GenderCurrent>")
@@ -415,10 +415,16 @@ Partial Public Class frmFinanceSWF
 
         File.WriteLine("</Message>")
         ' Closing flushes the writer. The file is complete only after this call.
-        File.Close()
+        Finally
+            File.Close()
+        End Try
         lblProgress.Text = "Ready"
         ' The bar is reset so the next export starts from zero.
         pbrCollect.Value = 0
 
     End Sub
+
+    Private Shared Function XmlText(ByVal value As Object) As String
+        Return System.Security.SecurityElement.Escape(Convert.ToString(value))
+    End Function
 End Class
