@@ -33,7 +33,7 @@ Partial Public Class frmFinanceSWF
                     ' These columns may hold "code:label" text. Only the part before the first
                     ' colon is stored, so "X1:Teacher" saves "X1". Text without a colon is stored
                     ' whole.
-                    If InStr(dgvRoles.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, ":") > 0 Then
+                    If InStr(dgvRoles.Rows(e.RowIndex).Cells(e.ColumnIndex).Value & "", ":") > 0 Then
 
                         ' Single quotes are doubled so the text stays inside the SQL string
                         ' literal.
