@@ -79,7 +79,7 @@ Partial Public Class frmMenu
             ' tmrClose takes over from tmrMessages so the red closing notice stays on screen.
             tmrClose.Enabled = True
             Exit Sub
-        Else
+        ElseIf closingflag = False Then
             tmrMessages.Enabled = True
         End If
     End Sub
