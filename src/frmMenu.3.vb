@@ -38,8 +38,13 @@ Partial Public Class frmMenu
 
          If File.Exists(Application.StartupPath & "\pictures\letters\logo.png") Then
             logoStream = New FileStream(Application.StartupPath & "\pictures\letters\logo.png", FileMode.Open)
-            logoImage = System.Drawing.Image.FromStream(logoStream)
-            logoStream.Close()
+            Try
+               Using sourceImage As System.Drawing.Image = System.Drawing.Image.FromStream(logoStream)
+                  logoImage = New System.Drawing.Bitmap(sourceImage)
+               End Using
+            Finally
+               logoStream.Close()
+            End Try
             Me.BackgroundImage = logoImage
             Me.BackgroundImageLayout = ImageLayout.Center
          End If
