@@ -48,17 +48,21 @@ Partial Public Class frmMenu
                             tsButtons.Enabled = True
                             Exit Sub
                         End If
-                        Dim myImage As Image = imlButtons.Images.Item(iDr("Image"))
+                        Dim myImage As Image = Nothing
+                        If Not (iDr("Image") > imlButtons.Images.Count - 1) Then
+                            myImage = imlButtons.Images.Item(iDr("Image"))
+                        End If
                         ' Forms named with "dlg" open modal. All others become maximized MDI
                         ' children.
                         If formName.StartsWith("dlg") = True Then
                             Dim f1 As SADialog = ObjectFinder.CreateForm(formName, "D")
-                            ' Errors from the dialog are dropped so the menu and toolbar are still
-                            ' re-enabled below.
+                            ' Errors from the dialog are shown and not rethrown so the menu and
+                            ' toolbar are still re-enabled below.
                             Try
                                 f1.StartFlag = iDr("Flags") & ""
                                 f1.ShowDialog(Me)
                             Catch ex As Exception
+                                MsgBox(ex.Message)
                             End Try
                         Else
                             Dim f1 As SAForm = ObjectFinder.CreateForm(formName, "F")
@@ -204,7 +208,8 @@ Partial Public Class frmMenu
                             menuitem.Text = DR!Caption
                             menuitem.Visible = True
                         Else
-                            .Items.Item(DR!MENU).Visible = True
+                            menuitem = CType(.Items.Item(DR!MENU), ToolStripMenuItem)
+                            menuitem.Visible = True
                         End If
                         ' Removing before adding keeps a rebuilt menu from firing MenuClick twice.
                         ' The lookup uses the name set from NewMENUsid.
