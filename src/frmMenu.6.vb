@@ -156,6 +156,7 @@ Partial Public Class frmMenu
                 If connectioncount < 200 Then
 
                     Try
+                        If dcSchool.State = ConnectionState.Broken Then dcSchool.Close()
                         dcSchool.Open()
                         connectioncount = 0
                     Catch ex As Exception
