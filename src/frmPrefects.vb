@@ -272,6 +272,11 @@ Public Class frmPrefects
             Return
         End If
 
+        If LookUpInfo("SELECT * FROM Terms WHERE [FinishDate] > " & ToSqLTextOLE(frmMenu.calDate.Value, "date"), 0, 0, dcSchool) Is Nothing Then
+            MsgBox("No later term dates are stored.")
+            Return
+        End If
+
         dtAbsences = GetDatabaseTable("SELECT students.SURNAME & ', ' & students.FORENAME & ' (' & students.STUDCODE & ')' as FULLNAME, Detentions.*,students.SURNAME,students.FORENAME,students.RegistrationGroup, Users.firstName & ' ' & Users.lastName as giverName FROM (Detentions INNER JOIN Students ON Detentions.STUDCODE = Students.STUDCODE) INNER JOIN Users ON Detentions.stffcode = users.stffcode WHERE Detentions.DateGiven = #" & Format(frmMenu.calDate.Value, "yyyy-MM-dd") & "# AND Detentions.Present = False ORDER BY students.SURNAME, Students.FORENAME", dcSchool)
 
         For Each dtAbsence In dtAbsences.Rows
@@ -343,6 +348,11 @@ Public Class frmPrefects
         Dim criteria As String = ""
         Dim cmd As OleDb.OleDbCommand
 
+        If dtAbsenceDetentions Is Nothing OrElse dtAbsenceDetentions.Rows.Count = 0 Then
+            MsgBox("No detentions to remove.")
+            Return
+        End If
+
         For Each dtAbsenceDetention As DataRow In dtAbsenceDetentions.Rows
             criteria = criteria & " ((Detentions.DetID)= " & dtAbsenceDetention("DetID") & ") OR"
         Next
@@ -369,6 +379,7 @@ Public Class frmPrefects
 
         If lstStudentsAbsent.SelectedIndex = -1 And lstStudentsPresent.SelectedIndex = -1 Then
             MsgBox("No student selected.")
+            Return
         End If
 
         If lstStudentsAbsent.SelectedIndex <> -1 Then
