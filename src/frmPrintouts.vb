@@ -44,7 +44,7 @@ Public Class frmPrintouts
             bwHTRs.CancelAsync()
             sender.Text = "Cancelling... Please Wait"
         End If
-        chkWholeYear_CheckedChanged(sender, e)
+        If sender IsNot butHPs Then chkWholeYear_CheckedChanged(sender, e)
 
         sender.enabled = True
 
@@ -207,7 +207,7 @@ Public Class frmPrintouts
                 lblClass.Text = lblc
                 If CancelFlag Then
                     bwHTRs.CancelAsync()
-                    butAnalysis.Text = "KA Analysis"
+                    butKAAnalysis.Text = "KA Progress"
                     ' wordapp can be Nothing in this case, so it is tested first.
                     If wordapp IsNot Nothing Then wordapp.Visible = True
                 End If
@@ -253,6 +253,7 @@ Public Class frmPrintouts
         Dim xlapp As Excel.Application = CreateObject("Excel.Application")
         Dim xlbk As Excel.Workbook = xlapp.Workbooks.Add
         ' Worksheets(4) needs the new workbook to hold at least four sheets.
+        If xlbk.Worksheets.Count < 4 Then xlbk.Worksheets.Add(After:=xlbk.Worksheets(xlbk.Worksheets.Count), Count:=4 - xlbk.Worksheets.Count)
         xlbk.Worksheets(1).Color = Color.LightBlue
         xlbk.Worksheets(2).Color = Color.Yellow
         xlbk.Worksheets(3).Color = Color.LightGreen
@@ -381,9 +382,11 @@ Public Class frmPrintouts
             End If
         Next
         xlbk.Worksheets(1).Color = Color.LightBlue
-        xlbk.Worksheets(2).Color = Color.Yellow
-        xlbk.Worksheets(3).Color = Color.LightGreen
-        xlbk.Worksheets(4).Color = Color.FromArgb(255, 100, 100)
+        If xlbk.Worksheets.Count >= 4 Then
+            xlbk.Worksheets(2).Color = Color.Yellow
+            xlbk.Worksheets(3).Color = Color.LightGreen
+            xlbk.Worksheets(4).Color = Color.FromArgb(255, 100, 100)
+        End If
         xlapp.Visible = False
         pbrcount = 0
         pbrmax = tvwStudents.Nodes("XStudents").Nodes.Count
@@ -426,9 +429,8 @@ Public Class frmPrintouts
                     ' before it. Rows Y7, Y7, Y8 give KA columns 4 and 5, the Y7 average at 6, the
                     ' Y8 KA at 7, and the last average at 8.
                     For i = 0 To xldt.Rows.Count - 1
-                        ' Only a year change starts a new average column; a subject change within
-                        ' the same year does not.
-                        If strYear <> xldt.Rows(i)("Year") Then
+                        ' A change of year or of subject starts a new average column.
+                        If strYear <> xldt.Rows(i)("Year") Or strSubject <> xldt.Rows(i)("Subject") Then
 
                             ' With chkJustAverage set, the i term is 0, so average columns sit
                             ' side by side from column 4.
