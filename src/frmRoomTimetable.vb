@@ -103,7 +103,7 @@ Public Class frmRoomTimetable
         curtext = Me.cmbRooms.Text
         ' The typed text is restored after the refill so the current room stays selected when the
         ' sort order changes.
-        Database.FillListControl(Me.cmbRooms, "Select [roomdescription] & ' (' & roomcode & ')' from rooms where bookable=true order by " & IIf(sender Is Me.rbDesc, SQLVal("roomdescription", 0) & ",roomdescription", SQLVal("roomcode", 0) & ", roomcode"), Database.dcSchool, 0)
+        Database.FillListControl(Me.cmbRooms, "Select [roomdescription] + ' (' + roomcode + ')' from rooms  order by iif( " & SQLVal("roomdescription", 0) & " >0   , 'A' , 'B'   ), " & IIf(sender Is Me.rbDesc, SQLVal("roomdescription", 0) & ",roomdescription", SQLVal("roomcode", 0) & ", roomcode"), Database.dcSchool, 0)
         cmbRooms.Text = curtext
     End Sub
 
@@ -127,6 +127,9 @@ Public Class frmRoomTimetable
             ' Row R of the grid must line up with row R of this table. Both use the same break
             ' filter and lesson order.
             dt = GetDatabaseTable("Select lessons.* from lessons inner join days on lessons.patternid=days.lessonpatternid where days.dayid=" & Mid(dgvBookings.Columns(C).Name, 2) & IIf(chkHideBreaks.Checked, " AND teachingperiod  = true ", "") & " order by lessons.lesson", Database.dcSchool)
+            If dt Is Nothing OrElse R >= dt.Rows.Count Then
+                Exit Sub
+            End If
             dv = GetDatabaseTable("SELECT classes.clsscode,classes.stffcode,classes.subject from timetable inner join classes on timetable.clsscode=classes.clsscode where room = " & ToSqLTextOLE(roomcode, "String") & " AND [day] = " & Mid(dgvBookings.Columns(C).Name, 2) & " AND period = " & dt.Rows(R)("lesson"), Database.dcSchool)
 
             ' An empty period has no class or teacher, so neither menu command acts.
