@@ -166,9 +166,11 @@ Public Class frmSENSupport
 
                     For j As Integer = 0 To .Columns.Count - 1
                         ' And binds tighter than Or here. A subject or staff code missing from its
-                        ' combo's items is left blank, because a combo cell whose value is not in
-                        ' Items raises a DataError.
+                        ' combo's items is first added to that cell's own items, because a combo
+                        ' cell whose value is not in Items raises a DataError.
                         If j = 4 And CBClass.Items.IndexOf(dt.Rows(r)(j) & "") = -1 Or j = 5 And cStaff.Items.IndexOf(dt.Rows(r)(j) & "") = -1 Then
+                            CType(.Rows(r).Cells(j), DataGridViewComboBoxCell).Items.Add(dt.Rows(r)(j) & "")
+                            .Rows(r).Cells(j).Value = dt.Rows(r)(j) & ""
                         Else
                             .Rows(r).Cells(j).Value = dt.Rows(r)(j) & ""
 
@@ -244,7 +246,7 @@ Public Class frmSENSupport
             e.Graphics.RotateTransform(-90)
 
 
-            e.Graphics.FillRectangle(New SolidBrush(Color.Blue), cellbounds)
+            e.Graphics.FillRectangle(Brushes.Blue, cellbounds)
 
             ' Draw the text.
 
@@ -252,6 +254,8 @@ Public Class frmSENSupport
 
             e.Graphics.RotateTransform(90)
             e.Graphics.TranslateTransform(0, -size.Width)
+
+            newFont.Dispose()
 
             ' This stops the grid drawing its own header over the rotated text.
             e.Handled = True
@@ -375,14 +379,18 @@ Public Class frmSENSupport
                 ExecuteQuery("Delete from SENSupport where SENSupportID = " & r.Cells(0).Value, dcSchool, False)
 
                 ' The ID of the row after each deleted row is kept. The last one assigned wins and
-                ' is passed to FillRecords.
+                ' is selected after the grid reloads.
                 If r.Index + 1 < dgvRecords.Rows.Count Then
                     toselect = CInt(dgvRecords.Rows(r.Index + 1).Cells(0).Value)
                 End If
 
             Next
 
-            FillRecords(False, toselect)
+            FillRecords(False, 0)
+
+            For Each row As DataGridViewRow In dgvRecords.Rows
+                If CStr(row.Cells(0).Value) = CStr(toselect) Then dgvRecords.CurrentCell = row.Cells(4)
+            Next
 
         End If
 
