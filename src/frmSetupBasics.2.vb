@@ -6,9 +6,11 @@ Imports RDAL
 Partial Public Class frmSetupBasics
     Inherits SAForm
 
+    Private mBasicsActivated As Boolean
+
     ''' <summary>
     ''' Activated fires every time the form regains focus, not just on first show, so all of this
-    ''' reloads from the database each time.
+    ''' reloads from the database each time. The school fields are filled only on the first.
     ''' </summary>
     Private Sub frmSetupBasics_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Dim myTable As DataTable
@@ -16,6 +18,8 @@ Partial Public Class frmSetupBasics
         Dim i As Integer
 
         pbTimetableDates.Value = 0
+        If Not mBasicsActivated Then
+        mBasicsActivated = True
         myTable = Database.GetDatabaseTable("Select * FROM CurrentSchool", Database.dcSchool)
         ' No CurrentSchool row means the school has not been set up yet; only the local authority
         ' box gets a default value.
@@ -52,6 +56,7 @@ Partial Public Class frmSetupBasics
                 Next
                 NCYears = Mid(NCYears, InStr(NCYears, "/") + 1)
             End If
+        End If
         End If
 
         FillTimetableDates()
