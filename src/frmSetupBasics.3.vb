@@ -61,10 +61,11 @@ Partial Public Class frmSetupBasics
         If cmbSchool.Text = "[Choose a school number]" Then
             Exit Sub
         End If
-        Dim dt As DataTable = GetDatabaseTable("Select * from SchoolList where LEA= " & cmbLA.Text & " AND Estab = " & cmbSchool.Text, dcSchool)
+        Dim dt As DataTable = Nothing
+        If cmbSchool.Text <> "Independent" Then dt = GetDatabaseTable("Select * from SchoolList where LEA= " & cmbLA.Text & " AND Estab = " & cmbSchool.Text, dcSchool)
         ' With no matching row, all seven school fields are blanked rather than left showing the
         ' previous school.
-        If cmbSchool.Text = "Private" Or dt Is Nothing Then
+        If cmbSchool.Text = "Independent" Or dt Is Nothing Then
             For count As Integer = 1 To 7
                 gbSchool.Controls("txtSchool" & count).Text = ""
             Next
@@ -124,7 +125,7 @@ Partial Public Class frmSetupBasics
             mbx.HeaderText = dr.Item("PatternDescription")
             dgvDays.Columns.Add(mbx)
         Next
-        dt = GetDatabaseTable("Select days.*,lessonpattern.* from days inner join lessonpattern on days.lessonpatternid = lessonpattern.lessonpatternid order by dayid", dcSchool)
+        dt = GetDatabaseTable("Select days.*,lessonpattern.*,days.lessonpatternid as DayPatternID from days inner join lessonpattern on days.lessonpatternid = lessonpattern.lessonpatternid order by dayid", dcSchool)
         For counter = 0 To dt.Rows.Count - 1
             dgvDays.Rows.Add()
             dgvDays.Rows(counter).Cells("DaysID").Value = dt.Rows(counter).Item("DaysID")
@@ -132,10 +133,10 @@ Partial Public Class frmSetupBasics
             dgvDays.Rows(counter).Cells("DayID").Value = Val(dt.Rows(counter).Item("dayid"))
             ' Columns 0 to 2 are DaysID, Day and DayID, so pattern checkbox columns start at 3.
             For coloffset As Integer = 3 To dgvDays.Columns.Count - 1
-                ' The tick is matched on the pattern description, not the ID. If two patterns
-                ' share a description, both are ticked and locked.
-                dgvDays.Rows(counter).Cells(coloffset).Value = dgvDays.Columns(coloffset).HeaderText = dt.Rows(counter).Item("PatternDescription")
-                dgvDays.Rows(counter).Cells(coloffset).ReadOnly = dgvDays.Columns(coloffset).HeaderText = dt.Rows(counter).Item("PatternDescription")
+                ' The tick is matched on the pattern ID held in the column Name, so only the
+                ' assigned pattern is ticked and locked.
+                dgvDays.Rows(counter).Cells(coloffset).Value = dgvDays.Columns(coloffset).Name = dt.Rows(counter).Item("DayPatternID").ToString
+                dgvDays.Rows(counter).Cells(coloffset).ReadOnly = dgvDays.Columns(coloffset).Name = dt.Rows(counter).Item("DayPatternID").ToString
             Next
 
         Next

@@ -25,7 +25,7 @@ Partial Public Class frmSetupWizard
             chkClone.HeaderText = CStr(drwPatterns("PatternDescription"))
             dgvDays.Columns.Add(chkClone)
         Next
-        Dim dtDays As DataTable = GetDatabaseTable("Select days.*,lessonpattern.* from days inner join lessonpattern on days.lessonpatternid = lessonpattern.lessonpatternid order by dayid", dcSchool)
+        Dim dtDays As DataTable = GetDatabaseTable("Select days.*,lessonpattern.*,days.lessonpatternid as DayPatternID from days inner join lessonpattern on days.lessonpatternid = lessonpattern.lessonpatternid order by dayid", dcSchool)
 
         For n As Integer = 0 To dtDays.Rows.Count - 1
             dgvDays.Rows.Add()
@@ -34,10 +34,10 @@ Partial Public Class frmSetupWizard
             dgvDays.Rows(n).Cells("DayID").Value = Val(dtDays.Rows(n)("dayid"))
             ' Start at 3 to skip the DaysID, Day and DayID columns.
             For o As Integer = 3 To dgvDays.Columns.Count - 1
-                ' Only the column whose header matches the day's pattern description is ticked,
-                ' and that cell is made read-only below. The other pattern cells stay editable.
-                dgvDays.Rows(n).Cells(o).Value = dgvDays.Columns(o).HeaderText = dtDays.Rows(n)("PatternDescription")
-                dgvDays.Rows(n).Cells(o).ReadOnly = dgvDays.Columns(o).HeaderText = dtDays.Rows(n)("PatternDescription")
+                ' Only the column whose Name holds the day's pattern ID is ticked, and that cell is
+                ' made read-only below. The other pattern cells stay editable.
+                dgvDays.Rows(n).Cells(o).Value = dgvDays.Columns(o).Name = dtDays.Rows(n)("DayPatternID").ToString
+                dgvDays.Rows(n).Cells(o).ReadOnly = dgvDays.Columns(o).Name = dtDays.Rows(n)("DayPatternID").ToString
             Next
         Next
 
