@@ -195,6 +195,7 @@ Partial Public Class frmSetupBasics
                     End If
                 Next
                 .Columns(0).ReadOnly = True
+                .Columns(1).ReadOnly = True
                 .CurrentCell = .Rows(0).Cells(1)
                 .Visible = True
             End If
