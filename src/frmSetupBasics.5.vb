@@ -26,6 +26,8 @@ Partial Public Class frmSetupBasics
     Private Sub dgvDayPattern_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDayPattern.CellValidated
         Dim fdmessage As String = ""
         Dim bError As Boolean = False
+        Dim iNeighbour As Integer = -1
+        Dim oNeighbour As Object = Nothing
         If e.RowIndex = -1 Then Exit Sub ' they selected the header row
         ' Nothing is checked or written until LoadedFlag is set.
         If LoadedFlag Then
@@ -46,6 +48,8 @@ Partial Public Class frmSetupBasics
                                     bError = False
                                     ' In continuous mode the previous finish is overwritten with
                                     ' no overlap check, so lessons always abut.
+                                    iNeighbour = e.RowIndex - 1
+                                    oNeighbour = .Rows(iNeighbour).Cells(e.ColumnIndex + 1).Value
                                     .Rows(e.RowIndex - 1).Cells(e.ColumnIndex + 1).Value = .Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                                 Else
                                     ' otherwise check no overlap or gap
@@ -58,6 +62,8 @@ Partial Public Class frmSetupBasics
                                 ' if finish time then set next lesson start to same
                                 If chkContinuous.Checked Then
                                     bError = False
+                                    iNeighbour = e.RowIndex + 1
+                                    oNeighbour = .Rows(iNeighbour).Cells(e.ColumnIndex - 1).Value
                                     .Rows(e.RowIndex + 1).Cells(e.ColumnIndex - 1).Value = .Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                                 Else
                                     'otherwise check no overlap or gap
@@ -89,6 +95,7 @@ Partial Public Class frmSetupBasics
                             MsgBox(fdmessage)
                             ' Exit before the update, so a rejected value is never saved.
                             .CurrentCell.Value = CurrentCellvalue
+                            If iNeighbour >= 0 Then .Rows(iNeighbour).Cells(7 - e.ColumnIndex).Value = oNeighbour
                             Exit Sub
                         End If
                         ' Grid column names double as field names in Lessons.
@@ -102,6 +109,7 @@ Partial Public Class frmSetupBasics
                 End Select
                 ' Column 0 holds the lessonsID key of the row.
                 ExecuteQuery("Update Lessons set " & sSQL & " WHERE lessonsID = " & .Rows(e.RowIndex).Cells(0).Value, dcSchool, True)
+                If iNeighbour >= 0 AndAlso sender Is dgvDayPattern Then ExecuteQuery("Update Lessons set " & .Columns(7 - e.ColumnIndex).Name & "= " & ToSqLTextOLE(.Rows(iNeighbour).Cells(7 - e.ColumnIndex).Value, "TimeSpan") & " WHERE lessonsID = " & .Rows(iNeighbour).Cells(0).Value, dcSchool, True)
                 If e.ColumnIndex = 6 Then
                     ' update background colours
                     Dim c As Integer = 0
@@ -168,14 +176,14 @@ Partial Public Class frmSetupBasics
     Private Sub dgvDayPattern_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvDayPattern.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' The current cell is selected, not the cell under the pointer.
-            dgvDayPattern.CurrentCell.Selected = True
+            If dgvDayPattern.CurrentCell IsNot Nothing Then dgvDayPattern.CurrentCell.Selected = True
             mnuLessons.Show(MousePosition + New Point(10, 0))
         End If
     End Sub
 
     Private Sub dgvDays_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvDays.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            dgvDays.CurrentCell.Selected = True
+            If dgvDays.CurrentCell IsNot Nothing Then dgvDays.CurrentCell.Selected = True
             mnuDays.Show(MousePosition + New Point(10, 0))
         End If
     End Sub
