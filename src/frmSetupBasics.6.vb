@@ -196,7 +196,7 @@ Partial Class frmSetupBasics
                                 Dim interval As Integer = rwCount - idx - 1
                                 ' Whole minutes only. For example, 100 minutes over 3 lessons
                                 ' gives 33 each, so the last lesson ends 1 minute early.
-                                Dim change As Integer = (currbreak - prevBreak).TotalMinutes / interval
+                                Dim change As Integer = CInt(Math.Floor((currbreak - prevBreak).TotalMinutes / interval))
 
                                 For i As Integer = 1 To interval
 

@@ -254,7 +254,7 @@ Partial Public Class frmSetupWizard
                         ' lessons gives 50 minutes each: 09:00-09:50 and 09:50-10:40. CInt rounds,
                         ' so a span that does not divide evenly leaves the last finish off the
                         ' next break's start.
-                        LessonLength = CInt(StartTime.Subtract(EndTime).TotalMinutes / TotalSlots)
+                        LessonLength = CInt(Math.Floor(StartTime.Subtract(EndTime).TotalMinutes / TotalSlots))
                         For i As Integer = 1 To TotalSlots
                             dgvDayPattern.Rows(StartPeriod + i).Cells("tStart").Value = Format(DateAdd(DateInterval.Minute, LessonLength * (i - 1), EndTime), "HH:mm")
                             ' Column index 3 is tStart and 4 is tFinish. These indexes must match
