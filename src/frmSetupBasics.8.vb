@@ -132,7 +132,7 @@ Partial Public Class frmSetupBasics
         q.Add(New QuestionStructure With {.InitialValue = Now.Date, .FinalValue = "", .QuestionLabel = "Start of Half Term", .Type = "D"c})
         q.Add(New QuestionStructure With {.InitialValue = Now.Date, .FinalValue = "", .QuestionLabel = "Finish of Half Term", .Type = "D"c})
         q.Add(New QuestionStructure With {.InitialValue = termlist(0), .FinalValue = termlist(0), .QuestionLabel = "School Term", .Type = "L"c, .OptionList = termlist})
-        q.Add(New QuestionStructure With {.InitialValue = termlist(0), .FinalValue = termlist(0), .QuestionLabel = "Start Week", .Type = "L"c, .OptionList = weeklist})
+        q.Add(New QuestionStructure With {.InitialValue = If(weeklist.Count > 0, weeklist(0), ""), .FinalValue = If(weeklist.Count > 0, weeklist(0), ""), .QuestionLabel = "Start Week", .Type = "L"c, .OptionList = weeklist})
 
         dlg.lblInstructions.Text = "Fill in the details of the half term."
         dlg.Text = "Half Term"
@@ -261,7 +261,11 @@ Partial Public Class frmSetupBasics
         If MsgBox("Are you sure you wish to remove Week " & vbCrLf & dgvr.Cells("Weekcode").Value, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Week Removal") = MsgBoxResult.Yes Then
             If FindRecords("Select * from Weeks where weeksid = " & dgvr.Cells("weeksid").Value, Database.dcSchool) > 0 Then
                 ExecuteQuery("Delete  from Weeks where weeksid   = " & dgvr.Cells("weeksid").Value, Database.dcSchool, False)
+                ExecuteQuery("Delete  from days where week = " & ToSqLTextOLE(dgvr.Cells("Weekcode").Value, "String"), Database.dcSchool, False)
             End If
+            FillWeeksColours()
+            LoadDayPatterns()
+            LoadDayGrid()
         End If
 
 

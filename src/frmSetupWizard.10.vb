@@ -225,8 +225,8 @@ Partial Public Class frmSetupWizard
         End With
         d.Add(t1Struct)
         With t1Struct
-            .InitialValue = t1(0)
-            .FinalValue = t1(0)
+            .InitialValue = If(w1.Count > 0, w1(0), "")
+            .FinalValue = If(w1.Count > 0, w1(0), "")
             .QuestionLabel = "Start Week"
             .Type = "L"
             .OptionList = w1
