@@ -95,7 +95,7 @@ Partial Public Class frmSetupBasics
 
         If (dgvTimetableDates.Columns(e.ColumnIndex).Name = "PM" Or dgvTimetableDates.Columns(e.ColumnIndex).Name = "AM") AndAlso IsDate(dgvTimetableDates.Rows(e.RowIndex).Cells("SchoolDate").Value) Then
             If dgvTimetableDates.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Then
-                ExecuteQuery("Insert into TimetableDates ( Schooldate,Sessions) VALUES( " & ToSqLTextOLE(dgvTimetableDates.Rows(e.RowIndex).Cells("SchoolDate").Value, "DAte") & "," & ToSqLTextOLE(dgvTimetableDates.Columns(e.ColumnIndex).Name, "String") & ")", dcSchool, False)
+                If FindRecords("Select * from TimetableDates where Schooldate = " & ToSqLTextOLE(dgvTimetableDates.Rows(e.RowIndex).Cells("SchoolDate").Value, "DAte") & " AND Sessions=" & ToSqLTextOLE(dgvTimetableDates.Columns(e.ColumnIndex).Name, "String"), dcSchool) = 0 Then ExecuteQuery("Insert into TimetableDates ( Schooldate,Sessions) VALUES( " & ToSqLTextOLE(dgvTimetableDates.Rows(e.RowIndex).Cells("SchoolDate").Value, "DAte") & "," & ToSqLTextOLE(dgvTimetableDates.Columns(e.ColumnIndex).Name, "String") & ")", dcSchool, False)
             Else
                 ExecuteQuery("Delete  from TimetableDates where Schooldate = " & ToSqLTextOLE(dgvTimetableDates.Rows(e.RowIndex).Cells("SchoolDate").Value, "DAte") & " AND Sessions=" & ToSqLTextOLE(dgvTimetableDates.Columns(e.ColumnIndex).Name, "String"), dcSchool, False)
             End If
