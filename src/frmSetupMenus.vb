@@ -345,7 +345,7 @@ Public Class frmSetupMenus
 
     Private Sub txtMenuName_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMenuName.Validated, txtMenuAdminFlags.Validated, cmbScreenMenu.SelectedIndexChanged
         Dim sMenuName As String = ""
-        Dim iMenuID As Integer = tvwMenus.SelectedNode.Name
+        Dim iMenuID As Integer = Val(tvwMenus.SelectedNode.Name)
         If iMenuID > 0 Then
             Select Case sender.name
                 Case "txtMenuName"
@@ -431,11 +431,11 @@ Public Class frmSetupMenus
             'Insert the new item into the database
             iParent = Val(tvwMenus.SelectedNode.Name)
             If iParent > 0 Then
-                Dim lValue As Integer = Val(LookUpInfo("select displayorder from newmenus where newmenusid=" _
-                             & iParent & " order by displayorder desc ", 0, 0, dcSchool) & "")
+                Dim lValue As Integer = Val(LookUpInfo("select displayorder from newmenus where parent=" _
+                             & ToSqLTextOLE(iParent, "String") & " order by displayorder desc ", 0, 0, dcSchool) & "")
                 If lValue = 0 Then
                     ' New menus start with privilege /255/254/, so they match the common filter.
-                    ' lValue is the displayorder read from the parent's own row.
+                    ' lValue is the highest displayorder among the parent's existing children.
                     ExecuteQuery("Insert into Newmenus ([Caption],[Parent],[displayorder],[image],[privilege],[menu]) values (" _
                         & ToSqLTextOLE(sName, "String") & "," & ToSqLTextOLE(iParent, "String") & ",0,0,'/255/254/','mnu')", dcSchool, False)
                 Else
@@ -504,7 +504,7 @@ Public Class frmSetupMenus
             tvwMenus.SelectedNode = tvwMenus.Nodes.Find(menuID, True)(0)
         End If
     End Sub
-    Private Sub clbButtonSecurity_ItemCheck(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clbButtonSecurity.SelectedValueChanged
+    Private Sub clbButtonSecurity_ItemCheck(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clbButtonSecurity.SelectedValueChanged, clbButtonSecurity.MouseUp, clbButtonSecurity.KeyUp
         Dim sSecurity As String
         Dim iButtonID As Integer = dgvButtons.CurrentRow.Cells("newbuttonsid").Value
         If iButtonID > 0 Then
@@ -524,10 +524,10 @@ Public Class frmSetupMenus
             End If
         End If
     End Sub
-    Private Sub clbMenuSecurity_ItemCheck(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clbMenuSecurity.SelectedValueChanged
+    Private Sub clbMenuSecurity_ItemCheck(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clbMenuSecurity.SelectedValueChanged, clbMenuSecurity.MouseUp, clbMenuSecurity.KeyUp
         Dim sSecurity As String
-        Dim iMenuID As Integer = tvwMenus.SelectedNode.Name
-        If tvwMenus.SelectedNode IsNot Nothing Then
+        Dim iMenuID As Integer
+        If tvwMenus.SelectedNode IsNot Nothing AndAlso tvwMenus.SelectedNode.Name <> "SecurityLevel" Then
             iMenuID = tvwMenus.SelectedNode.Name
             If clbMenuSecurity.CheckedItems.Count > 0 Then
                 sSecurity = "/"
@@ -650,11 +650,10 @@ Public Class frmSetupMenus
         Dim lSelRow As Integer = dgvButtons.CurrentRow.Index
         If dt.Rows.Count > 0 Then
             Dim lLevel As Integer
-            ' The sibling set is found from the security value of the staff row for stffcode.
+            ' The sibling set is found from the selected security level.
             ' Moving only reorders correctly when that set and its order match the rows shown in
             ' the grid.
-            lLevel = LookUpInfo("Select security from staff where stffcode=" _
-                         & ToSqLTextOLE(stffcode, "String"), 0, 0, dcSchool)
+            lLevel = CurrentSecurityLevel
 
             Dim dt1 As DataTable
             If chkIncludeCommon.Checked Then
@@ -777,6 +776,7 @@ Public Class frmSetupMenus
         Dim sSelect As String = "Select Security from staff where stffcode ="
         ' List items read "code: forename SURNAME", so the staff code is the text before the first
         ' colon. A staff code containing a colon would be cut short.
+        If lstStaff.SelectedItem Is Nothing Then Exit Sub
         Dim lValue As String = LookUpInfo(sSelect & ToSqLTextOLE(lstStaff.SelectedItem.ToString.Split(":")(0), "String"), 0, 0, dcSchool) & ""
 
         If lValue > "" Then
@@ -789,7 +789,7 @@ Public Class frmSetupMenus
             Else
                 ' A value without the slashed level is cleared only when it equals the level
                 ' exactly. Otherwise nothing is written.
-                If lValue <> CurrentSecurityLevel Then
+                If lValue <> CurrentSecurityLevel.ToString Then
                     Exit Sub
                 Else
                     lValue = ""
@@ -808,11 +808,12 @@ Public Class frmSetupMenus
 
 
         Dim sSelect As String = "Select Security from staff where stffcode ="
+        If lstStaffOther.SelectedItem Is Nothing Then Exit Sub
         Dim lValue As String = LookUpInfo(sSelect & ToSqLTextOLE(lstStaffOther.SelectedItem.ToString.Split(":")(0), "String"), 0, 0, dcSchool) & ""
         Dim lValues() As String
         Dim lucValue As String
         If lValue > "" Then
-            ' Adding rebuilds the value from its non-empty parts and then appends the level. For
+            ' Adding rebuilds the value from its non-empty parts and then appends the level if absent. For
             ' example, bare "2" plus level 3 becomes "/2/3/", and an empty value becomes "/3/".
             lValues = lValue.Split("/")
             lValue = "/"
@@ -821,7 +822,7 @@ Public Class frmSetupMenus
                     lValue = lValue & lucValue & "/"
                 End If
             Next
-            lValue = lValue & CurrentSecurityLevel & "/"
+            If Not lValue.Contains("/" & CurrentSecurityLevel & "/") Then lValue = lValue & CurrentSecurityLevel & "/"
         Else
             lValue = "/" & CurrentSecurityLevel & "/"
         End If
