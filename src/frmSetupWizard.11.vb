@@ -56,7 +56,7 @@ Partial Public Class frmSetupWizard
         Dim strArr() As String = {"FC", "BC"}
         ' Only the "FC" and "BC" columns open the colour change. Clicks on other cells are
         ' ignored.
-        If Array.IndexOf(strArr, dgvWeeksColours.Columns(e.ColumnIndex).Name) >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso Array.IndexOf(strArr, dgvWeeksColours.Columns(e.ColumnIndex).Name) >= 0 Then
             ChangeColours(sender, e)
         End If
     End Sub
