@@ -310,12 +310,16 @@ Partial Public Class frmSetupWizard
         Database.FillListControl(dlg.Controls("chkYears"), "Select distinct " & Database.SQLVal("registrationgroup", 0) & " from students where currentstudent=true ", Database.dcSchool, 0, New String() {})
         dlg.lblInstructions.Text = "Change Start, Finish and Publish Dates and choose which year groups are to be reviewed and then press OK"
         dlg.lblInstructions.Height = 60
-        ' Only input that passes both checks ends the loop, and the dialog result is not read.
+        ' Cancelling the dialog leaves without adding a review; otherwise only input that passes
+        ' both checks ends the loop.
         ' Start, Finish and Publish must fall in that order, though equal dates pass, and at least
         ' one year must be ticked.
         Do
             invalid = False
-            dlg.ShowDialog()
+            If dlg.ShowDialog() = DialogResult.Cancel Then
+                dlg.Dispose()
+                Exit Sub
+            End If
             If CType(dlg.Controls("calStart"), MonthCalendar).SelectionStart > CType(dlg.Controls("calFinish"), MonthCalendar).SelectionStart Or CType(dlg.Controls("calFinish"), MonthCalendar).SelectionStart > CType(dlg.Controls("calPublish"), MonthCalendar).SelectionStart Then
                 invalid = True
             End If
@@ -329,13 +333,14 @@ Partial Public Class frmSetupWizard
             years = years & yearGroup & "/"
         Next
         Database.ExecuteQuery("Insert into HTRDates ( startdate,EndDate,PublishDate,Years) values (" & Database.ToSqLText(CType(dlg.Controls("calStart"), MonthCalendar).SelectionStart, "DAte") & "," & Database.ToSqLText(CType(dlg.Controls("calFinish"), MonthCalendar).SelectionStart, "DAte") & "," & Database.ToSqLText(CType(dlg.Controls("calPublish"), MonthCalendar).SelectionStart, "DAte") & "," & Database.ToSqLTextOLE(years, "String") & ")", Database.dcSchool, False)
+        dlg.Dispose()
         LoadReviewsReports()
     End Sub
 
     Private Sub butReviewRemove_Click(sender As Object, e As EventArgs) Handles butReviewRemove.Click
         ' Column 0 holds HTRDatesID. The StartDate is shown only to identify the row in the
         ' prompt.
-        If dgvReviews.CurrentRow.Index >= 0 AndAlso MsgBox("Do you wish to remove the review dated " & Format(dgvReviews.CurrentRow.Cells("StartDate").Value, "dd MMMM yyyy") & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
+        If dgvReviews.CurrentRow IsNot Nothing AndAlso dgvReviews.CurrentRow.Index >= 0 AndAlso MsgBox("Do you wish to remove the review dated " & Format(dgvReviews.CurrentRow.Cells("StartDate").Value, "dd MMMM yyyy") & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
             Database.ExecuteQuery("Delete from HTRDates where HTRDatesID=" & dgvReviews.CurrentRow.Cells(0).Value, Database.dcSchool, False)
             LoadReviewsReports()
         End If
@@ -344,7 +349,7 @@ Partial Public Class frmSetupWizard
     Private Sub dgvHouseColour_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvHouseColour.CellClick
         ' Only the FC and BC columns open the colour change.
         Dim colourColumns() As String = {"FC", "BC"}
-        If Array.IndexOf(colourColumns, dgvHouseColour.Columns(e.ColumnIndex).Name) >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso Array.IndexOf(colourColumns, dgvHouseColour.Columns(e.ColumnIndex).Name) >= 0 Then
             ChangeColours(sender, e)
         End If
     End Sub
