@@ -1,15 +1,19 @@
 Partial Public Class frmSetupWizard
     Inherits SAForm
 
+    Private blnSchoolShown As Boolean
+
     ''' <summary>
     ''' This runs on every activation, not just the first, so all lists are refilled from the
-    ''' database each time the form regains focus.
+    ''' database each time the form regains focus. The school fields are filled only on the first.
     ''' </summary>
     Private Sub frmSetupWizard_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
         Dim thisSchool As DataTable, strYear As String
         thisSchool = GetDatabaseTable("Select * FROM CurrentSchool", dcSchool)
         ' An empty CurrentSchool table means no school has been saved yet, so the wizard starts
         ' with default authority values.
+        If Not blnSchoolShown Then
+        blnSchoolShown = True
         If thisSchool.Rows.Count = 0 Then
             MsgBox("New school. Please supply all relevant information")
             If optPrivate.Checked Then
@@ -41,6 +45,7 @@ Partial Public Class frmSetupWizard
                 Next
                 strYear = Mid(strYear, InStr(strYear, "/") + 1)
             End If
+        End If
         End If
         ' This calls the click handler directly, with rbLogo as sender, to apply the logo option's
         ' state.
