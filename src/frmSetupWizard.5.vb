@@ -20,6 +20,8 @@ Partial Public Class frmSetupWizard
         Dim lTotalMinutes As Integer
         Dim wrongtime As Boolean = False
         Dim strerror As String = ""
+        Dim iNeighbour As Integer = -1
+        Dim strNeighbour As String = ""
 
         If e.RowIndex = -1 Then Exit Sub
         If LoadedFlag Then
@@ -40,6 +42,8 @@ Partial Public Class frmSetupWizard
                             ' start, so no overlap check is needed.
                             If chkContinuous.Checked Then
                                 wrongtime = False
+                                iNeighbour = e.RowIndex - 1
+                                strNeighbour = dgv.Rows(iNeighbour).Cells(e.ColumnIndex + 1).Value & ""
                                 dgv.Rows(e.RowIndex - 1).Cells(e.ColumnIndex + 1).Value = dgv.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                             Else
                                 ' An equal time is allowed, so a lesson may start exactly when the
@@ -52,6 +56,8 @@ Partial Public Class frmSetupWizard
                         ElseIf e.ColumnIndex = 4 And e.RowIndex < dgv.Rows.Count - 1 Then
                             If chkContinuous.Checked Then
                                 wrongtime = False
+                                iNeighbour = e.RowIndex + 1
+                                strNeighbour = dgv.Rows(iNeighbour).Cells(e.ColumnIndex - 1).Value & ""
                                 dgv.Rows(e.RowIndex + 1).Cells(e.ColumnIndex - 1).Value = dgv.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                             Else
                                 If TimeValue(dgv.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) > TimeValue(dgv.Rows(e.RowIndex + 1).Cells(e.ColumnIndex - 1).Value) Then
@@ -82,6 +88,7 @@ Partial Public Class frmSetupWizard
                         ' Restoring the old value and leaving here means nothing is written to the
                         ' database.
                         dgv.CurrentCell.Value = CurrentCellvalue
+                        If iNeighbour >= 0 Then dgv.Rows(iNeighbour).Cells(7 - e.ColumnIndex).Value = strNeighbour
                         Exit Sub
                     End If
                     strQuery = dgv.Columns(e.ColumnIndex).Name & "= " & ToSqLTextOLE(dgv.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, "TimeSpan")
@@ -92,6 +99,9 @@ Partial Public Class frmSetupWizard
                     Exit Sub
             End Select
             ExecuteQuery("Update Lessons set " & strQuery & " WHERE lessonsID = " & dgv.Rows(e.RowIndex).Cells(0).Value, dcSchool, True)
+            If iNeighbour >= 0 AndAlso sender Is dgvDayPattern Then
+                ExecuteQuery("Update Lessons set " & dgv.Columns(7 - e.ColumnIndex).Name & "= " & ToSqLTextOLE(dgv.Rows(iNeighbour).Cells(7 - e.ColumnIndex).Value, "TimeSpan") & " WHERE lessonsID = " & dgv.Rows(iNeighbour).Cells(0).Value, dcSchool, True)
+            End If
             ' Changing a break flag restyles every row. Shading alternates only across non-break
             ' rows, so in lesson, break, lesson the two lessons get stLessonsAlternate and then
             ' stLessons.
