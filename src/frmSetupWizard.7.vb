@@ -20,8 +20,8 @@ Partial Public Class frmSetupWizard
             ' A new Excel instance is started for every load. Quit after the Try runs even when
             ' the load fails, because the Catch only shows the message.
             Dim ExcelObj = New Microsoft.Office.Interop.Excel.Application
-            Dim xlWorkSheet1 As Microsoft.Office.Interop.Excel.Worksheet
-            Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook
+            Dim xlWorkSheet1 As Microsoft.Office.Interop.Excel.Worksheet = Nothing
+            Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook = Nothing
 
             Database.FreezeControl(dgv)
             Database.FreezeControl(clb)
@@ -61,7 +61,7 @@ Partial Public Class frmSetupWizard
                 Dim columns As Integer = xlWorkSheet1.Range("A1").SpecialCells(Microsoft.Office.Interop.Excel.XlCellType.xlCellTypeLastCell).Column
 
                 If CurrentTable > "" Then
-                    If xlWorkSheet1.Rows.Count > 2 Then
+                    If rows > 1 Then
                         ' set columns of DGV
                         dgv.Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "Select"})
                         ' set dgv rows to match sheet rows
@@ -90,6 +90,7 @@ Partial Public Class frmSetupWizard
                                 Dim drSchemaReaderCol As OleDb.OleDbDataReader
                                 drSchemaReaderCol = cmd.ExecuteReader()
                                 Dim schemaTableCol As DataTable = drSchemaReaderCol.GetSchemaTable
+                                drSchemaReaderCol.Close()
 
                                 If schemaTableCol.Rows.Count > 0 Then
                                     dgv.Rows(rows - 2).Cells(col).value = schemaTableCol.Rows(0)("DataType").ToString
@@ -122,7 +123,13 @@ Partial Public Class frmSetupWizard
             End Try
 
             ' Clean up.
+            If xlWorkSheet1 IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(xlWorkSheet1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlWorkSheet1)
+            If xlWorkBook IsNot Nothing Then
+                xlWorkBook.Close(False)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlWorkBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlWorkBook)
+            End If
             ExcelObj.Quit()
+            If System.Runtime.InteropServices.Marshal.IsComObject(ExcelObj) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelObj)
             Database.UnFreezeControl(dgv)
             Database.UnFreezeControl(clb)
 
@@ -292,7 +299,7 @@ Partial Public Class frmSetupWizard
     End Sub
 
     Private Sub optState_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optState.CheckedChanged
-        If sender Is optState Then
+        If optState.Checked Then
             SetupLists()
         Else
             cmbLA.Items.Clear()
