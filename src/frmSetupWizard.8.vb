@@ -26,7 +26,7 @@ Partial Public Class frmSetupWizard
         If Not (cmbSchool.Text = "[Choose a school number]") Then
             dt = Database.GetDatabaseTable("Select * from SchoolList where LEA= " & Val(cmbLA.Text & "") & " AND Estab = " & Val(cmbSchool.Text & ""), Database.dcSchool)
             'if independent then clear out all fields
-            If cmbSchool.Text = "Private" Or dt Is Nothing Then 'This is a rather odd error. I have tried a coalesce(false) in the SQL and no avail. Unbelievable!
+            If cmbSchool.Text = "Private" Or cmbSchool.Text = "Independent" Or dt Is Nothing Then 'This is a rather odd error. I have tried a coalesce(false) in the SQL and no avail. Unbelievable!
                 'it is an independent school so clear out all the fields. Ensure school is committed to database.
                 For i = 1 To 7
                     gbSchool.Controls("txtSchool" & i).Text = ""
@@ -102,7 +102,7 @@ Partial Public Class frmSetupWizard
             ' later File.Copy can overwrite it. Any failure, including no selected row, just
             ' blanks the preview.
             fs = New System.IO.FileStream(Application.StartupPath & "\pictures\maps\".Replace("\", IO.Path.DirectorySeparatorChar) & Database.LookUpInfo("Select Filename from map where mapid = " & lMaps(clbMaps.SelectedIndex), 0, 0, Database.dcSchool), System.IO.FileMode.Open)
-            img = Image.FromStream(fs)
+            img = New Bitmap(Image.FromStream(fs))
             fs.Close()
             pbMaps.Image = img
         Catch ex As Exception
@@ -119,7 +119,7 @@ Partial Public Class frmSetupWizard
     ''' Reading sender.name is late bound.
     ''' </summary>
     Private Sub rbFooter_Click(sender As Object, e As EventArgs) Handles rbFooter.Click, rbHeader.Click, rbLogo.Click
-        Dim fs As System.IO.FileStream
+        Dim fs As System.IO.FileStream = Nothing
         Dim img As Image
         With pbLogos
             Try
@@ -129,23 +129,24 @@ Partial Public Class frmSetupWizard
                 Select Case sender.name
                     Case "rbLogo"
                         fs = New System.IO.FileStream(Application.StartupPath & "\pictures\letters\logo.png", System.IO.FileMode.Open)
-                        img = Image.FromStream(fs)
+                        img = New Bitmap(Image.FromStream(fs))
                         fs.Close()
                         .Image = img
                     Case "rbHeader"
                         fs = New System.IO.FileStream(Application.StartupPath & "\pictures\letters\header.png", System.IO.FileMode.Open)
-                        img = Image.FromStream(fs)
+                        img = New Bitmap(Image.FromStream(fs))
                         fs.Close()
                         .Image = img
                     Case "rbFooter"
                         fs = New System.IO.FileStream(Application.StartupPath & "\pictures\letters\footer.png", System.IO.FileMode.Open)
-                        img = Image.FromStream(fs)
+                        img = New Bitmap(Image.FromStream(fs))
                         fs.Close()
                         .Image = img
                     Case Else
                         .Image = Nothing
                 End Select
             Catch ex As Exception
+                If Not fs Is Nothing Then fs.Close()
                 .Image = Nothing
             End Try
         End With
@@ -210,6 +211,7 @@ Partial Public Class frmSetupWizard
 #Region "Maps"
     Private Sub pbMaps_Click(sender As Object, e As EventArgs) Handles pbMaps.Click
         Dim dg As DialogResult
+        If clbMaps.SelectedIndex < 0 Then Exit Sub
         With ofdPictures
             .InitialDirectory = Application.StartupPath
             .FileName = ""
@@ -282,7 +284,7 @@ Partial Public Class frmSetupWizard
                     End If
 
                 End If
-            Else
+            ElseIf clbMaps.SelectedIndex >= 0 Then
                 If MsgBox("Are you sure you wish to remove the map " & clbMaps.SelectedItem, MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Map removal") = MsgBoxResult.Yes Then
                     Dim x As Integer
                     ' The position is kept before the refill so a nearby row can be selected
