@@ -22,12 +22,11 @@ Public Class frmStaffDetentionsEnter
         If lstYear.Items.Count > 0 Then
             ' This starts a cascade: year, then lstFilter1, then the student list.
             lstYear.SelectedIndex = 0    ' Will fire lstyear selectedindexchanged event 
-            dtpDetention.Value = Now.Date
-            dtpMoveDate.Value = Now.Date
-            dgvDetentions.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCells
-            PopulateExistingDetentions(System.Environment.UserName)
-
         End If
+        dtpDetention.Value = Now.Date
+        dtpMoveDate.Value = Now.Date
+        dgvDetentions.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCells
+        PopulateExistingDetentions(System.Environment.UserName)
 
     End Sub
 
@@ -140,7 +139,8 @@ Public Class frmStaffDetentionsEnter
                             End If
                             ExecuteQuery("INSERT INTO Detentions (Studcode,Stffcode,DateGiven,Reason,type) VALUES (" & "'" & studno & "','" & Replace(stfcode, "'", "''") & "'," & ToSqLTextOLE(Format(dtpDetention.Value, "yyyy-MM-dd"), "Date") & ",'" & Replace(txtReason.Text, "'", "''") & "'," & ToSqLTextOLE(dettype, "String") & ")", dcSchool, False)
                             success = success & detcode & vbNewLine
-                        Case 2
+                        Case Else
+                            ExecuteQuery("INSERT INTO Detentions (Studcode,Stffcode,DateGiven,Reason,type) VALUES (" & "'" & studno & "','" & Replace(stfcode, "'", "''") & "'," & ToSqLTextOLE(Format(dtpDetention.Value, "yyyy-MM-dd"), "Date") & ",'" & Replace(txtReason.Text, "'", "''") & "'," & ToSqLTextOLE(dettype, "String") & ")", dcSchool, False)
                             success = success & detcode & vbNewLine
                     End Select
                 Case "L", "W"
