@@ -22,6 +22,7 @@ Public Class frmStaffEmails
     Private Sub lstEmails_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstEmails.SelectedIndexChanged
         ' l holds the emaillogID of each list row in the same order, so it must be refilled every
         ' time lstEmails is.
+        If lstEmails.SelectedIndex < 0 Then Exit Sub
         curID = l(lstEmails.SelectedIndex)
         ' Only the last temp file is tracked. A failed delete is ignored so the next message still
         ' shows.
@@ -39,14 +40,14 @@ Public Class frmStaffEmails
                 ' The "hh" in the name is a 12-hour clock, so names can repeat within a minute or
                 ' twelve hours apart. The StreamWriter then overwrites that file.
                 curfile = My.Computer.FileSystem.CurrentDirectory & "\TempWebFolder\TempWeb" & stffcode & Format(Now, "ddMMMyyyy-hhmm") & ".html"
-                Dim sw As New IO.StreamWriter(curfile)
-                sw.Write(LookUpInfo("Select messagecontent from emaillog where emaillogid= " & curID, 0, 0, dcSchool) & "")
-                sw.Close()
+                Using sw As New IO.StreamWriter(curfile)
+                    sw.Write(LookUpInfo("Select messagecontent from emaillog where emaillogid= " & curID, 0, 0, dcSchool) & "")
+                End Using
                 WebBrowser1.Navigate(curfile)
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Staff Emails", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -71,6 +72,7 @@ Public Class frmStaffEmails
                         dt(j) = t.Rows(j).Item("d")
                         calDate.AddBoldedDate(dt(j))
                     Next
+                    calDate.UpdateBoldedDates()
 
                 End If
             Case "A"
