@@ -10,11 +10,14 @@ Public Class frmStaffKASetup
     Dim currentKADID As Integer
 
     ''' <summary>
-    ''' Runs on every activation, not only the first, and reselects the first subject each time.
+    ''' Runs on the first activation only and selects the first subject.
     ''' StartFlag "A" lists all academic subjects; "F" and "D" list only subjects whose faculty or
     ''' department is headed by stffcode.
     ''' </summary>
     Private Sub frmStaffKASetup_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+        Static activatedOnce As Boolean
+        If activatedOnce Then Exit Sub
+        activatedOnce = True
         Select Case StartFlag
             Case "A"
 
@@ -288,6 +291,7 @@ Public Class frmStaffKASetup
             gbNCDescriptors.Visible = False
             butStrandRemove.Enabled = False
         End If
+        FillKANC()
     End Sub
 
     Private Sub lstKAs_MouseDoubleClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles lstKAs.MouseDoubleClick
@@ -397,7 +401,7 @@ Public Class frmStaffKASetup
 
         selyear = LookUpInfo("Select Year from kad where kadid=" & currentKADID, 0, 0, dcSchool)
         selpos = currentKADID
-        kad = GetDatabaseTable("Select * from kad where subject=" & ToSqLTextOLE(currentsubject, "String") & " AND year = " & ToSqLTextOLE(selyear, "String") & " order by KAIndex,Description", dcSchool)
+        kad = GetDatabaseTable("Select * from kad where subject=" & ToSqLTextOLE(currentsubject, "String") & " AND year = " & ToSqLTextOLE(selyear, "String") & " order by KAIndex,KADID", dcSchool)
         If kad.Rows.Count > 0 Then
             For currentID = 0 To kad.Rows.Count - 1
                 If kad.Rows(currentID).Item("kadid") = currentKADID Then
@@ -457,7 +461,7 @@ Public Class frmStaffKASetup
         Dim currentID As Integer
 
         selpos = currentstrandID
-        ncs = GetDatabaseTable("Select * from NCStrand where subject=" & ToSqLTextOLE(currentsubject, "String") & "  order by NCIndex,Strand", dcSchool)
+        ncs = GetDatabaseTable("Select * from NCStrand where subject=" & ToSqLTextOLE(currentsubject, "String") & "  order by NCIndex,Strand,NCStrandID", dcSchool)
         If ncs.Rows.Count > 0 Then
             For currentID = 0 To ncs.Rows.Count - 1
                 If ncs.Rows(currentID).Item("NCStrandID") = currentstrandID Then
@@ -563,7 +567,7 @@ Public Class frmStaffKASetup
 
     Private Sub butNCImport_Click(sender As Object, e As EventArgs) Handles butNCStrandImport.Click, butNCDescriptorImport.Click, butKADImport.Click, butKADescriptorImport.Click
 
-        ofdImport.ShowDialog()
+        If ofdImport.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         Dim headings(), fields() As String
         Dim fieldname As String
         Dim fieldvalues As String
@@ -603,6 +607,7 @@ Public Class frmStaffKASetup
         Dim mysheet As Microsoft.Office.Interop.Excel.Worksheet
         Dim myworkbook As Microsoft.Office.Interop.Excel.Workbook
         Dim column As Integer
+        Try
 
 
         ' A file that fails to open is reported and skipped; the other files are still imported.
@@ -686,7 +691,13 @@ Public Class frmStaffKASetup
                 Next
             Next
         End If
-        xlapp.Quit()
+        Finally
+            Do While xlapp.Workbooks.Count > 0
+                xlapp.Workbooks(1).Close(False)
+            Loop
+            xlapp.Quit()
+            If System.Runtime.InteropServices.Marshal.IsComObject(xlapp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlapp)
+        End Try
         ' Reloads whichever view shows the table just imported.
         Select Case oldtablename
             Case "NCStrand"
