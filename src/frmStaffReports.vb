@@ -24,10 +24,13 @@ Public Class frmStaffReports
     Dim PreferName As String
 
     Dim sublist As New List(Of Integer)
+    Dim loadedonce As Boolean
 
 
     Private Sub frmStaffReports_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Reloaded on every activation. Setting SelectedIndex raises
+        If loadedonce Then Exit Sub
+        loadedonce = True
+        ' Loaded on the first activation only. Setting SelectedIndex raises
         ' cmbBanks_SelectedIndexChanged, which loads the statements. banklist holds the category
         ' IDs in item order.
         Database.FillListControlwithID(cmbBanks, "Select distinct statementcategoryID, statementcategory from statementcategory where stffcode=" & ToSqLTextOLE(stffcode, "String") & " order by statementcategory", dcSchool, 1, banklist)
@@ -87,6 +90,7 @@ Public Class frmStaffReports
             CloseFlag = True
         End If
 
+        Dim strTitle As String = Me.Text
         Me.Text = "Loading Dictionary. Please wait "
         'BUILD THE SPELL CHECKER Array
         Try
@@ -98,7 +102,7 @@ Public Class frmStaffReports
         Catch ex As Exception
 
         End Try
-        Me.Text = "Annual Reports"
+        Me.Text = strTitle
 
         ' Marks spelling in the loaded comment once the dictionary is ready.
         Call txtReports4_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
@@ -563,8 +567,9 @@ Public Class frmStaffReports
         Dim r As Integer()
         l = txtReports4.SelectionLength
         p = txtReports4.SelectionStart
-        ' p is 0-based, so the scan starts at the character just before the caret.
-        r = FindCurrentWordEdges(p)
+        ' p is 0-based and the scan counts from 1, so p + 1 starts it at the character after the
+        ' caret, as in the click handler.
+        r = FindCurrentWordEdges(p + 1)
         If r(0) = 0 And r(1) = 0 Then
             Exit Sub
         End If
@@ -696,12 +701,12 @@ Public Class frmStaffReports
 
     Private Sub txtReports4_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtReports4.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            If Me.txtReports4.SelectionFont.Underline Then mnuSpell.Show()
+            If Me.txtReports4.SelectionColor.ToArgb = Color.Red.ToArgb Then mnuSpell.Show()
         End If
     End Sub
     Private Sub miAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miAdd.Click
-        ' Passes the 0-based SelectionStart, unlike the click handler, which adds 1.
-        currentword = FindCurrentWord(Me.txtReports4.SelectionStart)
+        ' Adds 1 to the 0-based SelectionStart, as the click handler does.
+        currentword = FindCurrentWord(Me.txtReports4.SelectionStart + 1)
         If currentword > "" And Not spellcheckfunctions.SpellCheck(currentword) Then
             ' Grows the in-memory dictionary by one and stores the word in lower case. The word is
             ' also appended to dictionary3.txt in the current working directory, and the array is
@@ -847,14 +852,16 @@ Public Class frmStaffReports
 
         If Me.lstStatements.SelectedIndex > 0 Then
             Dim Y As Integer = Me.lstStatements.SelectedIndex
+            Dim thisno As Integer = Val(Me.lstStatements.Items(Y).ToString)
+            Dim otherno As Integer = Val(Me.lstStatements.Items(Y - 1).ToString)
             ' Swaps the selected statement with the one above. The selected row is parked at
             ' orderno 255 first, because otherwise the second update would also catch the row just
-            ' moved. For index 3: row 3 becomes 255, row 2 becomes 3, then 255 becomes 2. List
-            ' positions are used as orderno, so this relies on orderno running 0, 1, 2 ... in list
-            ' order, and on no statement really having orderno 255.
-            Database.ExecuteQuery("Update statements set orderno =255 where orderno = " & Me.lstStatements.SelectedIndex & " AND categoryid= " & currentbank, dcSchool, False)
-            Database.ExecuteQuery("Update statements set orderno =" & Me.lstStatements.SelectedIndex & "  where orderno = " & Me.lstStatements.SelectedIndex - 1 & " AND categoryid= " & currentbank, dcSchool, False)
-            Database.ExecuteQuery("Update statements set orderno =" & Me.lstStatements.SelectedIndex - 1 & " where orderno = 255 AND categoryid= " & currentbank, dcSchool, False)
+            ' moved. For ordernos 3 and 2: 3 becomes 255, 2 becomes 3, then 255 becomes 2. The
+            ' ordernos are read from the "NN: " prefix of the two items, so gaps in orderno do no
+            ' harm; this relies on no statement really having orderno 255.
+            Database.ExecuteQuery("Update statements set orderno =255 where orderno = " & thisno & " AND categoryid= " & currentbank, dcSchool, False)
+            Database.ExecuteQuery("Update statements set orderno =" & thisno & "  where orderno = " & otherno & " AND categoryid= " & currentbank, dcSchool, False)
+            Database.ExecuteQuery("Update statements set orderno =" & otherno & " where orderno = 255 AND categoryid= " & currentbank, dcSchool, False)
 
 
             ' Reloading the list loses the selection, so the moved statement is selected again at
@@ -866,13 +873,15 @@ Public Class frmStaffReports
     End Sub
 
     Private Sub butDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDown.Click
-        If Me.lstStatements.SelectedIndex < Me.lstStatements.Items.Count - 1 Then
+        If Me.lstStatements.SelectedIndex >= 0 AndAlso Me.lstStatements.SelectedIndex < Me.lstStatements.Items.Count - 1 Then
             Dim Y As Integer = Me.lstStatements.SelectedIndex
-            ' Same three-step swap as butUp_Click, with the row below. For index 3: row 3 becomes
-            ' 255, row 4 becomes 3, then 255 becomes 4.
-            Database.ExecuteQuery("Update statements set orderno =255 where orderno = " & Me.lstStatements.SelectedIndex & " AND categoryid= " & currentbank, dcSchool, False)
-            Database.ExecuteQuery("Update statements set orderno =" & Me.lstStatements.SelectedIndex & "  where orderno = " & Me.lstStatements.SelectedIndex + 1 & " AND categoryid= " & currentbank, dcSchool, False)
-            Database.ExecuteQuery("Update statements set orderno =" & Me.lstStatements.SelectedIndex + 1 & " where orderno = 255 AND categoryid= " & currentbank, dcSchool, False)
+            Dim thisno As Integer = Val(Me.lstStatements.Items(Y).ToString)
+            Dim otherno As Integer = Val(Me.lstStatements.Items(Y + 1).ToString)
+            ' Same three-step swap as butUp_Click, with the row below. For ordernos 3 and 4: 3
+            ' becomes 255, 4 becomes 3, then 255 becomes 4.
+            Database.ExecuteQuery("Update statements set orderno =255 where orderno = " & thisno & " AND categoryid= " & currentbank, dcSchool, False)
+            Database.ExecuteQuery("Update statements set orderno =" & thisno & "  where orderno = " & otherno & " AND categoryid= " & currentbank, dcSchool, False)
+            Database.ExecuteQuery("Update statements set orderno =" & otherno & " where orderno = 255 AND categoryid= " & currentbank, dcSchool, False)
 
 
             Call cmbBanks_SelectedIndexChanged(sender, e)
