@@ -27,15 +27,18 @@ Public Class frmStaffUCAS
     ''' classesid values in the same order as the items in lstSubjects.
     ''' </summary>
     Dim sublist As New List(Of Integer)
+    Dim formactivated As Boolean
 
 
 #Region "Form Management"
 
     ''' <summary>
-    ''' Runs on every activation, not just the first. It reloads the categories and classes and
+    ''' Runs on the first activation only. It loads the categories and classes and
     ''' resets both Hide toggles.
     ''' </summary>
     Private Sub frmStaffReports_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+        If formactivated Then Exit Sub
+        formactivated = True
 
         FillListControlwithID(cmbBanks, "Select distinct statementcategoryID, statementcategory from statementcategory where stffcode=" & ToSqLTextOLE(stffcode, "String") & " order by statementcategory", dcSchool, 1, banklist)
 
@@ -95,7 +98,7 @@ Public Class frmStaffUCAS
         ' which collapses the lower panel and changes both captions to "Show".
         chkHideStatements.Checked = False
         chkHideReviews.Checked = False
-        Me.Text = "UCAS Subject References"
+        If StartFlag = "S" Then Me.Text = "UCAS Subject References"
         ' Passing a made-up KeyUp event runs the spell-check colouring without a key press. The
         ' same call is used after every programmatic change to txtReports2.
         txtReports4_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
@@ -239,33 +242,14 @@ Public Class frmStaffUCAS
 
                 Dim start As Integer = 0
 
-                .Text &= "CAP: "
-                .SelectionStart = .TextLength
-                .SelectionLength = 1
-                .SelectionColor = Color.Red
-
-                .Text &= repdt.Rows(0).Item("Attainment")
-                .SelectionStart = .TextLength
-                .SelectionLength = 1
-                .SelectionColor = Color.Black
-
-
-                .Text &= " Eff: "
-                .SelectionStart = .TextLength
-                .SelectionLength = 1
-                .SelectionColor = Color.Red
-
-                .Text &= repdt.Rows(0).Item("Effort")
-                .SelectionStart = .TextLength
-                .SelectionLength = 1
-                .SelectionColor = Color.Black
-
-                .Text &= vbCrLf & "Comment: "
-                .SelectionStart = .TextLength
-                .SelectionLength = 1
-                .SelectionColor = Color.Red
-
-                .Text &= repdt.Rows(0).Item("Comment")
+                ' Each Text assignment resets the colours, so the text is set once and then each value
+                ' after its label is coloured red.
+                .Text = "CAP: " & repdt.Rows(0).Item("Attainment") & " Eff: " & repdt.Rows(0).Item("Effort") & vbCrLf & "Comment: " & repdt.Rows(0).Item("Comment")
+                For Each value As String In New String() {repdt.Rows(0).Item("Attainment") & "", repdt.Rows(0).Item("Effort") & "", repdt.Rows(0).Item("Comment") & ""}
+                    start = .Text.IndexOf(": ", start) + 2
+                    .Select(start, value.Length)
+                    .SelectionColor = Color.Red
+                Next
             End With
         End If
 
@@ -565,8 +549,8 @@ Public Class frmStaffUCAS
     Private Sub lstSpell_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles lstSpell.MouseDoubleClick
         Dim sl As Integer = txtReports2.SelectionLength
         Dim ss As Integer = txtReports2.SelectionStart
-        ' ss is the 0-based caret used directly as the 1-based scan start.
-        Dim x() As Integer = FindCurrentWordEdges(ss)
+        ' The +1 turns the 0-based caret into the 1-based scan start.
+        Dim x() As Integer = FindCurrentWordEdges(ss + 1)
         If x(0) = 0 And x(1) = 0 Then Exit Sub
         With lstSpell
             If .Items.Count > 0 Then
@@ -655,7 +639,7 @@ Public Class frmStaffUCAS
 
                 ' Renumbers the existing orderno values to 0..n-1 so the new statement can take n.
                 ' For example, 0, 2, 5 become 0, 1, 2 and the new statement gets 3. Up and Down
-                ' rely on orderno equalling the list index.
+                ' read orderno from the list text.
                 dt = GetDatabaseTable("select * from statements where categoryID = " & ToSqLTextOLE(CStr(currentcategory), "integer") & "  order by orderno", dcSchool)
                 If dt.Rows.Count > 0 Then
                     For t As Integer = 0 To dt.Rows.Count - 1
@@ -696,7 +680,7 @@ Public Class frmStaffUCAS
 
     Private Sub txtReports4_MouseDown(sender As Object, e As MouseEventArgs) Handles txtReports2.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            If txtReports2.SelectionFont.Underline Then
+            If txtReports2.SelectionColor.ToArgb = Color.Red.ToArgb Then
                 mnuSpell.Show()
             End If
         End If
@@ -708,7 +692,7 @@ Public Class frmStaffUCAS
     ''' after the new entry is placed at the end.
     ''' </summary>
     Private Sub miAdd_Click(sender As Object, e As EventArgs) Handles miAdd.Click
-        currentword = FindCurrentWord(txtReports2.SelectionStart)
+        currentword = FindCurrentWord(txtReports2.SelectionStart + 1)
         If currentword > "" And Not SpellCheck(currentword) Then
             ReDim Preserve frmMenu.strDictArray(0 To frmMenu.strDictArray.Length)
             frmMenu.strDictArray(frmMenu.strDictArray.Length - 1) = StrConv(currentword, vbLowerCase)
@@ -857,7 +841,7 @@ Public Class frmStaffUCAS
 
     ''' <summary>
     ''' Swaps the selected statement with the one above by orderno, parking it at 255 during the
-    ''' swap. For index 3: 3 becomes 255, 2 becomes 3, then 255 becomes 2. No real statement in the
+    ''' swap. For ordernos 3 and 2: 3 becomes 255, 2 becomes 3, then 255 becomes 2. No real statement in the
     ''' category may use 255.
     ''' </summary>
     Private Sub butUp_Click(sender As System.Object, e As System.EventArgs) Handles butUp.Click
@@ -866,9 +850,9 @@ Public Class frmStaffUCAS
         Dim locofrecord As Integer = lstStatements.SelectedIndex
 
 
-        ExecuteQuery("Update statements set orderno =255 where orderno = " & lstStatements.SelectedIndex & " AND categoryid= " & currentbank, dcSchool, False)
-        ExecuteQuery("Update statements set orderno =" & lstStatements.SelectedIndex & "  where orderno = " & lstStatements.SelectedIndex - 1 & " AND categoryid= " & currentbank, dcSchool, False)
-        ExecuteQuery("Update statements set orderno =" & lstStatements.SelectedIndex - 1 & " where orderno = 255 AND categoryid= " & currentbank, dcSchool, False)
+        ExecuteQuery("Update statements set orderno =255 where orderno = " & Val(lstStatements.Items(locofrecord).ToString) & " AND categoryid= " & currentbank, dcSchool, False)
+        ExecuteQuery("Update statements set orderno =" & Val(lstStatements.Items(locofrecord).ToString) & "  where orderno = " & Val(lstStatements.Items(locofrecord - 1).ToString) & " AND categoryid= " & currentbank, dcSchool, False)
+        ExecuteQuery("Update statements set orderno =" & Val(lstStatements.Items(locofrecord - 1).ToString) & " where orderno = 255 AND categoryid= " & currentbank, dcSchool, False)
 
 
         ' The reload clears the selection, so the moved item is selected again below.
@@ -879,14 +863,14 @@ Public Class frmStaffUCAS
 
     Private Sub butDown_Click(sender As System.Object, e As System.EventArgs) Handles butDown.Click
         ' Does nothing when the last item is selected.
-        If lstStatements.SelectedIndex > lstStatements.Items.Count - 2 Then Exit Sub
+        If lstStatements.SelectedIndex < 0 OrElse lstStatements.SelectedIndex > lstStatements.Items.Count - 2 Then Exit Sub
 
         Dim locofrecord As Integer = lstStatements.SelectedIndex
 
 
-        ExecuteQuery("Update statements set orderno =255 where orderno = " & lstStatements.SelectedIndex & " AND categoryid= " & currentbank, dcSchool, False)
-        ExecuteQuery("Update statements set orderno =" & lstStatements.SelectedIndex & "  where orderno = " & lstStatements.SelectedIndex + 1 & " AND categoryid= " & currentbank, dcSchool, False)
-        ExecuteQuery("Update statements set orderno =" & lstStatements.SelectedIndex + 1 & " where orderno = 255 AND categoryid= " & currentbank, dcSchool, False)
+        ExecuteQuery("Update statements set orderno =255 where orderno = " & Val(lstStatements.Items(locofrecord).ToString) & " AND categoryid= " & currentbank, dcSchool, False)
+        ExecuteQuery("Update statements set orderno =" & Val(lstStatements.Items(locofrecord).ToString) & "  where orderno = " & Val(lstStatements.Items(locofrecord + 1).ToString) & " AND categoryid= " & currentbank, dcSchool, False)
+        ExecuteQuery("Update statements set orderno =" & Val(lstStatements.Items(locofrecord + 1).ToString) & " where orderno = 255 AND categoryid= " & currentbank, dcSchool, False)
 
 
         cmbBanks_SelectedIndexChanged(sender, e)
