@@ -167,7 +167,8 @@ Partial Public Class frmStudentsShow
             For i = 1 To ContactExtraTable.Rows.Count
                 If tabContacts.Controls("gbContactExtra").Controls("ContactExtra" & CStr(i)).GetType.Name = "CheckBox" Then
                     CType(tabContacts.Controls("gbContactExtra").Controls("ContactExtra" & CStr(i)), CheckBox).Checked _
-                        = CBool(s.contactstable.Rows(r).Item(tabContacts.Controls("gbContactExtra").Controls("ContactExtra" & CStr(i)).Tag))
+                        = Not IsDBNull(s.contactstable.Rows(r).Item(tabContacts.Controls("gbContactExtra").Controls("ContactExtra" & CStr(i)).Tag)) _
+                        AndAlso CBool(s.contactstable.Rows(r).Item(tabContacts.Controls("gbContactExtra").Controls("ContactExtra" & CStr(i)).Tag))
                 Else
                     CType(tabContacts.Controls("gbContactExtra").Controls("ContactExtra" & CStr(i)), TextBox).Text _
                          = s.contactstable.Rows(r).Item(tabContacts.Controls("gbContactExtra").Controls("ContactExtra" & CStr(i)).Tag) & ""
