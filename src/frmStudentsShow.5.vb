@@ -88,7 +88,7 @@ Partial Public Class frmStudentsShow
                             .Rows(.Rows.Count - 1).Cells(1).Value = Format(Tbl.Rows(n).Item("SchoolDate"), "yyyy-MM-dd")
                             ' Remembers the row index for the menu calendar's date. It stays 0 if
                             ' no date matches.
-                            If Tbl.Rows(n).Item("SchoolDate") = frmMenu.calDate.Value Then last = n
+                            If Tbl.Rows(n).Item("SchoolDate") = frmMenu.calDate.Value Then last = .Rows.Count - 1
                         End If
                     Next
                     Tbl = GetDatabaseTable("Select attendance.*,absencereasonslist.* from Attendance inner join absencereasonslist on attendance.attendance = absencereasonslist.code where studcode='" & S & "' order by AttDate, Sessionname ", dcSchool)
