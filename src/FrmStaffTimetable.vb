@@ -38,6 +38,7 @@ Public Class frmStaffTimetable
         dlgMail.lblName.Text = LookUpInfo("Select forename + ' '+ surname from staff where stffcode=" & ToSqLTextOLE(Staffcode, "String"), 0, 0, dcSchool)
         dlgMail.rbStaff1.Checked = True
         result = dlgMail.ShowDialog()
+        dlgMail.Dispose()
     End Sub
 
     ''' <summary>

@@ -10,8 +10,8 @@ Partial Public Class frmStudentsShow
         If s > "" Then
             ' The join matches every TimetableDates row for an entry's date, so only AM rows are
             ' kept to count each entry once rather than once per session. Only praise entries
-            ' (Praise=1) are totalled.
-            gbHP.Text = "House Points this year: " & LookUpInfo("SELECT distinct sum(FormFile.HP) AS total,TimetableDates.Sessions FROM  FormFile INNER JOIN                TimetableDates ON FormFile.FFDate = TimetableDates.SchoolDate group by formfile.studcode, TimetableDates.Sessions,  Praise  having FormFile.STUDCODE = " & ToSqLTextOLE(s, "String") & " and TimetableDates.Sessions='AM' AND Praise=1 ", 0, 0, dcSchool)
+            ' (Praise=true) are totalled.
+            gbHP.Text = "House Points this year: " & LookUpInfo("SELECT distinct sum(FormFile.HP) AS total,TimetableDates.Sessions FROM  FormFile INNER JOIN                TimetableDates ON FormFile.FFDate = TimetableDates.SchoolDate group by formfile.studcode, TimetableDates.Sessions,  Praise  having FormFile.STUDCODE = " & ToSqLTextOLE(s, "String") & " and TimetableDates.Sessions='AM' AND Praise=true ", 0, 0, dcSchool)
             ' This uses the same AM filter as the heading total, so the per-subject sums add up to
             ' it. The left join keeps entries with no class, and they come back with an empty
             ' subject.
@@ -138,6 +138,7 @@ Partial Public Class frmStudentsShow
             ' The grid row index is used as a position in this ordered lesson list. It only
             ' matches when the same chkHideBreaks filter built the grid.
             ldr = GetDatabaseTable("Select lessons.* from lessons inner join days on lessons.patternid=days.lessonpatternid where days.dayid=" & Mid(dgvTT.Columns(col).Name, 2) & IIf(chkHideBreaks.Checked, " AND teachingperiod = true ", "") & " order by lessons.lesson", dcSchool)
+            If ldr Is Nothing OrElse row >= ldr.Rows.Count Then Exit Sub
             ldr2 = GetDatabaseTable("SELECT classes.clsscode,classes.stffcode,classes.subject,timetable.room from (timetable inner join classes on timetable.clsscode=classes.clsscode) inner join reps on classes.clsscode=reps.clsscode where reps.studcode = " & ToSqLTextOLE(Studcode, "String") & " AND [day] = " & Mid(dgvTT.Columns(col).Name, 2) & " AND period = " & ldr.Rows(row).Item("lesson"), dcSchool)
             ' An empty slot ends the whole loop, not just this cell.
             If ldr2 Is Nothing OrElse ldr2.Rows.Count = 0 Then Exit Sub
@@ -182,6 +183,7 @@ Partial Public Class frmStudentsShow
         frmDlg.lblName.Text = LookUpInfo("Select forename + ' '+ surname from students where studcode=" & ToSqLTextOLE(Studcode, "String"), 0, 0, dcSchool)
         frmDlg.rbStudent1.Checked = True
         Dim result As DialogResult = frmDlg.ShowDialog()
+        frmDlg.Dispose()
     End Sub
 
     Private Sub dgvSubjects_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvSubjects.CellContentClick
@@ -235,6 +237,7 @@ Partial Public Class frmStudentsShow
         frmDlg.FillStaff(frmDlg.rbStaff5)
         frmDlg.lblName.Text = LookUpInfo("Select forename & ' ' & surname from students where studcode=" & ToSqLTextOLE(Studcode, "String"), 0, 0, dcSchool)
         Dim result As DialogResult = frmDlg.ShowDialog()
+        frmDlg.Dispose()
     End Sub
 
     Private Sub dgvAttendanceSummary_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvAttendanceSummary.CellContentClick
@@ -253,7 +256,7 @@ Partial Public Class frmStudentsShow
             sAddress = LookUpInfo("Select DataManager from currentschool", 0, 0, dcSchool) & ""
             ' The email goes from the logged-in user's address and only when a data manager
             ' address is set. The record is still inserted when it is not.
-            If sAddress > "" Then SendEmail(LookUpInfo("Select email from staff where [Login] = " & ToSqLTextOLE(stfflogincode, "String"), 0, 0, dcSchool), sAddress, "", "", "FSM Added", "FSM record added for " & LookUpInfo("Select forename + ' ' + middlenames + ' ' + surname + ' of ' + registrationgroup from students where studcode = " & ToSqLTextOLE(Studcode, "string"), 0, 0, dcSchool) & " dated " & frmMenu.calDate.Value, "", emailpassword, True)
+            If sAddress > "" Then SendEmail(LookUpInfo("Select email from staff where [Login] = " & ToSqLTextOLE(stfflogincode, "String"), 0, 0, dcSchool), sAddress, "", "", "FSM Added", "FSM record added for " & LookUpInfo("Select forename + ' ' + iif(middlenames is null, '', middlenames + ' ') + surname + ' of ' + registrationgroup from students where studcode = " & ToSqLTextOLE(Studcode, "string"), 0, 0, dcSchool) & " dated " & frmMenu.calDate.Value, "", emailpassword, True)
             ExecuteQuery("Insert Into FSM (studcode,startdate) VAlues (" & ToSqLTextOLE(Studcode, "String") & "," & ToSqLTextOLE(frmMenu.calDate.Value, "Date") & ")", dcSchool, False)
             ' The Student object is rebuilt so FillFSM shows the new row.
             currentstudent = New Student(Studcode)
