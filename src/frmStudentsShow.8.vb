@@ -24,7 +24,7 @@ Partial Public Class frmStudentsShow
             ' With no data manager set, no email is sent, but the period is still finished.
             dataman = LookUpInfo("Select DataManager from currentschool", 0, 0, dcSchool) & ""
             If dataman > "" Then
-                SendEmail(LookUpInfo("Select email from staff where [Login] = " & ToSqLTextOLE(stfflogincode, "String"), 0, 0, dcSchool), dataman, "", "", "FSM Completed", "FSM period completed for " & LookUpInfo("Select forename + ' ' + middlenames + ' ' + surname + ' of ' + registrationgroup from students where studcode = " & ToSqLTextOLE(Studcode, "string"), 0, 0, dcSchool) & " dated " & frmMenu.calDate.Value, "", emailpassword, True)
+                SendEmail(LookUpInfo("Select email from staff where [Login] = " & ToSqLTextOLE(stfflogincode, "String"), 0, 0, dcSchool), dataman, "", "", "FSM Completed", "FSM period completed for " & LookUpInfo("Select forename & ' ' & middlenames & ' ' & surname & ' of ' & registrationgroup from students where studcode = " & ToSqLTextOLE(Studcode, "string"), 0, 0, dcSchool) & " dated " & frmMenu.calDate.Value, "", emailpassword, True)
             End If
             ' Finishes every active period of the student, using the date picked on the menu form
             ' rather than today's date.
@@ -102,14 +102,20 @@ Partial Public Class frmStudentsShow
                 If dt.Rows.Count > 0 Then
                     For Each dr In dt.Rows
                         If dr("studcode1") = lSiblings.Item(i) Then
-                            ExecuteQuery("Insert into siblings (studcode2, studcode1) values ( " & ToSqLTextOLE(dr("studcode2"), "String") & "," & ToSqLTextOLE(Studcode, "String") & ")", dcSchool, False)
+                            If dr("studcode2") <> Studcode AndAlso FindRecords("select * from siblings where (studcode1=" & ToSqLTextOLE(Studcode, "String") & " AND studcode2=" & ToSqLTextOLE(dr("studcode2"), "String") & ") or (studcode2=" & ToSqLTextOLE(Studcode, "String") & " AND studcode1=" & ToSqLTextOLE(dr("studcode2"), "String") & ")", dcSchool) = 0 Then
+                                ExecuteQuery("Insert into siblings (studcode2, studcode1) values ( " & ToSqLTextOLE(dr("studcode2"), "String") & "," & ToSqLTextOLE(Studcode, "String") & ")", dcSchool, False)
+                            End If
                         Else
-                            ExecuteQuery("Insert into siblings (studcode1, studcode2) values ( " & ToSqLTextOLE(Studcode, "String") & "," & ToSqLTextOLE(dr("studcode1"), "String") & ")", dcSchool, False)
+                            If dr("studcode1") <> Studcode AndAlso FindRecords("select * from siblings where (studcode1=" & ToSqLTextOLE(Studcode, "String") & " AND studcode2=" & ToSqLTextOLE(dr("studcode1"), "String") & ") or (studcode2=" & ToSqLTextOLE(Studcode, "String") & " AND studcode1=" & ToSqLTextOLE(dr("studcode1"), "String") & ")", dcSchool) = 0 Then
+                                ExecuteQuery("Insert into siblings (studcode1, studcode2) values ( " & ToSqLTextOLE(Studcode, "String") & "," & ToSqLTextOLE(dr("studcode1"), "String") & ")", dcSchool, False)
+                            End If
                         End If
 
                     Next
                 End If
-                ExecuteQuery("Insert into siblings (studcode1, studcode2) values ( " & ToSqLTextOLE(Studcode, "String") & "," & ToSqLTextOLE(lSiblings.Item(i), "String") & ")", dcSchool, False)
+                If FindRecords("select * from siblings where (studcode1=" & ToSqLTextOLE(Studcode, "String") & " AND studcode2=" & ToSqLTextOLE(lSiblings.Item(i), "String") & ") or (studcode2=" & ToSqLTextOLE(Studcode, "String") & " AND studcode1=" & ToSqLTextOLE(lSiblings.Item(i), "String") & ")", dcSchool) = 0 Then
+                    ExecuteQuery("Insert into siblings (studcode1, studcode2) values ( " & ToSqLTextOLE(Studcode, "String") & "," & ToSqLTextOLE(lSiblings.Item(i), "String") & ")", dcSchool, False)
+                End If
                 ' Links the chosen student to each student already linked to this one, unless a
                 ' link in either column order exists. Adding B to A, where A is already linked to
                 ' C, also links B to C.
