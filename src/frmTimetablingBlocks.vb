@@ -19,7 +19,7 @@ Public Class frmTimetablingBlocks
 
         Next
 
-        NoL = LookUpInfo("Select [Size] from blocks where blocksid=" & SelectedBlockName, 0, 0, dcSchool)
+        NoL = LookUpInfo("select [blocks].[Size],blocks.blocksid from blocks inner join options on blocks.blocksid = options.blockid where optionsid = " & SelectedOption & "", 0, 0, dcSchool)
 
         Diff = Total - NoL
 
@@ -202,7 +202,7 @@ L0:
 
         If Trim(size) = "" Then Exit Sub
 
-        If Val(size) = 0 Then
+        If Val(size) = 0 Or Math.Round(Val(size)) < nudBlocksLessons.Minimum Or Math.Round(Val(size)) > nudBlocksLessons.Maximum Then
             MsgBox("Invalid Data: No block added!", MsgBoxStyle.Exclamation, "Invalid Data")
             Exit Sub
         End If
@@ -300,6 +300,7 @@ L0:
         End If
 
 
+        ExecuteQuery("delete  from NewTT where BID= " & SelectedBlockName & "", dcSchool, False)
         ExecuteQuery("Delete * from blocks where blocksid= " & SelectedBlockName & "", dcSchool, False)
         ExecuteQuery("Delete *  from options where blockid= " & SelectedBlockName & "", dcSchool, False)
 
@@ -333,10 +334,10 @@ L0:
                     Dim Answer As Integer
                     Answer = MsgBox("This will remove the Block from its superblock. Are you sure?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, "Warning")
                     If Answer = MsgBoxResult.Yes Then
-                        ExecuteQuery("update blocks set Description= " & ToSqLTextOLE(txtBlockDescription.Text, "String") & ",[Size]=" & nudBlocksLessons.Value & ",Fixed=" & IIf(chkBlockFormBased.Checked, "true", "false") & ",superblockid=0 where blocks.blocksid=" & SelectedBlockName, dcSchool, False)
+                        ExecuteQuery("update blocks set Description= " & ToSqLTextOLE(txtBlockDescription.Text, "String") & ",[Size]=" & nudBlocksLessons.Value & ",Fixed=" & IIf(chkBlockFormBased.Checked, "true", "false") & ",BYear=" & Val(cmbBlockYear.Text) & ",superblockid=0 where blocks.blocksid=" & SelectedBlockName, dcSchool, False)
                     End If
                 Else
-                    ExecuteQuery("update blocks set Description= " & ToSqLTextOLE(txtBlockDescription.Text, "String") & ",[Size]=" & nudBlocksLessons.Value & ",Fixed=" & IIf(chkBlockFormBased.Checked, "true", "false") & " where blocks.blocksid=" & SelectedBlockName, dcSchool, False)
+                    ExecuteQuery("update blocks set Description= " & ToSqLTextOLE(txtBlockDescription.Text, "String") & ",[Size]=" & nudBlocksLessons.Value & ",Fixed=" & IIf(chkBlockFormBased.Checked, "true", "false") & ",BYear=" & Val(cmbBlockYear.Text) & " where blocks.blocksid=" & SelectedBlockName, dcSchool, False)
                 End If
             End If
         End If
@@ -783,7 +784,7 @@ L0:
 
         For i = 0 To D.Rows.Count - 1
 
-            ExecuteQuery("insert into NewTT ([Day],[period],[SID],[bid],[oid],[item]) VALUES (" & D.Rows(i).Item("DAY") & " , " & D.Rows(i).Item("Period") & " , " & D.Rows(i).Item("SID") & " , " & SelectedBlockName & " , " & newopt & " , " & lstBlockOptions.SelectedIndex + 2 & ")", dcSchool, False)
+            ExecuteQuery("insert into NewTT ([Day],[period],[SID],[bid],[oid],[item]) VALUES (" & D.Rows(i).Item("DAY") & " , " & D.Rows(i).Item("Period") & " , " & D.Rows(i).Item("SID") & " , " & SelectedBlockName & " , " & newopt & " , " & HoldIndex + 1 & ")", dcSchool, False)
 
         Next
 
@@ -1157,7 +1158,7 @@ L0:
                             CType(gbSplit.Controls("cmbOptionStaff" & x), ComboBox).Text = ""
 
                         End If
-                        RememberStaff(D4.Rows(x).Item("STFFCODE"))
+                        RememberStaff(D4.Rows(x).Item("STFFCODE") & "")
                     Next
 
                     ' The buttons and the locks list are placed one empty row below the last
