@@ -262,7 +262,7 @@ Public Class frmTimetablingBlocksAssign
                             highlightstyle = c.DefaultCellStyle.Clone
                         Else
                             highlightstyle = c.DefaultCellStyle.Clone
-                            highlightstyle.BackColor = clrs(currentcolor)
+                            highlightstyle.BackColor = clrs(currentcolor Mod clrs.Length)
                             c.DefaultCellStyle = highlightstyle
                             c.HeaderCell.Style = highlightstyle
                             highlightedcolumns.Add(c.Name)
@@ -686,6 +686,7 @@ Public Class frmTimetablingBlocksAssign
             Next
 
             For d As Integer = 0 To sc.Count - 1
+                If ID(d) <> 0 Then
                 ExecuteQuery( _
                     "Delete *  " & _
                     " from  newtt " & _
@@ -693,6 +694,7 @@ Public Class frmTimetablingBlocksAssign
                     IIf(t(d) = "S", " SID = ", " BID = ") & ID(d) & _
                     " AND day=" & day(d) & _
                     " AND period = " & period(d), dcSchool, False)
+                End If
             Next
 
             lstYears_SelectedIndexChanged(sender, e)
