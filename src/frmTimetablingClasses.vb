@@ -175,10 +175,10 @@ Public Class frmTimetablingClasses
     Private Sub SelectSub(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim lB As Char
-        lB = IIf(lstBlocks.SelectedItem.ToString.EndsWith("(S)"), "S", "B")
+        lB = Mid(sender.Parent.Name, 1, 1)
 
         ' The sender's name is "N" or "A" plus the option ID. The list is found by that ID under
-        ' the current lB prefix, so a block list selection must exist.
+        ' the lB prefix taken from the button's own group box.
         For nob As Integer = 0 To DirectCast(pnlClasses.Controls(lB & Mid(sender.name, 2)).Controls(lB & "LB" & Mid(sender.name, 2)), CheckedListBox).Items.Count - 1
             DirectCast(pnlClasses.Controls(lB & Mid(sender.name, 2)).Controls(lB & "LB" & Mid(sender.name, 2)), CheckedListBox).SetItemChecked(nob, IIf(sender.name.ToString.StartsWith("N"), False, True))
         Next
@@ -303,8 +303,8 @@ Public Class frmTimetablingClasses
 
                             Else
                                 ' Val of the group name gives its year, e.g. "9A" gives 9. Groups
-                                ' of year 7 or below also take pupils not marked current.
-                                ExecuteQuery(" insert into optionlist (studcode,optionsid)   select students.studcode, " & dcLinkClasses.Rows(crow)("optionsid") & " from students where " & IIf(Val(Subject) > 7, "currentstudent=true and ", "") & " students.registrationgroup  = " & ToSqLTextOLE(Subject, "String") & " ", dcSchool, False)
+                                ' of year 6 or below also take pupils not marked current.
+                                ExecuteQuery(" insert into optionlist (studcode,optionsid)   select students.studcode, " & dcLinkClasses.Rows(crow)("optionsid") & " from students where " & IIf(Val(Subject) > 6, "currentstudent=true and ", "") & " students.registrationgroup  = " & ToSqLTextOLE(Subject, "String") & " ", dcSchool, False)
                             End If
 
                         Next
@@ -319,7 +319,7 @@ Public Class frmTimetablingClasses
 
                         ExecuteQuery(" insert into optionlist (studcode,optionsid)   select students.studcode, " & clsscode & " from reps inner join students on reps.studcode = students.studcode where currentstudent=true and reps.clsscode = " & ToSqLTextOLE(txt, "String") & " ", dcSchool, False)
                     Else
-                        ExecuteQuery(" insert into optionlist (studcode,optionsid)   select students.studcode, " & clsscode & " from students where " & IIf(Val(Subject) > 7, "currentstudent=true and ", "") & " students.registrationgroup  = " & ToSqLTextOLE(Subject, "String") & " ", dcSchool, False)
+                        ExecuteQuery(" insert into optionlist (studcode,optionsid)   select students.studcode, " & clsscode & " from students where " & IIf(Val(Subject) > 6, "currentstudent=true and ", "") & " students.registrationgroup  = " & ToSqLTextOLE(Subject, "String") & " ", dcSchool, False)
                     End If
 
                 End If
@@ -345,7 +345,7 @@ Public Class frmTimetablingClasses
         For Each g As GroupBox In pnlClasses.Controls
             Dim lB As Char
 
-            lB = IIf(lstBlocks.SelectedItem.ToString.EndsWith("(S)"), "S", "B")
+            lB = Mid(g.Name, 1, 1)
             Dim clsscode As Integer = Mid(g.Name, 2)
 
             If lB = "S" Then
