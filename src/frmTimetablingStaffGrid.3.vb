@@ -19,17 +19,17 @@ Partial Public Class frmTimetablingStaffGrid : Inherits SAForm
             strSQL2 = MakeQueryNotTeaching(False, True, Val(cmbBlockFilter.Text), "All", "s", "")
             strSQL3 = MakeQueryNotTeaching(True, True, Val(cmbBlockFilter.Text), "All", "s", "")
             strSQL4 = MakeQueryNotTeaching(False, True, Val(cmbBlockFilter.Text), "All", "s", "C")
-        ElseIf Mid(cmbBlockFilter.Text, cmbBlockFilter.Text.Length - 2, 3) = "(B)" Then
+        ElseIf cmbBlockFilter.Text.EndsWith("(B)", StringComparison.Ordinal) Then
             strSQL1 = MakeQueryNotTeaching(False, False, Val(cmbBlockFilter.Text), "Block", "s", "")
             strSQL2 = MakeQueryNotTeaching(False, True, Val(cmbBlockFilter.Text), "Block", "s", "")
             strSQL3 = MakeQueryNotTeaching(True, True, Val(cmbBlockFilter.Text), "Block", "s", "")
             strSQL4 = MakeQueryNotTeaching(False, True, Val(cmbBlockFilter.Text), "Block", "s", "C")
-        ElseIf Mid(cmbBlockFilter.Text, cmbBlockFilter.Text.Length - 2, 3) = "(S)" Then
+        ElseIf cmbBlockFilter.Text.EndsWith("(S)", StringComparison.Ordinal) Then
             strSQL1 = MakeQueryNotTeaching(False, False, Val(cmbBlockFilter.Text), "SuperBlock", "s", "")
             strSQL2 = MakeQueryNotTeaching(False, True, Val(cmbBlockFilter.Text), "SuperBlock", "s", "")
             strSQL3 = MakeQueryNotTeaching(True, True, Val(cmbBlockFilter.Text), "SuperBlock", "s", "")
             strSQL4 = MakeQueryNotTeaching(False, True, Val(cmbBlockFilter.Text), "SuperBlock", "s", "C")
-        ElseIf Mid(cmbBlockFilter.Text, cmbBlockFilter.Text.Length - 5, 6) = "(Year)" Then
+        ElseIf cmbBlockFilter.Text.EndsWith("(Year)", StringComparison.Ordinal) Then
             strSQL1 = MakeQueryNotTeaching(False, False, cmbBlockFilter.Text, "Year", "s", "")
             strSQL2 = MakeQueryNotTeaching(False, True, cmbBlockFilter.Text, "Year", "s", "")
             strSQL3 = MakeQueryNotTeaching(True, True, cmbBlockFilter.Text, "Year", "s", "")
@@ -270,8 +270,8 @@ Partial Public Class frmTimetablingStaffGrid : Inherits SAForm
 #End Region
 
     Private Sub grdPTStaff_CellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdPTStaff.CellMouseDown
-        ' A negative row index is the header, which gets no selection and no menu.
-        If e.RowIndex >= 0 Then
+        ' A negative row or column index is a header, which gets no selection and no menu.
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
             ' The cell under the pointer is made current first, so the popup menu acts on the row
             ' that was clicked.
             grdPTStaff.CurrentCell = grdPTStaff(e.ColumnIndex, e.RowIndex)
@@ -289,7 +289,7 @@ Partial Public Class frmTimetablingStaffGrid : Inherits SAForm
     Private Sub lstPartTimeStaff_ItemCheck(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lstPartTimeStaff.ItemCheck
         ' The text before the first colon becomes the column name with "'s " appended; for
         ' example, "Ab: 0.6" gives "Ab's ". An item with no colon gives "" and adds no column.
-        Dim strSurname As String = IIf(InStr(lstPartTimeStaff.SelectedItem, ":") > 0, Mid(lstPartTimeStaff.SelectedItem, 1, InStr(lstPartTimeStaff.SelectedItem, ":") - 1) & "'s ", "")
+        Dim strSurname As String = If(InStr(lstPartTimeStaff.SelectedItem, ":") > 0, Mid(lstPartTimeStaff.SelectedItem, 1, InStr(lstPartTimeStaff.SelectedItem, ":") - 1) & "'s ", "")
 
         ' Checking Columns.Contains stops a second check of the same person from adding a
         ' duplicate column.
