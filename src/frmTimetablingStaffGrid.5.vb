@@ -214,11 +214,13 @@ Partial Public Class frmTimetablingStaffGrid
     Private Sub lstBlocks_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstBlocks.SelectedIndexChanged
         ' lTT maps lstBlocks rows to entries, and lStaff receives the ids behind lstSwap. The list
         ' shows the other splits of the same option, leaving out the one already in the slot.
+        If lstBlocks.SelectedIndex < 0 Then Exit Sub
         FillListControlwithID(lstSwap, "select optionsplit.optionsplitid, stffcode from newtt inner join optionsplit on newtt.oid=optionsplit.optionsid where NewTT.NewTTID=" & ToSqLText(lTT(lstBlocks.SelectedIndex), "Integer") & " AND optionsplit.optionsplitid <> newtt.osid", dcSchool, 1, lStaff)
     End Sub
     Private Sub butDelete_Click(sender As Object, e As EventArgs) Handles butDelete.Click
         ' Clears the teacher from the slot but keeps the timetable entry. A block must be
         ' selected; an index of -1 cannot be read from lTT.
+        If lstBlocks.SelectedIndex < 0 Then Exit Sub
         ExecuteQuery("update newtt set osid='' where newttid=" & lTT(lstBlocks.SelectedIndex), dcSchool, False)
     End Sub
 
@@ -227,6 +229,7 @@ Partial Public Class frmTimetablingStaffGrid
     Private Sub lstRoomClasses_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstRoomClasses.SelectedIndexChanged
         ' Day and period come from the grid's current row, so a room cell must have been clicked
         ' first.
+        If lstRoomClasses.SelectedIndex < 0 Then Exit Sub
         Dim periodid As Integer = grdRooms.CurrentRow.Cells(0).Value
         Dim period As Integer = periodid Mod 100
         Dim day As Integer = periodid \ 100
