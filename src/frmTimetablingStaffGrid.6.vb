@@ -60,10 +60,10 @@ Partial Public Class frmTimetablingStaffGrid
                     ' look to see if block exists for current day - if not then need to create it.
 
                     If dtCurrent.Rows.Count = 0 Then
-                        Dim dtOptions As DataTable = GetDatabaseTable("SELECT   distinct  Blocks.Description, optionsplit.optionsplitid,options.optionsid, blocks.blocksid, OptionSplit.STFFCODE FROM       ((  OptionSplit INNER JOIN Options ON OptionSplit.OptionsID = Options.OptionsID) INNER JOIN Blocks  ON Options.BlockID = Blocks.BlocksID) INNER JOIN NewTT ON Blocks.BlocksID = NewTT.BID WHERE options.subject = 'Not In'" & _
+                        Dim dtOptions As DataTable = GetDatabaseTable("SELECT   distinct  Blocks.Description, optionsplit.optionsplitid,options.optionsid, blocks.blocksid, OptionSplit.STFFCODE FROM       (  OptionSplit INNER JOIN Options ON OptionSplit.OptionsID = Options.OptionsID) INNER JOIN Blocks  ON Options.BlockID = Blocks.BlocksID WHERE options.subject = 'Not In'" & _
                             " AND (OptionSplit.STFFCODE = " & ToSqLText(sCurrentStaff, "String") & ")  ", dcSchool)
-                        ' Exactly one existing 'Not In' chain is reused. Because the query joins
-                        ' NewTT, a chain is only found if it already has a timetable entry.
+                        ' Exactly one existing 'Not In' chain is reused, whether or not it
+                        ' already has a timetable entry.
                         If dtOptions.Rows.Count = 1 Then
                             ExecuteQuery("insert into newtt (sid,bid,oid,osid,[day],period) values(0," & dtOptions.Rows(0).Item("blocksid") & "," & dtOptions.Rows(0).Item("optionsID") & "," & dtOptions.Rows(0).Item("optionsplitID") & "," & CurrentDay & "," & CurrentPeriod & ")", dcSchool, False)
                         Else
@@ -234,11 +234,12 @@ Partial Public Class frmTimetablingStaffGrid
                 Dim stffCode As String = r.Cells(0).Value
                 ' This is the same block, option and optionsplit sequence as a double-click, run
                 ' for every row.
-                ExecuteQuery("Insert into blocks (bYear,Description)  select 99," & ToSqLText(desc, "String") & "& ' ' & staff.stffcode from staff left join ( select distinct staff.stffcode from staff , blocks where blocks.Description=" & ToSqLText(desc, "String") & "& ' ' & stffcode) as q1 on staff.STFFCODE=q1.STFFCODE where staff.stffcode=" & ToSqLText(stffCode, "string") & " and teaching = true ", dcSchool, False)
+                ExecuteQuery("Insert into blocks (bYear,Description)  select 99," & ToSqLText(desc, "String") & "& ' ' & staff.stffcode from staff left join ( select distinct staff.stffcode from staff , blocks where blocks.Description=" & ToSqLText(desc, "String") & "& ' ' & stffcode) as q1 on staff.STFFCODE=q1.STFFCODE where staff.stffcode=" & ToSqLText(stffCode, "string") & " and teaching = true and q1.stffcode is null ", dcSchool, False)
                 Dim bID As Integer = LookUpInfo("Select blocksid from blocks where description= " & ToSqLText(desc, "String") & " & ' ' & " & ToSqLText(stffCode, "string"), 0, 0, dcSchool)
                 ExecuteQuery("Insert into options (blockid,item,subject)  select blocksid,1," & ToSqLText(desc, "String") & " from blocks left join options on blocks.blocksid= options.blockid where blocks.description = " & ToSqLText(desc, "String") & "& ' ' & " & ToSqLText(stffCode, "string") & " and blocks.byear = 99 and optionsid is null ", dcSchool, False)
                 Dim oid As Integer = LookUpInfo("Select optionsid from options where blockid=" & bID, 0, 0, dcSchool)
-                ExecuteQuery("Insert into optionsplit (Optionsid,stffcode)   values (" & oid & "," & ToSqLText(stffCode, "string") & ")", dcSchool, False)
+                Dim osid As Integer = LookUpInfo("Select optionsplitid from optionsplit where optionsid=" & oid & " AND stffcode=" & ToSqLText(stffCode, "string"), 0, 0, dcSchool)
+                If osid <= 0 Then ExecuteQuery("Insert into optionsplit (Optionsid,stffcode)   values (" & oid & "," & ToSqLText(stffCode, "string") & ")", dcSchool, False)
                 r.Cells(dgvSpecial.CurrentCell.ColumnIndex).Style.BackColor = Color.Green
                 r.Cells(dgvSpecial.CurrentCell.ColumnIndex).Style.SelectionBackColor = Color.FromArgb(0, 245, 0)
             Next
