@@ -55,10 +55,10 @@ Partial Public Class frmTimetablingSummary
                 FillListControl(d.clbItems, "Select roomcode & ': ' & roomdescription from rooms where teachingroom=true order by " & SQLVal("roomcode", 0) & ",roomcode  ", dcSchool, 0)
             Case 2
                 d.clbItems.Items.Clear()
-                d.lblDescription.Text = "Room"
+                d.lblDescription.Text = "Registration Group"
                 d.chkRevealList.Checked = True
-                d.chkRevealList.Text = "Show All Rooms"
-                d.gbItems.Text = "Rooms"
+                d.chkRevealList.Text = "Show All Registration Groups"
+                d.gbItems.Text = "Registration Groups"
                 ' Each registration group appears once. Groups starting with "6" are included even
                 ' when none of their students has currentstudent set. The list is ordered by the
                 ' SQLVal expression and then by the group name.
