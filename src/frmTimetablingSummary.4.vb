@@ -42,34 +42,40 @@ Partial Public Class frmTimetablingSummary
                 Dim SPACING As New List(Of Integer)
                 Dim lastday As Integer = 0
                 Dim lastperiod As Integer = 0
+                Dim prevperiod As Integer = 0 ' the day's previous lesson; -10 once it is part of a double
                 Dim newrow As DataRow
                 For Each newrow In allocations.Rows
                     If lastday = 0 Then
                         lastday = newrow("day")
                         lastperiod = newrow("period")
+                        prevperiod = lastperiod
                         SESSIONCOUNT += 1 'new session so increase count
                     ElseIf newrow("day") = lastday Then
                         ' Lessons in neighbouring periods on the same day count as one double
                         ' session. The pair moves from the S count to the D count.
-                        If Abs(lastperiod - newrow("period")) = 1 Then
+                        If Abs(prevperiod - newrow("period")) = 1 Then
                             REALSESSIONCOUNT += 1
                             SESSIONCOUNT -= 1 'previous period merged with this one so decrease count as it is part of the last session
-                        ElseIf Abs(lastperiod - newrow("period")) = 2 And LookUpInfo("Select breakperiod from days inner join lessons on days.LessonPatternID= lessons.patternid where days.dayid = " & lastday & " AND lesson = " & lastperiod + 1, 0, 0, dcSchool) = True Then
+                            prevperiod = -10
+                        ElseIf Abs(prevperiod - newrow("period")) = 2 And LookUpInfo("Select breakperiod from days inner join lessons on days.LessonPatternID= lessons.patternid where days.dayid = " & lastday & " AND lesson = " & prevperiod + 1, 0, 0, dcSchool) = True Then
                             'if its spread over break then assume its because a break has been missed
                             REALSESSIONCOUNT += 1
                             ' Two periods apart with a break period between them is also treated
                             ' as a double.
                             SESSIONCOUNT -= 1
+                            prevperiod = -10
                         Else
                             ' A second lesson later in the same day starts a new session but adds
                             ' no spacing.
                             SESSIONCOUNT += 1 'different session as it is not adjoining
+                            prevperiod = newrow("period")
                         End If
                     Else
                         SESSIONCOUNT += 1 'Different day so new session
                         'Spacing should be linked to the slot no to include break
                         SPACING.Add((newrow("day") * 11 + newrow("period")) - (lastday * 11) - lastperiod - (10 * ((newrow("day") > 5 And lastday < 6) Or (newrow("day") < 6 And lastday > 5))))
                         lastperiod = newrow("period")
+                        prevperiod = lastperiod
                         'in year 2015/16 break is scheduled to be at the end of day 5 and the start of day six so if this is the difference in days put in a break thus 1turns to to
                         lastday = newrow("day")
                     End If
