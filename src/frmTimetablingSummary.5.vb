@@ -250,7 +250,7 @@ Partial Public Class frmTimetablingSummary
             ' The match key is the clicked text from its last "(" onward; for example "Ma (10B)"
             ' gives "(10B)". Every cell containing that key turns pink and every other cell turns
             ' white.
-            If InStrRev(.CurrentCell.Value, "(", ) > 0 AndAlso e.RowIndex >= 0 Then
+            If e.RowIndex >= 0 AndAlso InStrRev(.CurrentCell.Value, "(", ) > 0 Then
                 Dim strMatch As String = Mid(.CurrentCell.Value, InStrRev(.CurrentCell.Value, "("))
                 If strMatch & "" > "" Then
                     ' SelectAll is used only to walk every cell through SelectedCells. Cells whose
