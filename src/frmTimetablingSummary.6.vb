@@ -4,7 +4,7 @@ Partial Public Class frmTimetablingSummary
 
     Private Sub dgvTimetableStaff_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvTimetableStaff.CellMouseDown
 
-        If StartFlag = "A" Then
+        If StartFlag = "A" AndAlso e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
             Me.dgvTimetableStaff.CurrentCell = Me.dgvTimetableStaff(e.ColumnIndex, e.RowIndex)
             If e.Button = MouseButtons.Right Then
                 With Me.mnuRooms
