@@ -13,9 +13,11 @@ Public Class frmVirtual
     Private Sub frmVirtual_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' m is filled in the same order as the combo items, so m(SelectedIndex) gives the mapID of
         ' the selected entry.
+        Dim cd As String = cmbMaps.Text
         Database.FillListControlwithID(cmbMaps, "Select mapID ,Description from Map order by Description", dcSchool, 1, m)
         If cmbMaps.Items.Count > 0 Then
-            cmbMaps.SelectedIndex = 0
+            Dim found As Integer = cmbMaps.FindStringExact(cd)
+            cmbMaps.SelectedIndex = If(found >= 0, found, 0)
             frmVirtual_Resize(sender, e)
             cmbMaps.Visible = True
             butMapRemove.Enabled = True
@@ -64,10 +66,13 @@ Public Class frmVirtual
 
             FolderName = ProgramLocation & "\pictures\maps\".Replace("\", IO.Path.DirectorySeparatorChar)
             If FileIO.FileSystem.FileExists(FolderName & pFile) Then
-                Dim fsGraphics As FileStream
-                fsGraphics = New FileStream(FolderName & pFile, FileMode.Open, FileAccess.Read)
-                pbMap.Image = Image.FromStream(fsGraphics)
-                fsGraphics.Close()
+                Dim oldImage As Image = pbMap.Image
+                Using fsGraphics As New FileStream(FolderName & pFile, FileMode.Open, FileAccess.Read)
+                    Using img As Image = Image.FromStream(fsGraphics)
+                        pbMap.Image = New Bitmap(img)
+                    End Using
+                End Using
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 Dim bm As Image = New Bitmap(pbMap.Image)
                 ' h and w must be set before the labels below are placed, because ScaleMap divides
                 ' by them.
@@ -88,6 +93,7 @@ Public Class frmVirtual
                 For rmCount = 0 To rooms.Length - 1
                     If rooms(rmCount) IsNot Nothing Then
                         rooms(rmCount).Visible = False
+                        rooms(rmCount).Dispose()
                         rooms(rmCount) = Nothing
                     End If
                 Next
@@ -123,9 +129,9 @@ Public Class frmVirtual
     End Sub
     Private Sub MoveLabel(ByVal sender As Label, ByVal e As System.Windows.Forms.MouseEventArgs)
         If mouseflag = True Then
-            ' e.X and e.Y are relative to the label itself, so adding them moves the label's
-            ' top-left corner to the cursor.
-            picked.Location = New Point(picked.Left + e.X, picked.Top + e.Y)
+            ' e.X and e.Y are relative to the label itself, so adding them less the grab offset
+            ' keeps the label under the same point of the cursor.
+            picked.Location = New Point(CInt(picked.Left + e.X - mx), CInt(picked.Top + e.Y - my))
         End If
     End Sub
 
