@@ -81,7 +81,7 @@ Module spellcheckfunctions
             Do While lngFirst <= lngLast
                 ' The bounds move to lngMiddle, not past it, so the range stops shrinking at two
                 ' entries (say 4 and 5); both are checked here and the search ends.
-                If lngLast - lngFirst = 1 Then
+                If lngLast - lngFirst <= 1 Then
                     If lcasetrim(frmMenu.strDictArray(CInt(lngFirst))) = lcasetrim(strWord) Or _
                           lcasetrim(frmMenu.strDictArray(CInt(lngLast))) = lcasetrim(strWord) Then
                         Return 1
@@ -171,7 +171,7 @@ Module spellcheckfunctions
         Dim b As Long
         Dim s As Long
 
-        PrepForSpellCheck(strWord)
+        strWord = PrepForSpellCheck(strWord)
 
         If strWord <> "" Then
 
