@@ -59,6 +59,7 @@ Public Class ucDayConstructor
                 .Visible = True
             End With
         Next
+        nuPeriods_ValueChanged(nuPeriods, EventArgs.Empty)
         Visible = True
         AddHandler nuPeriods.ValueChanged, AddressOf Me.nuPeriods_ValueChanged
     End Sub
