@@ -33,15 +33,15 @@ Partial Public Class frmAdminCOLLECT
         PlascCD.ShowDialog()
         Beep()
 
-        ' Any active error handler is switched off. A runtime error from here on leaves the
-        ' handler at once and stops the export part way through the file.
-        On Error GoTo 0
+        ' A runtime error from here on leaves the handler at once and stops the export part way
+        ' through the file; the file is still closed.
 
         ' Stops before any file is created when the dialog leaves no file name.
         If PlascCD.FileName = "" Then Exit Sub
 
         ' Creating the writer overwrites a file of the same name without asking.
-        MyStreamWriter = New StreamWriter(PlascCD.FileName)
+        MyStreamWriter = New StreamWriter(PlascCD.FileName, False, System.Text.Encoding.GetEncoding("ISO-8859-1"))
+        Try
 
         lblProgress.Text = "Writing School Data"
         lblProgress.Refresh()
@@ -51,8 +51,8 @@ Partial Public Class frmAdminCOLLECT
         dtGetTable = Database.GetDatabaseTable("select max([finishdate]) as lastdate, min([startdate]) as firstdate from terms group by COLLECTTerm" & _
                                   "  having COLLECTTerm = '" & Replace(cmbTerm.Text, "'", "''") & "' ", Database.dcSchool)
 
-        ' Every value below is written as it stands, with no XML escaping. The output stays well
-        ' formed only while the text holds no <, > or &.
+        ' Names are XML-escaped; every other value below is written as it stands. The output stays
+        ' well formed only while those values hold no <, > or &.
         MyStreamWriter.WriteLine("<?xml version='1.0' encoding='ISO-8859-1'?>")
         MyStreamWriter.WriteLine("<Message>")
         MyStreamWriter.WriteLine("<Name>" & txtMessageName.Text & "</Name>")
@@ -221,11 +221,11 @@ Partial Public Class frmAdminCOLLECT
                     MyStreamWriter.WriteLine("<UniqueLearnerNumber></UniqueLearnerNumber>")
                 End If
                 MyStreamWriter.WriteLine("<FormerUPN>" & dtGetTable.Rows(iRow).Item("FormerUPN") & "</FormerUPN>")
-                MyStreamWriter.WriteLine("<Surname>" & dtGetTable.Rows(iRow).Item("Surname") & "</Surname>")
-                MyStreamWriter.WriteLine("<Forename>" & dtGetTable.Rows(iRow).Item("Forename") & "</Forename>")
-                MyStreamWriter.WriteLine("<MiddleNames>" & dtGetTable.Rows(iRow).Item("MiddleNames") & "</MiddleNames>")
-                MyStreamWriter.WriteLine("<PreferredSurname>" & dtGetTable.Rows(iRow).Item("PreferredSurname") & "</PreferredSurname>")
-                MyStreamWriter.WriteLine("<FormerSurname>" & dtGetTable.Rows(iRow).Item("FormerSurname") & "</FormerSurname>")
+                MyStreamWriter.WriteLine("<Surname>" & System.Security.SecurityElement.Escape(dtGetTable.Rows(iRow).Item("Surname") & "") & "</Surname>")
+                MyStreamWriter.WriteLine("<Forename>" & System.Security.SecurityElement.Escape(dtGetTable.Rows(iRow).Item("Forename") & "") & "</Forename>")
+                MyStreamWriter.WriteLine("<MiddleNames>" & System.Security.SecurityElement.Escape(dtGetTable.Rows(iRow).Item("MiddleNames") & "") & "</MiddleNames>")
+                MyStreamWriter.WriteLine("<PreferredSurname>" & System.Security.SecurityElement.Escape(dtGetTable.Rows(iRow).Item("PreferredSurname") & "") & "</PreferredSurname>")
+                MyStreamWriter.WriteLine("<FormerSurname>" & System.Security.SecurityElement.Escape(dtGetTable.Rows(iRow).Item("FormerSurname") & "") & "</FormerSurname>")
                 MyStreamWriter.WriteLine("<Gender>" & dtGetTable.Rows(iRow).Item("Gender") & "</Gender>")
                 MyStreamWriter.WriteLine("<DOB>" & Format(dtGetTable.Rows(iRow).Item("DOB"), "yyyy-MM-dd") & "</DOB>")
                 MyStreamWriter.WriteLine("</PupilIdentifiers>")
@@ -551,10 +551,10 @@ Partial Public Class frmAdminCOLLECT
                     MyStreamWriter.WriteLine("<UPN>" & dtGetTable.Rows(iRow).Item("UPN") & "</UPN>")
                     MyStreamWriter.WriteLine("<UniqueLearnerNumber>" & dtGetTable.Rows(iRow).Item("ULN") & "</UniqueLearnerNumber>")
                     MyStreamWriter.WriteLine("<FormerUPN>" & dtGetTable.Rows(iRow).Item("FormerUPN") & "</FormerUPN>")
-                    MyStreamWriter.WriteLine("<Surname>" & dtGetTable.Rows(iRow).Item("Surname") & "</Surname>")
-                    MyStreamWriter.WriteLine("<Forename>" & dtGetTable.Rows(iRow).Item("Forename") & "</Forename>")
-                    MyStreamWriter.WriteLine("<MiddleNames>" & dtGetTable.Rows(iRow).Item("MiddleNames") & "</MiddleNames>")
-                    MyStreamWriter.WriteLine("<FormerSurname>" & dtGetTable.Rows(iRow).Item("FormerSurname") & "</FormerSurname>")
+                    MyStreamWriter.WriteLine("<Surname>" & System.Security.SecurityElement.Escape(dtGetTable.Rows(iRow).Item("Surname") & "") & "</Surname>")
+                    MyStreamWriter.WriteLine("<Forename>" & System.Security.SecurityElement.Escape(dtGetTable.Rows(iRow).Item("Forename") & "") & "</Forename>")
+                    MyStreamWriter.WriteLine("<MiddleNames>" & System.Security.SecurityElement.Escape(dtGetTable.Rows(iRow).Item("MiddleNames") & "") & "</MiddleNames>")
+                    MyStreamWriter.WriteLine("<FormerSurname>" & System.Security.SecurityElement.Escape(dtGetTable.Rows(iRow).Item("FormerSurname") & "") & "</FormerSurname>")
                     MyStreamWriter.WriteLine("<Gender>" & dtGetTable.Rows(iRow).Item("Gender") & "</Gender>")
                     MyStreamWriter.WriteLine("<DOB>" & Format(dtGetTable.Rows(iRow).Item("DOB"), "yyyy-MM-dd") & "</DOB>")
                     MyStreamWriter.WriteLine("</PupilIdentifiers>")
@@ -736,8 +736,10 @@ Partial Public Class frmAdminCOLLECT
 
         MyStreamWriter.WriteLine("</Message>")
 
+        Finally
         ' Closing flushes the buffered text. Until this runs the file on disk can be incomplete.
         MyStreamWriter.Close()
+        End Try
 
         lblProgress.Text = "Ready"
         pbrCollect.Value = 0
