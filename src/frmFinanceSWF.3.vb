@@ -269,7 +269,7 @@ Partial Public Class frmFinanceSWF
                     ' For columns 2, 4 and 5, only the text before the first colon is stored, so
                     ' "BA: Bachelor of Arts" is saved as "BA". Column 6 is numeric and columns 3
                     ' and 7 are plain text. Edits in other columns are not saved.
-                    If InStr(dgvQualifications.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, ":") > 0 Then
+                    If InStr(dgvQualifications.Rows(e.RowIndex).Cells(e.ColumnIndex).Value & "", ":") > 0 Then
                         ExecuteQuery("Update [Qualifications] " & " set " & "[" & dgvQualifications.Columns(e.ColumnIndex).Name & "] = " & "'" & Replace(Mid(dgvQualifications.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, 1, InStr(dgvQualifications.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, ":") - 1) & "", "'", "''") & "'" & " where QualificationsID = " & dgvQualifications.Rows(e.RowIndex).Cells(0).Value, dcFinance, False)
                     Else
                         ExecuteQuery("Update [Qualifications] " & " set " & "[" & dgvQualifications.Columns(e.ColumnIndex).Name & "] = " & "'" & Replace(dgvQualifications.Rows(e.RowIndex).Cells(e.ColumnIndex).Value & "", "'", "''") & "'" & " where QualificationsID = " & dgvQualifications.Rows(e.RowIndex).Cells(0).Value, dcFinance, False)
