@@ -235,6 +235,13 @@ Public Class AdminTests
         f.cmbSubject2.SelectedItem = "Maths" : f.cmbStaff.SelectedIndex = f.cmbStaff.FindString("BELL") : f.txtClassName.Text = "07MA9AB"
         f.butCopyClass.PerformClick()
         Assert.Equal("S1|07MA2AB;S1|07MA9AB", Rows("select studcode, clsscode from reps order by clsscode"))
+        ' A code another class holds is refused, for a copy and for a new name, so no two classes merge.
+        f.cmbClass.SelectedIndex = f.cmbClass.FindString("07MA2AB")
+        f.cmbSubject2.SelectedItem = "Maths" : f.cmbStaff.SelectedIndex = f.cmbStaff.FindString("BELL") : f.txtClassName.Text = "07MA9AB"
+        Assert.Contains("already in use", Answer(AddressOf f.butCopyClass.PerformClick).Single)
+        f.cmbClass.SelectedIndex = f.cmbClass.FindString("07MA2AB")
+        Assert.Contains("already in use", Answer(Sub() f.butClassNameChange.PerformClick(), "=07MA9AB").Last)
+        Assert.Equal("S1|07MA2AB;S1|07MA9AB", Rows("select studcode, clsscode from reps order by clsscode"))
         f.cmbClass.SelectedIndex = f.cmbClass.FindString("07MA2AB")
         Assert.Contains("(07MA2AB)", Answer(Sub() f.butRemoveClass.PerformClick(), "Yes").Single)
         Assert.Equal("07MA1AB,07MA1CD,07MA9AB", Rows("select clsscode from classes order by clsscode").Replace(";", ","))
