@@ -339,6 +339,33 @@ Public Class StaffTests
     End Sub
 
     <Fact>
+    Public Sub J67_StatementsMoveByTheOrderNumbersTheyShow()
+        Pupils()
+        Exec("Insert into Classes (CLSSCODE, Subject, STFFCODE, Report) values ('7En1', 'English', 'TT', 1)")
+        Exec("Insert into Reps (STUDCODE, CLSSCODE) values ('1001', '7En1')")
+        Exec("Insert into StatementCategory (StatementCategory, STFFCODE) values ('Praise', 'TT')")
+        ' Ordernos 1 and 3, as a bank is left after its first and a middle statement are removed.
+        Exec("Insert into Statements (CategoryID, Statement, STFFCODE, OrderNo) values (1, 'First', 'TT', 1), (1, 'Second', 'TT', 3)")
+        WordListsLoaded()
+        Dim f As frmStaffReports = Open(28)
+        f.lstStatements.SelectedIndex = 1
+        f.butUp.PerformClick()
+        Assert.Equal("Second1,First3", Marks("Select Statement, OrderNo from Statements order by OrderNo"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SpellCheckEndsOnADictionaryOfOneWord()
+        Dim words As String() = Menu.strDictArray
+        Menu.strDictArray = {""}
+        Try
+            Assert.False(spellcheckfunctions.SpellCheck("hello"))
+        Finally
+            Menu.strDictArray = words
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J68_UcasReferenceWritten()
         Pupils()
         Exec("Insert into Classes (CLSSCODE, Subject, STFFCODE, Report) values ('12En1', 'English', 'TT', 1)")
