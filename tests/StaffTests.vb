@@ -209,6 +209,13 @@ Public Class StaffTests
         Answering(DialogResult.Yes, AddressOf f.butRemove.PerformClick)
         Assert.Equal(1, g.Rows.Count)
         Assert.Equal("1", Marks("Select Count(*) from Detentions"))
+        ' A pupil in two of the teacher's classes is given the department detention as well.
+        Exec("Insert into Classes (CLSSCODE, Subject, STFFCODE) values ('7Sc2', 'Science', '" & user & "')")
+        Exec("Insert into Reps (STUDCODE, CLSSCODE) values ('1002', '7Sc1'), ('1002', '7Sc2')")
+        f.clstStudents.SetItemChecked(0, False)
+        f.clstStudents.SetItemChecked(1, True)
+        Answering(DialogResult.OK, AddressOf f.butGive.PerformClick)
+        Assert.Equal("1002DTalking", Marks("Select STUDCODE, Type, Reason from Detentions where STUDCODE = '1002'"))
         f.Close()
     End Sub
     <Fact>
