@@ -51,7 +51,7 @@ Partial Module Database
     ''' paired or the control stays unpainted.
     ''' </summary>
     Public Function FreezeControl(ByVal c As Control) As Boolean
-        SendMessage(c.Handle, WM_SETREDRAW, (New IntPtr(0)), IntPtr.Zero)
+        SendMessage(c.Handle, WM_SETREDRAW, IntPtr.Zero, IntPtr.Zero)
     End Function
 
     Public Function UnFreezeControl(ByVal c As Control) As Boolean
@@ -88,8 +88,7 @@ Partial Module Database
         dcSchool = New System.Data.OleDb.OleDbConnection(" Provider=Microsoft.ACE.OLEDB.12.0;Data Source=""" & AppPath() & "\SAData.accdb""")
         Try
             dcSchool.Open()
-            ' 1 is ConnectionState.Open.
-            If dcSchool.State <> 1 Then
+            If dcSchool.State <> ConnectionState.Open Then
                 Return False
             End If
             ' The admissions database is named on the second line of DatabaseLocation.txt.

@@ -74,9 +74,9 @@ Partial Public Class frmSetupWizard
                 .Columns(0).Width = 180
 
 
-                .Columns.Add(CType(New DataGridViewButtonColumn With {.Name = "FontColour", .HeaderText = "Font Colour"}, DataGridViewColumn))
+                .Columns.Add(New DataGridViewButtonColumn With {.Name = "FontColour", .HeaderText = "Font Colour"})
                 .Columns(1).Width = 50
-                .Columns.Add(CType(New DataGridViewButtonColumn With {.Name = "BackColour", .HeaderText = "Back Colour"}, DataGridViewColumn))
+                .Columns.Add(New DataGridViewButtonColumn With {.Name = "BackColour", .HeaderText = "Back Colour"})
                 .Columns(2).Width = 50
 
                 SelectColumn = New DataGridViewCheckBoxColumn

@@ -596,8 +596,7 @@ Public Class frmStaffReports
     ''' Doubles single quotes for a quoted SQL literal: it's becomes it''s.
     ''' </summary>
     Private Function ConvertText(ByVal t As String)
-        t = Replace(t, "'", "''")
-        Return t
+        Return Replace(t, "'", "''")
     End Function
 
 
@@ -717,7 +716,6 @@ Public Class frmStaffReports
             myfile.Write(StrConv(currentword, VbStrConv.Lowercase) & vbCrLf)
             myfile.Close()
             Array.Sort(frmMenu.strDictArray)
-            Dim m As New System.Windows.Forms.MouseEventArgs(CType(1, Windows.Forms.MouseButtons), 1, 0, 0, 0)
             Call txtReports4_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
 
         End If
@@ -763,12 +761,12 @@ Public Class frmStaffReports
     Private Sub butCategoryRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCategoryRemove.Click
         Dim oldCategory As Integer = currentbank
         Dim index As Integer = Me.cmbBanks.SelectedIndex
-        Dim response As String = MsgBox("Are you sure you wish to delete the category " & Me.cmbBanks.Text & vbCrLf & "(this will remove all statements in this category)", vbYesNo + vbDefaultButton2 + vbCritical, "Delete Category")
+        Dim response As MsgBoxResult = MsgBox("Are you sure you wish to delete the category " & Me.cmbBanks.Text & vbCrLf & "(this will remove all statements in this category)", vbYesNo + vbDefaultButton2 + vbCritical, "Delete Category")
 
-        ' 6 is MsgBoxResult.Yes. Statements are deleted before their category. After the reload
+        ' Statements are deleted before their category. After the reload
         ' the same position is selected, or the last one if the list got shorter: removing the
         ' fifth of five selects the new fourth.
-        If response = 6 Then
+        If response = MsgBoxResult.Yes Then
             Database.ExecuteQuery("Delete from statements where categoryid = " & oldCategory, dcSchool, False)
             Database.ExecuteQuery("Delete from statementcategory where statementcategoryid = " & oldCategory, dcSchool, False)
             Database.FillListControlwithID(Me.cmbBanks, "Select distinct statementcategoryid, statementcategory from statementcategory where stffcode=" & ToSqLTextOLE(stffcode, "String") & " order by statementcategory", dcSchool, 1, banklist)

@@ -85,8 +85,8 @@ Partial Public Class frmTimetablingStaffGrid
 
 #Region "New definitiions of grids so that they can be cleared on closing"
 
-    ' Initialize and refers parent to TabPage, then set this invisible to fix bug report 74080
-    ' where more components with same name are on form at the same time
+    ' Created invisible with the TabPage as parent, so that two components of the same name
+    ' are never on the form at the same time
     Private WithEvents grdStaff As New DataGridView With {.Visible = False, .Parent = Me.tbStaff}
 #End Region
 

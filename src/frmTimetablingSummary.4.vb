@@ -218,7 +218,7 @@ Partial Public Class frmTimetablingSummary
             .AutoSizeColumnsMode = Windows.Forms.DataGridViewAutoSizeColumnsMode.None
             .ColumnHeadersHeightSizeMode = Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
             .Parent = Me.tbClassSummary
-            .Anchor = CType((AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right), AnchorStyles)
+            .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
             .Top = 0
             .Left = 0
             .Width = .Parent.Width
