@@ -152,7 +152,7 @@ Partial Module Database
     ''' Rebuilds dgvBookings from scratch on every call. DefineCellStyles must have run first, since
     ''' its shared styles are applied throughout.
     ''' </summary>
-    Public Sub FillTimetable(ByRef r As String, RefreshFlag As Boolean, dgvBookings As DataGridView, ByRef code As String, ByVal TType As Char, ByVal dt As Date, breaks As Boolean)
+    Public Sub FillTimetable(ByRef r As String, RefreshFlag As Boolean, dgvBookings As DataGridView, ByRef code As String, ByVal TType As Char, ByVal dt As Date, hideBreaks As Boolean)
 
         Dim dayCount As Integer = Maxdays
 
@@ -161,8 +161,8 @@ Partial Module Database
 
 
         ' Ordering the counts in descending order puts the largest number of lessons in any day in
-        ' the first row. When breaks is True, only teaching periods are counted.
-        Maxlessons = LookUpInfo("SELECT DAYS.DaysID, Count(LESSONS.LessonsID) AS CountOfLessonsID FROM LESSONS INNER JOIN DAYS ON LESSONS.PatternID = DAYS.LessonPatternID " & IIf(breaks, " where lessons.Teachingperiod = true ", "") & " GROUP BY DAYS.DaysID  ORDER BY Count(LESSONS.LessonsID) DESC", 1, 0, dcSchool)
+        ' the first row. When hideBreaks is True, only teaching periods are counted.
+        Maxlessons = LookUpInfo("SELECT DAYS.DaysID, Count(LESSONS.LessonsID) AS CountOfLessonsID FROM LESSONS INNER JOIN DAYS ON LESSONS.PatternID = DAYS.LessonPatternID " & IIf(hideBreaks, " where lessons.Teachingperiod = true ", "") & " GROUP BY DAYS.DaysID  ORDER BY Count(LESSONS.LessonsID) DESC", 1, 0, dcSchool)
 
 
         Dim r2, r3, ct As Integer
@@ -183,18 +183,18 @@ Partial Module Database
         ' empty array dimensioned above.
         Select Case TType
             Case "T"c
-                Aa = ProduceTimetable(r, "Student", dayCount, dt, breaks)
+                Aa = ProduceTimetable(r, "Student", dayCount, dt, hideBreaks)
 
             Case "S"c
-                Aa = ProduceTimetable(code, "Staff", dayCount, dt, breaks)
+                Aa = ProduceTimetable(code, "Staff", dayCount, dt, hideBreaks)
 
             Case "R"c
-                Aa = ProduceTimetable(code, "Room", dayCount, dt, breaks)
+                Aa = ProduceTimetable(code, "Room", dayCount, dt, hideBreaks)
 
 
             Case "B"c
 
-                Aa = ProduceTimetable(code, "Booking", dayCount, dt, breaks)
+                Aa = ProduceTimetable(code, "Booking", dayCount, dt, hideBreaks)
 
         End Select
 
@@ -227,7 +227,7 @@ Partial Module Database
         ' Painting is switched off while the columns, rows and styles are rebuilt, so the grid
         ' does not repaint after every change. It is switched back on, and the grid refreshed, at
         ' the end of this sub.
-        SendMessage(dgv.Handle, WM_SETREDRAW, New IntPtr(0), IntPtr.Zero)
+        SendMessage(dgv.Handle, WM_SETREDRAW, IntPtr.Zero, IntPtr.Zero)
 
         dgv.DefaultCellStyle = stLessons
 
@@ -248,7 +248,7 @@ Partial Module Database
         ' The loop is capped at the smaller of the rows returned and dayCount. This keeps both
         ' dtDays.Rows(i - 1) and Aa(i, ...) within bounds.
         For i = 1 To IIf(dtDays.Rows.Count < dayCount, dtDays.Rows.Count, dayCount)
-            dtLessons = GetDatabaseTable("Select * from Lessons where lessons.patternid= " & dtDays.Rows(i - 1)("LessonPatternID") & " " & IIf(breaks, " and  lessons.Teachingperiod = true ", "") & " order by lesson", dcSchool)
+            dtLessons = GetDatabaseTable("Select * from Lessons where lessons.patternid= " & dtDays.Rows(i - 1)("LessonPatternID") & " " & IIf(hideBreaks, " and  lessons.Teachingperiod = true ", "") & " order by lesson", dcSchool)
 
 
             ' A label column is added only when a day's lesson pattern differs from the previous

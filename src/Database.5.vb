@@ -6,10 +6,10 @@ Partial Module Database
 
     ''' <summary>
     ''' T draws r as a Student view. S, R and B draw code as Staff, Room and Booking views. BL and
-    ''' SB also load the other of Block and SuperBlock into slbookings. With breaks set, only
+    ''' SB also load the other of Block and SuperBlock into slbookings. With hideBreaks set, only
     ''' teaching periods are read, and any other TType leaves the booking arrays unfilled.
     ''' </summary>
-    Sub FillTimetable(ByRef r As String, ByVal RefreshFlag As Boolean, ByVal dgvBookings As DataGridView, ByRef code As String, ByVal TType As String, ByVal dt As DateTime, ByVal breaks As Boolean, ByVal newold As Char)
+    Sub FillTimetable(ByRef r As String, ByVal RefreshFlag As Boolean, ByVal dgvBookings As DataGridView, ByRef code As String, ByVal TType As String, ByVal dt As DateTime, ByVal hideBreaks As Boolean, ByVal newold As Char)
         Dim CurrentPattern As Integer
         Dim TotalLessons As Integer
         Dim j, k As Integer
@@ -22,7 +22,7 @@ Partial Module Database
         border.All = DataGridViewAdvancedCellBorderStyle.None
         days = Maxdays
         '- lookup the maximum number of lessons per day in the lesson patterns
-        Maxlessons = LookUpInfo("SELECT DAYS.DaysID, Count(LESSONS.LessonsID) AS CountOfLessonsID FROM LESSONS INNER JOIN DAYS ON LESSONS.PatternID = DAYS.LessonPatternID " & IIf(breaks, " where lessons.Teachingperiod = true ", "") & " GROUP BY DAYS.DaysID  ORDER BY Count(LESSONS.LessonsID) DESC", 1, 0, dcSchool)
+        Maxlessons = LookUpInfo("SELECT DAYS.DaysID, Count(LESSONS.LessonsID) AS CountOfLessonsID FROM LESSONS INNER JOIN DAYS ON LESSONS.PatternID = DAYS.LessonPatternID " & IIf(hideBreaks, " where lessons.Teachingperiod = true ", "") & " GROUP BY DAYS.DaysID  ORDER BY Count(LESSONS.LessonsID) DESC", 1, 0, dcSchool)
         ' A booking view uses the school's booking period as its number of columns. Other views
         ' use the highest day ID that has lessons.
         If TType = "B" Then
@@ -36,20 +36,20 @@ Partial Module Database
         ReDim mybookings(days, Maxlessons), slbookings(days, Maxlessons)
         Select Case TType
             Case "T"
-                mybookings = ProduceTimetable(r, "Student", days, dt, breaks, newold)
+                mybookings = ProduceTimetable(r, "Student", days, dt, hideBreaks, newold)
 
             Case "S"
-                mybookings = ProduceTimetable(code, "Staff", days, dt, breaks, newold)
+                mybookings = ProduceTimetable(code, "Staff", days, dt, hideBreaks, newold)
             Case "R"
-                mybookings = ProduceTimetable(code, "Room", days, dt, breaks, newold)
+                mybookings = ProduceTimetable(code, "Room", days, dt, hideBreaks, newold)
             Case "B"
-                mybookings = ProduceTimetable(code, "Booking", days, dt, breaks, newold)
+                mybookings = ProduceTimetable(code, "Booking", days, dt, hideBreaks, newold)
             Case "BL"
-                mybookings = ProduceTimetable(code, "Block", days, dt, breaks, newold)
-                slbookings = ProduceTimetable(code, "SuperBlock", days, dt, breaks, newold)
+                mybookings = ProduceTimetable(code, "Block", days, dt, hideBreaks, newold)
+                slbookings = ProduceTimetable(code, "SuperBlock", days, dt, hideBreaks, newold)
             Case "SB"
-                mybookings = ProduceTimetable(code, "SuperBlock", days, dt, breaks, newold)
-                slbookings = ProduceTimetable(code, "Block", days, dt, breaks, newold)
+                mybookings = ProduceTimetable(code, "SuperBlock", days, dt, hideBreaks, newold)
+                slbookings = ProduceTimetable(code, "Block", days, dt, hideBreaks, newold)
         End Select
 
         CurrentPattern = 0
@@ -83,7 +83,7 @@ Partial Module Database
         For i As Integer = 1 To IIf(dT2.Rows.Count < days, dT2.Rows.Count, days)
 
             Dim dtLessons As DataTable
-            dtLessons = GetDatabaseTable("Select * from Lessons where lessons.patternid= " & dT2.Rows(i - 1).Item("LessonPatternID") & " " & IIf(breaks, " and  lessons.Teachingperiod = true ", "") & " order by lesson", dcSchool)
+            dtLessons = GetDatabaseTable("Select * from Lessons where lessons.patternid= " & dT2.Rows(i - 1).Item("LessonPatternID") & " " & IIf(hideBreaks, " and  lessons.Teachingperiod = true ", "") & " order by lesson", dcSchool)
 
             ' A lesson-label column is added only when this day's pattern differs from the
             ' previous day's, so a run of days on one pattern shares one label column.

@@ -217,9 +217,9 @@ X:                    'overwrite if lessons are not available.
         Next
 
     End Sub
-    Public Function ConvertLessons(ByVal breaks As Boolean) As TreeNode
+    Public Function ConvertLessons(ByVal hideBreaks As Boolean) As TreeNode
         ' Passing True lists only teaching periods, so breaks are left out.
-        Dim rst As DataTable = GetDatabaseTable("Select * from lessons " & IIf(breaks, " where lessons.Teachingperiod = true ", "") & " order by patternid,lesson", dcSchool)
+        Dim rst As DataTable = GetDatabaseTable("Select * from lessons " & IIf(hideBreaks, " where lessons.Teachingperiod = true ", "") & " order by patternid,lesson", dcSchool)
         Dim j As Integer = 1
         Dim temppattern As Integer = 0
         Dim tmpNode As New TreeNode

@@ -6,9 +6,9 @@ Imports System.Data.SqlClient
 Partial Module Database
 
 
-    Public Function ConvertLessonsBack(ByVal breaks As Boolean) As TreeNode
+    Public Function ConvertLessonsBack(ByVal hideBreaks As Boolean) As TreeNode
         Dim Db As DataTable
-        Db = GetDatabaseTable("Select * from lessons " & IIf(breaks, " where lessons.Teachingperiod = true ", "") & " order by patternid,lesson", dcSchool)
+        Db = GetDatabaseTable("Select * from lessons " & IIf(hideBreaks, " where lessons.Teachingperiod = true ", "") & " order by patternid,lesson", dcSchool)
 
         Dim FirstP As Integer = 1
         Dim oldp As Integer = 0

@@ -17,7 +17,7 @@ Partial Module Database
     ''' Array, indexed by day (or date slot) and grid column. The dt argument is used only for
     ''' "Booking".
     ''' </summary>
-    Public Function ProduceTimetable(ByVal code As String, ByVal type As String, ByVal d As Integer, ByVal dt As Date, ByVal breaks As Boolean) As Array
+    Public Function ProduceTimetable(ByVal code As String, ByVal type As String, ByVal d As Integer, ByVal dt As Date, ByVal hideBreaks As Boolean) As Array
         Dim timeTableDateLessons As DataTable
         Dim timeTableDates() As Date
         Dim timeTable As Database.TimetableCell(,)
@@ -31,7 +31,7 @@ Partial Module Database
         ReDim timeTableDates(d)
         ' Nodes are keyed by lesson pattern ID joined to lesson number. Each node's Text gives the
         ' grid column, so periods from different lesson patterns can share a column.
-        Items = Database.ConvertLessons(breaks)
+        Items = Database.ConvertLessons(hideBreaks)
         Dim j As Integer, day As Integer, datecount As Integer, periodcount As Integer, period As Integer
         Select Case type
             Case "Student"

@@ -1,15 +1,15 @@
 Partial Module Database
-    Public Function ProduceTimetable(ByVal code As String, ByVal type As String, ByVal d As Integer, ByVal dt As Date, ByVal breaks As Boolean, ByVal newold As Char) As Array
+    Public Function ProduceTimetable(ByVal code As String, ByVal type As String, ByVal d As Integer, ByVal dt As Date, ByVal hideBreaks As Boolean, ByVal newold As Char) As Array
         Dim table As New DataTable
         ' Cells are written in place without being created first, which only works while
         ' TimetableCell is a value type. Bounds are inclusive, so the first index runs 0 to d and
         ' the second 0 to Maxlessons. A DAYID above d, or a grid row above Maxlessons, throws.
         Dim CellRollItem(d, Maxlessons) As TimetableCell
-        Dim aa, BRoomloop As Integer, ss, bb, no As Integer
+        Dim aa, BRoomloop As Integer, ss, dayIndex, no As Integer
         Dim dateArray(d) As Date
         Dim nd As TreeNode
         'create an array for all of the available rows and days
-        nd = ConvertLessons(breaks)
+        nd = ConvertLessons(hideBreaks)
         ' When newold is "C", Timetable and Classes are read. Any other value reads NewTT and the
         ' option tables. Booking, Block and SuperBlock ignore newold.
         Select Case type
@@ -183,25 +183,25 @@ Partial Module Database
                             CellRollItem(.Item("DAYID"), BRoomloop).Pattern = .Item("LESSONPatternID")
                         Else
                             'It is a booking
-                            bb = Array.IndexOf(dateArray, .Item("Schooldate"))
-                            If bb >= 0 Then
-                                If CellRollItem(bb, BRoomloop).Descriptor & "" = "" Then
+                            dayIndex = Array.IndexOf(dateArray, .Item("Schooldate"))
+                            If dayIndex >= 0 Then
+                                If CellRollItem(dayIndex, BRoomloop).Descriptor & "" = "" Then
                                     If .Item("code") & "" = "" Then
-                                        CellRollItem(bb, BRoomloop).Descriptor = IIf(Val(Mid(.Item("clsscode"), 1, 2)) > 0 And Val(Mid(.Item("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(.Item("clsscode"), 1, 2)) & vbCrLf, "") & .Item("subject") & vbCrLf & .Item("stffcode") & vbCrLf & "(" & .Item("CLSSCODE") & ")"
+                                        CellRollItem(dayIndex, BRoomloop).Descriptor = IIf(Val(Mid(.Item("clsscode"), 1, 2)) > 0 And Val(Mid(.Item("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(.Item("clsscode"), 1, 2)) & vbCrLf, "") & .Item("subject") & vbCrLf & .Item("stffcode") & vbCrLf & "(" & .Item("CLSSCODE") & ")"
                                     Else
-                                        CellRollItem(bb, BRoomloop).Descriptor = IIf(Val(Mid(.Item("clsscode"), 1, 2)) > 0 And Val(Mid(.Item("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(.Item("clsscode"), 1, 2)) & vbCrLf, "") & .Item("Code") & vbCrLf & .Item("stffcode") & vbCrLf & "(" & .Item("CLSSCODE") & ")"
+                                        CellRollItem(dayIndex, BRoomloop).Descriptor = IIf(Val(Mid(.Item("clsscode"), 1, 2)) > 0 And Val(Mid(.Item("clsscode"), 1, 2)) < 99, "Y" & Val(Mid(.Item("clsscode"), 1, 2)) & vbCrLf, "") & .Item("Code") & vbCrLf & .Item("stffcode") & vbCrLf & "(" & .Item("CLSSCODE") & ")"
                                         If Not IsDBNull(.Item("backcolour")) Then
-                                            CellRollItem(bb, BRoomloop).backcolour = System.Drawing.Color.FromArgb(CInt(Val(.Item("BackColour") & "")))
-                                            CellRollItem(bb, BRoomloop).fontcolour = System.Drawing.Color.FromArgb(CInt(Val(.Item("FontColour") & "")))
+                                            CellRollItem(dayIndex, BRoomloop).backcolour = System.Drawing.Color.FromArgb(CInt(Val(.Item("BackColour") & "")))
+                                            CellRollItem(dayIndex, BRoomloop).fontcolour = System.Drawing.Color.FromArgb(CInt(Val(.Item("FontColour") & "")))
                                         End If
                                     End If
                                 Else
                                     'there is a clash
-                                    CellRollItem(bb, BRoomloop).Descriptor = "CLASH"
-                                    CellRollItem(bb, BRoomloop).backcolour = System.Drawing.Color.Black
-                                    CellRollItem(bb, BRoomloop).fontcolour = System.Drawing.Color.White
+                                    CellRollItem(dayIndex, BRoomloop).Descriptor = "CLASH"
+                                    CellRollItem(dayIndex, BRoomloop).backcolour = System.Drawing.Color.Black
+                                    CellRollItem(dayIndex, BRoomloop).fontcolour = System.Drawing.Color.White
                                 End If
-                                CellRollItem(bb, BRoomloop).Pattern = .Item("LESSONPatternID")
+                                CellRollItem(dayIndex, BRoomloop).Pattern = .Item("LESSONPatternID")
 
                             End If
                         End If
@@ -220,25 +220,25 @@ Partial Module Database
                 With table3.Rows(aa)
                     If nd.Nodes(.Item("LessonpatternID").ToString & .Item("Period").ToString) IsNot Nothing Then
                         no = Val(nd.Nodes(.Item("LessonpatternID").ToString & .Item("Period").ToString).Text)
-                        bb = Array.IndexOf(dateArray, .Item("Date"))
-                        If bb >= 0 Then
+                        dayIndex = Array.IndexOf(dateArray, .Item("Date"))
+                        If dayIndex >= 0 Then
                             ' An empty cell gets the booking. A cell already holding a lesson or
                             ' an earlier booking is overbooked instead: its line breaks are
                             ' flattened to spaces so the overbooking text stays on its own line.
-                            If CellRollItem(bb, no).Descriptor & "" = "" Then
-                                CellRollItem(bb, no).Descriptor = "(Booked by " & .Item("Description") & ")"
+                            If CellRollItem(dayIndex, no).Descriptor & "" = "" Then
+                                CellRollItem(dayIndex, no).Descriptor = "(Booked by " & .Item("Description") & ")"
                                 'Check if the booking has been overridden
 
                                 If (Not LookUpInfo("Select Bookingoverride from staff where login = " & ToSqLText(stfflogincode, "STRING"), 0, 0, dcSchool) And LookUpInfo("Select NoBookingLimits from staff where login = " & ToSqLText(stfflogincode, "STRING"), 0, 0, dcSchool)) Then
-                                    CellRollItem(bb, no).backcolour = System.Drawing.Color.DarkGreen
+                                    CellRollItem(dayIndex, no).backcolour = System.Drawing.Color.DarkGreen
                                 Else
-                                    CellRollItem(bb, no).backcolour = System.Drawing.Color.LightGreen
+                                    CellRollItem(dayIndex, no).backcolour = System.Drawing.Color.LightGreen
                                 End If
-                                CellRollItem(bb, no).fontcolour = System.Drawing.Color.Black
+                                CellRollItem(dayIndex, no).fontcolour = System.Drawing.Color.Black
                             Else
-                                CellRollItem(bb, no).Descriptor = (CellRollItem(bb, no).Descriptor.Replace(vbCrLf, " ") & vbCrLf & "(Overbooked by " & .Item("Description") & ")")
-                                CellRollItem(bb, no).backcolour = System.Drawing.Color.Red
-                                CellRollItem(bb, no).fontcolour = System.Drawing.Color.Black
+                                CellRollItem(dayIndex, no).Descriptor = (CellRollItem(dayIndex, no).Descriptor.Replace(vbCrLf, " ") & vbCrLf & "(Overbooked by " & .Item("Description") & ")")
+                                CellRollItem(dayIndex, no).backcolour = System.Drawing.Color.Red
+                                CellRollItem(dayIndex, no).fontcolour = System.Drawing.Color.Black
                             End If
                         End If
                     End If

@@ -10,9 +10,9 @@ Imports System.Data.OleDb
 Public Class frmAdminAssignClasses
     ''' <summary>
     ''' Remembers the last grid cell clicked so the cursor can be put back after a save reloads the
-    ''' grid. The loop variables named r1 elsewhere are locals and hide this field.
+    ''' grid.
     ''' </summary>
-    Private r1 As DataGridViewCell
+    Private lastClickedCell As DataGridViewCell
     Private Sub frmAdminAssignClasses_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The years list is filled before FilterClasses runs. With no year checked, the class list
         ' shows every class.
@@ -161,7 +161,7 @@ Public Class frmAdminAssignClasses
     Private Sub dgvAssign_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvAssign.CellContentClick
         ' Only class columns (index 2 and up) take part in linking.
         If e.RowIndex >= 0 And e.ColumnIndex > 1 Then
-            r1 = dgvAssign.Rows(e.RowIndex).Cells(e.ColumnIndex)
+            lastClickedCell = dgvAssign.Rows(e.RowIndex).Cells(e.ColumnIndex)
             ' The clicked cell's own edit is not committed yet, so it keeps its new state while
             ' every other class in the row is cleared.
             If rbExclusive.Checked Then
@@ -368,9 +368,9 @@ Public Class frmAdminAssignClasses
     ''' </summary>
     Private Sub butSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSave.Click
         Dim iRow, iColumn As Integer
-        If Not r1 Is Nothing Then
-            iRow = r1.RowIndex
-            iColumn = r1.ColumnIndex
+        If Not lastClickedCell Is Nothing Then
+            iRow = lastClickedCell.RowIndex
+            iColumn = lastClickedCell.ColumnIndex
         End If
         With dgvAssign
             pbrProcessing.Maximum = .Rows.Count

@@ -257,7 +257,7 @@ Public Class frmClassesStudents
 
     End Sub
 
-    Private Sub tbClasses_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbClasses.SelectedIndexChanged
+    Private Sub tbClasses_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbClasses.SelectedIndexChanged
         cmbClass_SelectedIndexChanged(sender, e)
     End Sub
 

@@ -84,7 +84,7 @@ Partial Public Class frmMenu
     End Sub
 
 
-    Sub calDate_DateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles calDate.ValueChanged
+    Sub calDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles calDate.ValueChanged
         ' These shared filter strings bracket today's date. DateAddRange reads as "today , today"
         ' for inserts.
         DateRange = " ((StartDate <= " & ToSqLTextOLE(Now.Date, "Date") & ") AND (EndDate >= " & ToSqLTextOLE(Now.Date, "Date") & "))"
@@ -146,7 +146,7 @@ Partial Public Class frmMenu
         Me.Refresh()
 
     End Sub
-    Private Sub tsHide_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsPeriod.Click
+    Private Sub tsPeriod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsPeriod.Click
         ' The caption must match exactly, including two spaces on each side.
         If tsPeriod.Text = "  Hide Side Bar  " Then
             pnlStandard.Hide()
@@ -180,7 +180,7 @@ Partial Public Class frmMenu
         Dim DT As DataTable
         Dim DR As DataRow
         ' Sets DateRange and DateAddRange before any menu or form can use them.
-        calDate_DateChanged(calDate, New DateRangeEventArgs(Now.Date, Now.Date))
+        calDate_ValueChanged(calDate, New DateRangeEventArgs(Now.Date, Now.Date))
         With MenuStrip1
             menuitem = New System.Windows.Forms.ToolStripMenuItem
             ' Without a first build, items are kept and made visible again rather than cleared.

@@ -126,7 +126,7 @@ Partial Class frmSetupBasics
         lstDays_SelectedIndexChanged(sender, e)
     End Sub
 
-    Private Sub butSync_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSync.Click
+    Private Sub butSync_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSync.Click
         RenameLessons()
     End Sub
 
@@ -159,7 +159,7 @@ Partial Class frmSetupBasics
 
     End Function
 
-    Private Sub chkEqual_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butEqual.Click
+    Private Sub butEqual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butEqual.Click
         EqualiseLessons()
     End Sub
 

@@ -219,7 +219,7 @@ Partial Public Class frmSetupWizard
             Me.lstDays.Text = s
         End If
     End Sub
-    Private Sub chkEqual_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butEqual.Click
+    Private Sub butEqual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butEqual.Click
         EqualiseLessons()
     End Sub
     Private Function EqualiseLessons() As Boolean
@@ -274,7 +274,7 @@ Partial Public Class frmSetupWizard
         ' Reloads the selected pattern so the grid shows what was stored.
         lstDays_SelectedIndexChanged(Me, New EventArgs)
     End Function
-    Private Sub butSync_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSync.Click
+    Private Sub butSync_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSync.Click
         RenameLessons()
     End Sub
     Private Function RenameLessons() As Boolean

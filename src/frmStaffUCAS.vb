@@ -101,7 +101,7 @@ Public Class frmStaffUCAS
         If StartFlag = "S" Then Me.Text = "UCAS Subject References"
         ' Passing a made-up KeyUp event runs the spell-check colouring without a key press. The
         ' same call is used after every programmatic change to txtReports2.
-        txtReports4_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
+        txtReports2_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
 
 
 
@@ -205,7 +205,7 @@ Public Class frmStaffUCAS
                 End If
             End If
 
-            txtReports4_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
+            txtReports2_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
         End If
 
 
@@ -304,7 +304,7 @@ Public Class frmStaffUCAS
 
 #Region "Report typing area"
 
-    Private Sub txtReports4_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtReports2.KeyDown
+    Private Sub txtReports2_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtReports2.KeyDown
         Select Case e.KeyCode
             Case Keys.F2
                 txtReports2.SelectedText = PreferName & ""
@@ -385,7 +385,7 @@ Public Class frmStaffUCAS
     ''' Colours misspelt words red. The work is done on the hidden txtSpellcheck copy, and the
     ''' result is copied back with the user's selection restored.
     ''' </summary>
-    Private Sub txtReports4_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtReports2.KeyUp
+    Private Sub txtReports2_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtReports2.KeyUp
         ' Line feeds become spaces so words at line ends split cleanly. Empty entries from
         ' repeated spaces are skipped by the t > "" check.
         Dim x As String = txtReports2.Text.Replace(vbLf, " ")
@@ -473,7 +473,7 @@ Public Class frmStaffUCAS
     ''' Shows suggestions for the word at the caret. The +1 turns the 0-based caret into a 1-based
     ''' Mid index. TextBox1 is hidden.
     ''' </summary>
-    Private Sub txtReports4_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles txtReports2.MouseClick
+    Private Sub txtReports2_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles txtReports2.MouseClick
 
         Dim cw As String = FindCurrentWord(txtReports2.SelectionStart + 1)
         TextBox1.Text = "'" & cw & "'"
@@ -560,7 +560,7 @@ Public Class frmStaffUCAS
                 txtReports2.SelectionLength = 0
                 txtReports2.SelectionStart = ss
                 txtReports2.Focus()
-                txtReports4_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
+                txtReports2_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
             End If
         End With
     End Sub
@@ -678,7 +678,7 @@ Public Class frmStaffUCAS
         cmbBanks_SelectedIndexChanged(sender, e)
     End Sub
 
-    Private Sub txtReports4_MouseDown(sender As Object, e As MouseEventArgs) Handles txtReports2.MouseDown
+    Private Sub txtReports2_MouseDown(sender As Object, e As MouseEventArgs) Handles txtReports2.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             If txtReports2.SelectionColor.ToArgb = Color.Red.ToArgb Then
                 mnuSpell.Show()
@@ -703,7 +703,7 @@ Public Class frmStaffUCAS
             System.Array.Sort(frmMenu.strDictArray)
             Dim tempargs As New System.Windows.Forms.MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
 
-            txtReports4_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
+            txtReports2_KeyUp(sender, New System.Windows.Forms.KeyEventArgs(Keys.A))
 
         End If
     End Sub
@@ -712,7 +712,7 @@ Public Class frmStaffUCAS
     ''' A one-shot refresh of suggestions for the word at the caret.
     ''' </summary>
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        txtReports4_MouseClick(sender, New System.Windows.Forms.MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        txtReports2_MouseClick(sender, New System.Windows.Forms.MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         Timer1.Enabled = False
     End Sub
 
@@ -754,9 +754,9 @@ Public Class frmStaffUCAS
     Private Sub butCategoryRemove_Click(sender As System.Object, e As System.EventArgs) Handles butCategoryRemove.Click
         Dim tempcurrentbank As Integer = currentbank
         Dim tempselectedindex As Integer = cmbBanks.SelectedIndex
-        Dim result As String = MsgBox("Are you sure you wish to delete the category " & cmbBanks.Text & vbCrLf & "(this will remove all statements in this category)", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, MsgBoxStyle), "Delete Category")
+        Dim result As MsgBoxResult = MsgBox("Are you sure you wish to delete the category " & cmbBanks.Text & vbCrLf & "(this will remove all statements in this category)", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, MsgBoxStyle), "Delete Category")
 
-        If result = Windows.Forms.DialogResult.Yes Then
+        If result = MsgBoxResult.Yes Then
             ExecuteQuery("Delete from statements where categoryid = " & tempcurrentbank, dcSchool, False)
             ExecuteQuery("Delete from statementcategory where statementcategoryid = " & tempcurrentbank, dcSchool, False)
 

@@ -13,7 +13,7 @@ Partial Public Class frmStudentsShow
         ' The pupil code goes first and the search control second, and their order must match the
         ' handler's parameters. Studcode is read at activation time, so a change made while the
         ' form was inactive is picked up here.
-        Call UcStudentSearch1_StudentChanged(Studcode, Me.UcStudents)
+        Call UcStudents_StudentChanged(Studcode, Me.UcStudents)
     End Sub
 
 End Class

@@ -51,7 +51,7 @@ Partial Public Class frmStudentsShow
                 UcStudents.cmbSurname_TextChanged(sender, e)
                 UcStudents.lstStudents.Text = listBoxTxt
                 flgDontUpdate = False
-                UcStudentSearch1_StudentChanged(Studcode, sender)
+                UcStudents_StudentChanged(Studcode, sender)
                 UcStudents.ResumeLayout(True)
             End If
             ' A txtAdd10 edit refills all pupil details from the reloaded record.

@@ -294,7 +294,7 @@ Partial Public Class frmStudentsShow
     ''' SelectionChangeCommitted fires only for user choices. The combo's value is saved at once and
     ''' nothing is left pending.
     ''' </summary>
-    Private Sub lstContact5_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstContact5.SelectionChangeCommitted
+    Private Sub lstContact5_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstContact5.SelectionChangeCommitted
         lastcontacttag = Nothing
         UpdateContacts(lstContact5, e)
 

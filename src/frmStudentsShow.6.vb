@@ -122,13 +122,13 @@ Partial Public Class frmStudentsShow
 
     End Sub
 
-    Private Sub UcStudentSearch1_LockStateChanged(ByVal s As Boolean) Handles UcStudents.LockStateChanged
+    Private Sub UcStudents_LockStateChanged(ByVal s As Boolean) Handles UcStudents.LockStateChanged
         UnlockControls(Me.tabStudents, s)
         ' This runs after the tab walk, so gbHP stays enabled even when everything else is locked.
         gbHP.Enabled = True
     End Sub
 
-    Private Sub UcStudentSearch1_StudentChanged(ByVal s As String, ByVal sender As Object) Handles UcStudents.StudentChanged
+    Private Sub UcStudents_StudentChanged(ByVal s As String, ByVal sender As Object) Handles UcStudents.StudentChanged
         Studcode = s
         currentstudent = New Student(Studcode)
         lvFlags.Items.Clear()

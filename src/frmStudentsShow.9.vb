@@ -174,7 +174,7 @@ Partial Public Class frmStudentsShow
 
     End Sub
 
-    Private Sub txtSR3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSR.Validated, cmbSR.Validated, dpSR.Validated
+    Private Sub SENRecordField_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSR.Validated, cmbSR.Validated, dpSR.Validated
         If lstRecords.SelectedIndex >= 0 Then
             ' Each control's Tag names the column to update. Only the date picker is written as a
             ' Date.
@@ -205,7 +205,7 @@ Partial Public Class frmStudentsShow
         e.Effect = DragDropEffects.Copy
     End Sub
 
-    Private Sub ListBox1_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstFiles.MouseDoubleClick
+    Private Sub lstFiles_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstFiles.MouseDoubleClick
         Try
             ' The list text is used as the full path of the file to open.
             If System.IO.File.Exists(lstFiles.Text) Then
@@ -289,7 +289,7 @@ Partial Public Class frmStudentsShow
     End Sub
 
     Private Sub tabStudents_Selected(sender As Object, e As System.Windows.Forms.TabControlEventArgs) Handles tabStudents.Selected
-        UcStudentSearch1_StudentChanged(Studcode, lstStudents)
+        UcStudents_StudentChanged(Studcode, lstStudents)
     End Sub
 #End Region
 

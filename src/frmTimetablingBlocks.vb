@@ -56,7 +56,7 @@ Public Class frmTimetablingBlocks
         ' FillOptions clears the tree, so the node passed here is whatever is selected in the
         ' rebuilt tree. When that is Nothing, the handler changes no panel, which is why callers
         ' reselect with RevealNode afterwards.
-        tvwBlocks_NodeMouseClick(Me, New System.Windows.Forms.TreeViewEventArgs(tvwBlocks.SelectedNode))
+        tvwBlocks_AfterSelect(Me, New System.Windows.Forms.TreeViewEventArgs(tvwBlocks.SelectedNode))
         tvwBlocks.Visible = True
         Refreshing = False
         Exit Sub
@@ -932,7 +932,7 @@ L0:
     ''' the selection. The five group boxes share one location, and each node type shows one of
     ''' them.
     ''' </summary>
-    Private Sub tvwBlocks_NodeMouseClick(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles tvwBlocks.AfterSelect
+    Private Sub tvwBlocks_AfterSelect(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles tvwBlocks.AfterSelect
 
         Dim D4, D3 As New DataTable
         Dim bk As String

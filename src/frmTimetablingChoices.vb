@@ -67,7 +67,7 @@ Public Class frmTimetablingChoices
       End If
    End Sub
 
-   Private Sub dgvSubjects_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSubjectsChosen.CellDoubleClick, dgvSubjectsAvailable.CellDoubleClick
+   Private Sub dgvSubjects_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSubjectsChosen.CellDoubleClick, dgvSubjectsAvailable.CellDoubleClick
       ' Only double-clicks on the subject column move a subject between the lists. Both grids are
       ' refilled either way.
       If sender.CurrentCell.ColumnIndex = 0 Then
@@ -228,7 +228,7 @@ Public Class frmTimetablingChoices
       wzdStudentChoices.ShowDialog(Me)
    End Sub
 
-   Private Sub dgvSubjects_CellContentClick_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSubjectsAvailable.CellContentClick
+   Private Sub dgvSubjectsAvailable_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSubjectsAvailable.CellContentClick
 
    End Sub
 End Class

@@ -10,7 +10,7 @@ Partial Public Class frmTimetablingStaffGrid
     ''' </summary>
     Private Function MakeQuery(ByVal s As String, ByVal t As String, ByVal V As String) As Object
 
-        Dim qq As String = ""
+        Dim crosstabSql As String = ""
 
         Select Case t
             Case "All"
@@ -37,7 +37,7 @@ Partial Public Class frmTimetablingStaffGrid
 
                 ' First keeps a single value when a teacher has more than one lesson in the same
                 ' slot, so clashes do not show in this grid.
-                qq = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
+                crosstabSql = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
                       "SELECT q3.d From  (" & q3 & ") as q3" & _
                         " GROUP BY q3.DAYID, q3.Lesson, q3.d ORDER BY q3.DAYID, q3.Lesson " & _
                        "PIVOT q3.STFFCODE"
@@ -61,7 +61,7 @@ Partial Public Class frmTimetablingStaffGrid
                                         " FROM (( (" & q1 & ") as q1 LEFT JOIN  (" & q2 & ") as q2 " & _
                                         "ON (q1.STFFCODE = q2.STFFCODE) AND (q1.Lesson = q2.PERIOD) AND (q1.DAYID = q2.DAY)) LEFT JOIN Options ON q2.OID = Options.OptionID) LEFT Join Blocks on options.blockid = blocks.blockid "
 
-                qq = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
+                crosstabSql = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
                       "SELECT q3.d From  (" & q3 & ") as q3" & _
                         " GROUP BY q3.DAYID, q3.Lesson, q3.d ORDER BY q3.DAYID, q3.Lesson " & _
                        "PIVOT q3.STFFCODE"
@@ -84,7 +84,7 @@ Partial Public Class frmTimetablingStaffGrid
                                         " FROM (( (" & q1 & ") as q1 LEFT JOIN  (" & q2 & ") as q2 " & _
                                         "ON (q1.STFFCODE = q2.STFFCODE) AND (q1.Lesson = q2.PERIOD) AND (q1.DAYID = q2.DAY)) LEFT JOIN Options ON q2.OID = Options.OptionID) LEFT Join Blocks on options.blockid = blocks.blockid "
 
-                qq = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
+                crosstabSql = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
                       "SELECT q3.d From  (" & q3 & ") as q3" & _
                         " GROUP BY q3.DAYID, q3.Lesson, q3.d ORDER BY q3.DAYID, q3.Lesson " & _
                        "PIVOT q3.STFFCODE"
@@ -108,7 +108,7 @@ Partial Public Class frmTimetablingStaffGrid
                                         " FROM ((( (" & q1 & ") as q1 LEFT JOIN  (" & q2 & ") as q2 " & _
                                         "ON (q1.STFFCODE = q2.STFFCODE) AND (q1.Lesson = q2.PERIOD) AND (q1.DAYID = q2.DAY)) LEFT JOIN Options ON q2.OID = Options.OptionID) LEFT Join Blocks on options.blockid = blocks.blockid) "
 
-                    qq = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
+                    crosstabSql = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
                           "SELECT q3.d From  (" & q3 & ") as q3" & _
                             " GROUP BY q3.DAYID, q3.Lesson, q3.d ORDER BY q3.DAYID, q3.Lesson " & _
                            "PIVOT q3.STFFCODE"
@@ -136,7 +136,7 @@ Partial Public Class frmTimetablingStaffGrid
                                        " FROM ((( (" & q1 & ") as q1 LEFT JOIN  (" & q2 & ") as q2 " & _
                                        "ON (q1.ST2 = q2.ST2) AND (q1.Lesson = q2.PERIOD) AND (q1.DAYID = q2.DAY)) LEFT JOIN Options ON q2.OID = Options.OptionID) LEFT Join Blocks on options.blockid = blocks.blockid) "
 
-                    qq = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
+                    crosstabSql = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
                           "SELECT q3.d From  (" & q3 & ") as q3" & _
                             " GROUP BY q3.DAYID, q3.Lesson, q3.d ORDER BY q3.DAYID, q3.Lesson " & _
                            "PIVOT q3.STFFCODE"
@@ -160,7 +160,7 @@ Partial Public Class frmTimetablingStaffGrid
                                         " FROM ((( (" & q1 & ") as q1 LEFT JOIN  (" & q2 & ") as q2 " & _
                                         "ON (q1.STFFCODE = q2.STFFCODE) AND (q1.Lesson = q2.PERIOD) AND (q1.DAYID = q2.DAY)) LEFT JOIN Options ON q2.OID = Options.OptionID) LEFT Join Blocks on options.blockid = blocks.blockid) "
 
-                qq = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
+                crosstabSql = " TRANSFORM First(q3." & V & ") AS FirstOfSubject " & _
                       "SELECT q3.d From  (" & q3 & ") as q3" & _
                         " GROUP BY q3.DAYID, q3.Lesson, q3.d ORDER BY q3.DAYID, q3.Lesson " & _
                        "PIVOT q3.STFFCODE"
@@ -168,7 +168,7 @@ Partial Public Class frmTimetablingStaffGrid
 
         End Select
 
-        Return qq
+        Return crosstabSql
 
     End Function
 
@@ -245,7 +245,7 @@ Partial Public Class frmTimetablingStaffGrid
             Case "C"
         End Select
 
-        Dim dtstfflistquery = Database.GetDatabaseTable(" DECLARE @SQL as VARCHAR(MAX) DECLARE @Columns AS VARCHAR(MAX) SELECT @Columns =  " _
+        Return Database.GetDatabaseTable(" DECLARE @SQL as VARCHAR(MAX) DECLARE @Columns AS VARCHAR(MAX) SELECT @Columns =  " _
         & vbTab & vbTab & "COALESCE(@Columns + ', ','') + QUOTENAME(stffcode )         FROM (SELECT distinct   days.DAYID*100+lessons.Lesson as d, Days.DAYID, lesson,Days.DayNumber, Days.day +' ' + Days.Week + ' ' + lessons.Description as LessonName, Lessons.TeachingPeriod, Staff.STFFCODE " _
                                                 & "FROM      Lessons INNER JOIN Days ON Lessons.PatternID = Days.LessonPatternID CROSS JOIN Staff WHERE     (Lessons.TeachingPeriod = 1)) as q1 Left Join " _
                                                  & "(SELECT   NewTTID, OSID,  " & SQLOUTPUT & "  AS s, NewTT.DAY,NewTT.period, blocks.byear,    Blocks.Block, Blocks.Description, options.Subject ,optionsplit.STFFCODE " _
@@ -254,8 +254,6 @@ Partial Public Class frmTimetablingStaffGrid
        & "SELECT " & vbTab & "dayid*10+lesson as dn,day + char(32)+ week + char(32) + description as LessonName    ,     ' + @Columns + '         " _
        & "FROM PivotData         PIVOT (   max(s) " & vbTab & "FOR stffcode " & vbTab & "IN (' + @Columns + ') ) AS PivotResult ORDER BY dayid,lesson' EXEC (@SQL) ", Database.dcSchool)
 
-
-        Return dtstfflistquery
 
     End Function
 

@@ -229,7 +229,7 @@ Public Class TimetablingTests
         For Each s As String In {"French", "Maths"}
             avail = Ctl(f, "dgvSubjectsAvailable")
             avail.CurrentCell = avail.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = s).Cells(0)
-            Run(f, "dgvSubjects_CellContentClick", avail, New DataGridViewCellEventArgs(0, avail.CurrentCell.RowIndex))
+            Run(f, "dgvSubjects_CellDoubleClick", avail, New DataGridViewCellEventArgs(0, avail.CurrentCell.RowIndex))
         Next
         Dim ch As DataGridView = Ctl(f, "dgvChoices")
         Assert.Equal({"Student", "French", "Maths"}, ch.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.Name))
