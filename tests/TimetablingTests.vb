@@ -214,6 +214,12 @@ Public Class TimetablingTests
         Run(f, "dgvBlocks_CellMouseUp", g, MouseAt(g, "P3", 0))
         Dim preview = CType(Ctl(f, "pnlBlocks"), Panel).Controls.OfType(Of DataGridView)
         Assert.Contains("Ma" & vbCrLf & "AB" & vbCrLf & "2", preview.SelectMany(Function(b) b.Columns.Cast(Of DataGridViewColumn)).Select(Function(c) c.HeaderText))
+
+        ' An empty cell among those removed takes nothing: year 11's superblock in that slot stays.
+        TestDatabase.Exec("Insert into superblocks (superblocksid,sbyear,description) values (2,11,'SB2')")
+        TestDatabase.Exec("Insert into newtt ([day],period,sid,bid) values (3,1,2,0)")
+        Pick({"P2", "P3"}, "Remove Blocks")
+        Assert.Equal("2", String.Join(",", Database.GetDatabaseTable("Select sid from newtt", Database.dcSchool).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString)))
         f.Close()
     End Sub
 
