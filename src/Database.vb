@@ -302,19 +302,10 @@ Partial Module Database
     Public Function UpdateDatabaseTable(ByVal SQL As String, ByVal t As String, ByVal dc As SqlClient.SqlConnection) As String
         ' Update the database using the SQL command. If successful then return a value, else return nothing
         Dim da As SqlClient.SqlDataAdapter
-        Dim dt As DataTable
         Try
             da = New SqlClient.SqlDataAdapter("select * from [" & t & "]", dc)
-            dt = Nothing
-            dt = New DataTable
             da.UpdateCommand = New SqlClient.SqlCommand(SQL, dc)
-            Dim wasClosed As Boolean = (dc.State = ConnectionState.Closed)
-            If wasClosed Then dc.Open()
-            Try
-                da.UpdateCommand.ExecuteNonQuery()
-            Finally
-                If wasClosed Then dc.Close()
-            End Try
+            RunOnItsConnection(da.UpdateCommand)
             Return "Done"
         Catch ex As Exception
             Err.Clear()
@@ -324,25 +315,27 @@ Partial Module Database
     Public Function UpdateDatabaseTable(ByVal SQL As String, ByVal t As String, ByVal dc As System.Data.OleDb.OleDbConnection) As String
         ' Update the database using the SQL command. If successful then return a value, else return nothing
         Dim da As System.Data.OleDb.OleDbDataAdapter
-        Dim dt As DataTable
         Try
             da = New System.Data.OleDb.OleDbDataAdapter("select * from [" & t & "]", dcSchool.ConnectionString)
-            dt = Nothing
-            dt = New DataTable
             da.UpdateCommand = New System.Data.OleDb.OleDbCommand(SQL, dc)
-            Dim wasClosed As Boolean = (dc.State = ConnectionState.Closed)
-            If wasClosed Then dc.Open()
-            Try
-                da.UpdateCommand.ExecuteNonQuery()
-            Finally
-                If wasClosed Then dc.Close()
-            End Try
+            RunOnItsConnection(da.UpdateCommand)
             Return "Done"
         Catch ex As Exception
             Err.Clear()
             Return ""
         End Try
     End Function
+    ''' <summary>Runs the command, opening its connection first if it is closed (as an adapter
+    ''' does) and closing it again after.</summary>
+    Private Sub RunOnItsConnection(ByVal cmd As IDbCommand)
+        Dim wasClosed As Boolean = (cmd.Connection.State = ConnectionState.Closed)
+        If wasClosed Then cmd.Connection.Open()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            If wasClosed Then cmd.Connection.Close()
+        End Try
+    End Sub
 
     ''' <summary>
     ''' Appending "" turns Nothing into an empty string. Doubling apostrophes lets the value sit
