@@ -402,7 +402,7 @@ Public Class frmAdminAssignClasses
             pbrProcessing.Visible = False
             lblProcessing.Visible = False
 
-            If iRow >= 0 Then .CurrentCell = .Rows(iRow).Cells(iColumn)
+            If iRow < .Rows.Count AndAlso iColumn < .Columns.Count Then .CurrentCell = .Rows(iRow).Cells(iColumn)
         End With
 
     End Sub

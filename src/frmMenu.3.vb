@@ -85,7 +85,7 @@ Partial Public Class frmMenu
 
          bookingValue = CStr(Database.LookUpInfo("Select BookingOverride from staff where [Login]='" & Replace(Database.stfflogincode, "'", "''") & "' AND [domain]='" & Replace(Environment.UserDomainName, "'", "''") & "'", 0, 0, Database.dcSchool) & "")
          ' An empty or null field means no booking override. Any other text must be something
-         ' CBool accepts, or the catch below ends setup.
+         ' CBool accepts, or the catch below ends the program.
          If bookingValue > "" Then
             BookingOveride = CBool(bookingValue)
          Else
@@ -125,6 +125,7 @@ Partial Public Class frmMenu
          Me.BringToFront()
       Catch ex As Exception
          MsgBox(ex.Message)
+         End
       End Try
    End Sub
    Private Sub SeeTodaysDetentionListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

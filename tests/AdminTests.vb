@@ -111,6 +111,7 @@ Public Class AdminTests
         TestDatabase.Exec("Insert into classes (clsscode, subject, stffcode) values ('07MA1AB','Maths','AB'),('08AR1AB','Art','AB')")
         TestDatabase.Exec("Insert into reps (studcode, clsscode) values ('S1','07MA1AB'),('S2','08AR1AB')")
         Dim f As frmAdminAssignClasses = Open(m, "frmAdminAssignClasses")
+        f.butSave.PerformClick() ' nothing shown yet: the redisplay is empty too
         For Each n As TreeNode In f.tvStudents.Nodes : n.Checked = True : Next
         Assert.Equal("3 students selected", f.lblCount.Text)
         f.butAll.PerformClick()
