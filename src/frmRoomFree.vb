@@ -2,7 +2,7 @@ Public Class frmRoomFree
 
     ''' <summary>
     ''' The date list is rebuilt on every activation so it follows the menu calendar date. The
-    ''' previously selected row is then restored.
+    ''' previously selected row is then restored, or the first row when the list got shorter.
     ''' </summary>
     Private Sub frmRoomFree_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Dim lngRow As Integer = 0
@@ -13,7 +13,7 @@ Public Class frmRoomFree
         If dgvDates.Rows.Count > 0 Then
             ' Column 1 is used because column 0 is hidden, and a hidden cell cannot be made
             ' current.
-            dgvDates.CurrentCell = dgvDates.Item(1, lngRow)
+            dgvDates.CurrentCell = dgvDates.Item(1, If(lngRow < dgvDates.Rows.Count, lngRow, 0))
             FillLessons(CInt(dgvDates.CurrentRow.Cells(0).Value))
         End If
     End Sub
@@ -133,7 +133,7 @@ Public Class frmRoomFree
             ' The date is looked up from the id of the selected date row rather than parsed from
             ' the displayed text.
             Dim d As Date = LookUpInfo("Select schooldate from timetabledates where timetabledatesid=" & dgvDates.Rows(dgvDates.CurrentRow.Index).Cells(0).Value, 0, 0, dcSchool)
-            If .Columns(e.ColumnIndex).Name.StartsWith("L") Then
+            If e.RowIndex >= 0 AndAlso .Columns(e.ColumnIndex).Name.StartsWith("L") AndAlso .Rows(.CurrentRow.Index).Cells(.CurrentCell.ColumnIndex + 1).Value & "" > "" Then
                 ' The room code is read from the hidden "I" column just right of the clicked "L"
                 ' column, and Mid strips the prefix to get the lesson number, e.g. column "L3"
                 ' gives lesson 3.
@@ -180,7 +180,7 @@ Public Class frmRoomFree
                     ' Only a user with BookingOverride set, or the user whose staff code matches
                     ' the booking description ignoring case, gets past this line. A null
                     ' BookingOverride counts as no override.
-                    If Not (Not IsDBNull(LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool)) AndAlso (LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool) Or (StrConv(tn.Rows(0).Item("description"), VbStrConv.Uppercase) = StrConv(stffcode & "", VbStrConv.Uppercase)))) Then Exit Sub
+                    If Not ((Not IsDBNull(LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool)) AndAlso LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool)) Or (StrConv(tn.Rows(0).Item("description"), VbStrConv.Uppercase) = StrConv(stffcode & "", VbStrConv.Uppercase))) Then Exit Sub
                     Select Case t.Rows.Count
                         Case 0
                             ExecuteQuery("DELETE  from Booking where [Date] =" & ToSqLTextOLE(d, "DateTime") & " AND period = " & ToSqLTextOLE(l, "Number") & " AND Room = " & ToSqLTextOLE(r, "String"), Database.dcSchool, False)
@@ -188,11 +188,11 @@ Public Class frmRoomFree
                         Case 1
                             ' A timetabled lesson whose room was booked can only be restored by an
                             ' override user.
-                            If Not CBool(LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool)) Then Exit Sub
+                            If IsDBNull(LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool)) OrElse Not CBool(LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool)) Then Exit Sub
                             ExecuteQuery("DELETE  from Booking where [Date] =" & ToSqLTextOLE(d, "DateTime") & " AND period = " & ToSqLTextOLE(l, "Number") & " AND Room = " & ToSqLTextOLE(r, "String"), Database.dcSchool, False)
                             sChangesm = "You have restored the lesson"
                         Case 2
-                            If LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool) Then
+                            If Not IsDBNull(LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool)) AndAlso LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool) Then
                                 ExecuteQuery("DELETE  from Booking where [Date] =" & ToSqLTextOLE(d, "DateTime") & " AND period = " & ToSqLTextOLE(l, "Number") & " AND Room = " & ToSqLTextOLE(r, "String"), Database.dcSchool, False)
                                 sChangesm = "You have restored these lessons"
                             End If
@@ -200,7 +200,7 @@ Public Class frmRoomFree
                 ' Two bookings on the same room and period can only be reviewed by override users.
                 ' The dialog lists one line per booking.
                 Case 2 'Room double booked
-                    If Not CBool(LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool)) Then Exit Sub
+                    If IsDBNull(LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool)) OrElse Not CBool(LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool)) Then Exit Sub
 
                     Dim dlg As New dlgBooking
                     Dim dr As DataRow

@@ -535,6 +535,53 @@ Public Class TimetablingTests
     End Sub
 
     <Fact>
+    Public Sub FreeRoomsBooksNoBlankCellOrHeaderAndKeepsWorkingWhenTheDateListShrinks()
+        BookingCalendar(False)
+        Dim f As SAForm = Open("frmRoomFree")
+        Run(f, "frmRoomFree_Activated", f, EventArgs.Empty)
+        Dim dates As DataGridView = Ctl(f, "dgvDates")
+        Dim lessons As DataGridView = Ctl(f, "dgvLessons")
+        dates.CurrentCell = dates(1, dates.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value).Contains("Monday")).Index)
+        Assert.True(lessons("L2", 1).Value & "" = "")
+        lessons.CurrentCell = lessons("L2", 1)
+        Run(f, "dgvLessons_CellDoubleClick", lessons, New DataGridViewCellEventArgs(lessons.Columns("L2").Index, 1))
+        lessons.CurrentCell = lessons("L2", 0)
+        Run(f, "dgvLessons_CellDoubleClick", lessons, New DataGridViewCellEventArgs(lessons.Columns("L4").Index, -1))
+        Assert.Equal(0, Bookings("1=1"))
+
+        dates.CurrentCell = dates(1, dates.Rows.Count - 1)
+        Dim was As Date = EvbeTo.My.MyProject.Forms.frmMenu.calDate.Value
+        EvbeTo.My.MyProject.Forms.frmMenu.calDate.Value = Today.AddDays(7)
+        Try
+            Run(f, "frmRoomFree_Activated", f, EventArgs.Empty)
+            Assert.Equal(0, dates.CurrentRow.Index)
+        Finally
+            EvbeTo.My.MyProject.Forms.frmMenu.calDate.Value = was
+        End Try
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FreeRoomsLetsAnOwnerWithNoOverrideSetClearTheirBooking()
+        BookingCalendar(False)
+        TestDatabase.Exec("Update staff set bookingoverride=null where stffcode='CD'")
+        Dim monday As Date = Enumerable.Range(0, 7).Select(Function(i) Today.AddDays(i)).First(Function(d) d.DayOfWeek = DayOfWeek.Monday)
+        TestDatabase.Exec("Insert into booking ([date],period,room,description) values (#" & Format(monday, "yyyy-MM-dd") & "#,2,'R1','CD'),(#" & Format(monday, "yyyy-MM-dd") & "#,2,'R2','CD'),(#" & Format(monday, "yyyy-MM-dd") & "#,4,'R2','CD'),(#" & Format(monday, "yyyy-MM-dd") & "#,4,'R2','EF')")
+        Dim f As SAForm = Open("frmRoomFree")
+        Run(f, "frmRoomFree_Activated", f, EventArgs.Empty)
+        Dim dates As DataGridView = Ctl(f, "dgvDates")
+        Dim lessons As DataGridView = Ctl(f, "dgvLessons")
+        dates.CurrentCell = dates(1, dates.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value).Contains("Monday")).Index)
+        For Each c As String In {"L2 1", "L2 0", "L4 2"}
+            lessons.CurrentCell = lessons(c.Split(" "c)(0), CInt(c.Split(" "c)(1)))
+            Run(f, "dgvLessons_CellDoubleClick", lessons, New DataGridViewCellEventArgs(lessons.CurrentCell.ColumnIndex, lessons.CurrentCell.RowIndex))
+        Next
+        Assert.Equal(0, Bookings("room='R1'"))
+        Assert.Equal(3, Bookings("room='R2'"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub LiveTimetableCellsShowClashesBlackAndSkipBreaksWhenHidden()
         LiveTimetable()
         TestDatabase.Exec("Insert into timetable ([day],period,room,clsscode) values (1,1,'R2','11Ar1'),(1,4,'R1','11Ar1')")
