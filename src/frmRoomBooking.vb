@@ -246,9 +246,9 @@ Public Class frmRoomBooking
                         If LookUpInfo("Select BookingOverride from staff where [Login] = " & ToSqLTextOLE(Environment.UserName, "String") & " AND [Domain] = " & ToSqLTextOLE(Environment.UserDomainName, "String"), 0, 0, dcSchool) _
                             Or StrConv(CStr(tblCheckIn.Rows(0).Item("description")), vbUpperCase) = StrConv(stffcode & "", vbUpperCase) _
                                 Then
-                            ' Any sender other than Book releases the booking, including a
-                            ' double-click.
-                            If Not sender Is Me.mnuBook.MenuItems(0) Then
+                            ' Any sender other than Book or Controlled Assessment releases the
+                            ' booking, including a double-click.
+                            If Not sender Is Me.mnuBook.MenuItems(0) AndAlso Not sender Is Me.mnuBook.MenuItems(2) Then
                                 Select Case tblCheckOut.Rows.Count
                                     Case 0
                                         ' The delete matches on room, date and lesson only, so it

@@ -505,6 +505,26 @@ Public Class TimetablingTests
     End Sub
 
     <Fact>
+    Public Sub RoomBookingControlledAssessmentOnOwnBookingShowsTheNoticeAndKeepsIt()
+        BookingCalendar(False)
+        Dim f As SAForm = Open("frmRoomBooking")
+        Dim cmb As ComboBox = Ctl(f, "cmbRooms")
+        cmb.SelectedIndex = cmb.FindString("Room 1")
+        Dim g As DataGridView = Ctl(f, "dgvBookings")
+        Dim mnu As ContextMenu = Ctl(f, "mnuBook")
+        Dim day0 As String = g.Columns.Cast(Of DataGridViewColumn).First(Function(c) IsDate(c.Name)).Name
+        For Each item As Integer In {0, 2}
+            g.ClearSelection()
+            g.CurrentCell = g(day0, 2)
+            g.CurrentCell.Selected = True
+            If item = 2 Then AnswerMessage("OK")
+            Run(f, "ProcessBookings", mnu.MenuItems(item), EventArgs.Empty)
+        Next
+        Assert.Equal(1, Bookings("room='R1' and period=4 and description='CD'"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub J48FreeRoomsListsFreeRoomsPerLessonBooksOneAndKeepsTheBookingLimit()
         BookingCalendar(False)
         Database.MaxBookingDays = 5
