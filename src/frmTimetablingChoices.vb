@@ -68,9 +68,9 @@ Public Class frmTimetablingChoices
    End Sub
 
    Private Sub dgvSubjects_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSubjectsChosen.CellDoubleClick, dgvSubjectsAvailable.CellDoubleClick
-      ' Only double-clicks on the subject column move a subject between the lists. Both grids are
-      ' refilled either way.
-      If sender.CurrentCell.ColumnIndex = 0 Then
+      ' Only double-clicks on a subject cell, not a header, move a subject between the lists. Both
+      ' grids are refilled either way.
+      If e.RowIndex >= 0 AndAlso e.ColumnIndex = 0 Then
          If sender Is dgvSubjectsChosen Then
             ExecuteQuery("Delete  from TimetableOptionchoices where optionyear = " & ToSqLText(cmbYear.Text, "String") & " AND subject = " & ToSqLText(CStr(sender.CurrentRow.Cells(0).Value), "String"), dcSchool, True)
          Else

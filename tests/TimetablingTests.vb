@@ -255,6 +255,20 @@ Public Class TimetablingTests
     End Sub
 
     <Fact>
+    Public Sub ChoicesHeaderDoubleClicksMoveNoSubject()
+        TestDatabase.Fresh()
+        TestDatabase.Exec("Insert into students (studcode,forename,surname,registrationgroup,currentstudent) values ('1001','Ann','Able','10A',true)")
+        TestDatabase.Exec("Insert into subjects (subject,optionchoosable) values ('Art',true),('French',true)")
+        Dim f As SAForm = Open("frmTimetablingChoices")
+        Dim avail As DataGridView = Ctl(f, "dgvSubjectsAvailable")
+        Run(f, "dgvSubjects_CellDoubleClick", Ctl(f, "dgvSubjectsChosen"), New DataGridViewCellEventArgs(0, -1))
+        avail.CurrentCell = avail(0, 1)
+        Run(f, "dgvSubjects_CellDoubleClick", avail, New DataGridViewCellEventArgs(0, -1))
+        Assert.Equal(0, Database.FindRecords("Select * from timetableoptionchoices", Database.dcSchool))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub J41ClassesFillsASetFromAFormGroupAndByTickingAndRemovesPupils()
         TestDatabase.Fresh()
         TestDatabase.Exec("Insert into students (studcode,forename,surname,registrationgroup,currentstudent) values ('00101','Ann','Able','9A',true),('00102','Bob','Best','9A',true),('00103','Cy','Cole','9B',true)")
