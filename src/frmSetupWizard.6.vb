@@ -227,6 +227,7 @@ Partial Public Class frmSetupWizard
         'Save information amended in the record on a temporary basis to the database.
         Dim tf As String = sender.tag
         Dim ts As String = sender.text
+        Dim TableName As String = IIf(pnlStaffFields.Contains(sender), "Staff", "Students") ' the sender's table, not the last one built
         Dim chklb As CheckedListBox = IIf(TableName = "Staff", clbStaffRecords, clbStudentRecords)
         Dim l As List(Of Integer) = IIf(TableName = "Staff", lStaff, lStudents)
         If Not IIf(TableName = "Staff", pnlStaffFields, pnlStudentFields).Contains(sender) Or chklb.SelectedIndex < 0 Then Exit Sub
@@ -245,6 +246,7 @@ Partial Public Class frmSetupWizard
         Dim l As List(Of Integer) = IIf(sender Is clbStaffRecords, lStaff, lStudents)
         Dim chklb As CheckedListBox = sender
         Dim i As Integer = IIf(sender Is clbStaffRecords, 0, 1)
+        Dim TableName As String = IIf(sender Is clbStaffRecords, "Staff", "Students") ' the sender's table, not the last one built
 
         If chklb.SelectedIndex >= 0 Then
             Dim tbl As DataTable = GetDatabaseTable("Select * from [" & TableName & "] where [" & TableName & "ID] = " & l(chklb.SelectedIndex), dcSchool)
@@ -277,7 +279,7 @@ Partial Public Class frmSetupWizard
         'Open table edit dialog
         Dim dlg As New dlgTableInput
         dlg.dc = dc 'Pass on connection
-        dlg.ConstructFields(TableName)
+        dlg.ConstructFields(IIf(sender Is butStaffCreate, "Staff", "Students"))
         dlg.ShowDialog()
         If dlg.DialogResult = Windows.Forms.DialogResult.OK Then
             If sender Is butStaffCreate Then
@@ -292,6 +294,7 @@ Partial Public Class frmSetupWizard
     Private Sub butDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butStaffDelete.Click, butStudentDelete.Click
         Dim l As List(Of Integer) = IIf(sender Is butStaffDelete, lStaff, lStudents)
         Dim chklb As CheckedListBox = IIf(sender Is butStaffDelete, clbStaffRecords, clbStudentRecords)
+        Dim TableName As String = IIf(sender Is butStaffDelete, "Staff", "Students") ' the sender's table, not the last one built
         ' With more than one item checked, all checked records are deleted. Otherwise the selected
         ' record is deleted.
         If chklb.CheckedItems.Count > 1 Then 'MULTIPLE DELETION

@@ -571,4 +571,24 @@ Public Class SetupTests
         Assert.Equal({"F", "M", "1"}, f.cmbStartWeek.Items.Cast(Of String))
         Done(f)
     End Sub
+
+    <Fact>
+    Public Sub StaffFieldsGoToStaffAfterTheWizardIsActivatedAgain()
+        Dim f = Open(Of frmSetupWizard)("frmSetupWizard", "Insert into staff (stffcode,forename,surname) values ('T1','Tom','One'),('T2','Amy','Two')",
+                                         "Insert into students (studentsid,studcode,forename,surname) values (1,'S1','Sam','Ash'),(2,'S2','Sue','Birch')")
+        f.tabWizard.SelectedTab = f.tbStaff
+        Raise(f, "OnActivated")
+        f.clbStaffRecords.SelectedIndex = 1
+        Dim box = Function(tag As String) f.pnlStaffFields.Controls.Cast(Of Control).First(Function(c) Not TypeOf c Is Label AndAlso c.Tag = tag)
+        Assert.Equal("Amy", box("Forename").Text)
+        Leave(box("Forename"), "Amelia")
+        Assert.Equal("T2 Amelia", Look("Select stffcode & ' ' & forename from staff where staffid = 2"))
+        f.butStaffDelete.PerformClick()
+        Raise(f, "OnActivated")
+        Answer = Sub(d) All(d).First(Function(c) c.Tag IsNot Nothing AndAlso c.Tag = "STFFCODE").Text = "T3"
+        f.butStaffCreate.PerformClick()
+        Assert.Equal("T1 T3", Rows("Select * from staff order by stffcode", Function(r) r("STFFCODE")))
+        Assert.Equal("Sam Sue", Rows("Select * from students order by studentsid", Function(r) r("Forename")))
+        Done(f)
+    End Sub
 End Class
