@@ -142,7 +142,7 @@ Partial Public Class frmSetupBasics
             Dim dayid As Integer
             Dim s As String
             Dim listw() As String = {"AM", "PM"}
-            Dim weekindex As Integer = cmbStartWeek.SelectedIndex
+            Dim weekindex As Integer = cmbStartWeek.FindStringExact(cmbStartWeek.Text)
             d = ""
             WorkDate = dtpFrom.Value
             Do While WorkDate <= dtpTo.Value

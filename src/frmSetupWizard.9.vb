@@ -307,7 +307,7 @@ Partial Public Class frmSetupWizard
         If IsNewDays OrElse MsgBox("Date range selected overlaps with existing term dates. Existing dates will be retained and new dates added. Do you wish to continue?", _
                                       MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Date Range Warning") = MsgBoxResult.Yes Then
 
-            WeekNo = cmbStartWeek.SelectedIndex
+            WeekNo = cmbStartWeek.FindStringExact(cmbStartWeek.Text)
             w = ""
             d = dtpFrom.Value
             Do Until d > dtpTo.Value

@@ -591,4 +591,27 @@ Public Class SetupTests
         Assert.Equal("Sam Sue", Rows("Select * from students order by studentsid", Function(r) r("Forename")))
         Done(f)
     End Sub
+
+    ''' <summary>Types 2 over the start week, as keys reach Mono's combo text box, and adds term days from Thursday 4 to Monday 8 September 2025.</summary>
+    Private Shared Function TermFromTypedWeek(c As ComboBox, from As DateTimePicker, upto As DateTimePicker, add As Button) As String
+        CType(GetType(ComboBox).GetField("textbox_ctrl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(c), TextBox).Text = "2"
+        Raise(c, "OnValidated")
+        from.Value = New Date(2025, 9, 4)
+        upto.Value = New Date(2025, 9, 8)
+        add.PerformClick()
+        Return Rows("Select * from timetabledates where sessions = 'AM' order by schooldate", Function(r) Format(r("SchoolDate"), "dd") & "=" & r("DayID"))
+    End Function
+
+    <Fact>
+    Public Sub TermDatesStartFromAStartWeekTypedIntoTheCombo()
+        Dim week2 = {"Insert into weeks (weekcode,weekorder) values ('2',2)", "Insert into days (dayid,day,week,daynumber,lessonpatternid) values (6,'Monday','2',1,1),(7,'Tuesday','2',2,1),(8,'Wednesday','2',3,1),(9,'Thursday','2',4,1),(10,'Friday','2',5,1)"}
+        Dim b = Open(Of frmSetupBasics)("frmSetupBasics", week2)
+        b.tbSetup.SelectedTab = b.tbTerms
+        Assert.Equal("04=9 05=10 08=1", TermFromTypedWeek(b.cmbStartWeek, b.dtpFrom, b.dtpTo, b.butAddTermDays))
+        Done(b)
+        Dim w = Open(Of frmSetupWizard)("frmSetupWizard", week2)
+        w.tabWizard.SelectedTab = w.tbTerms
+        Assert.Equal("04=9 05=10 08=1", TermFromTypedWeek(w.cmbStartWeek, w.dtpFrom, w.dtpTo, w.butAddTermDays))
+        Done(w)
+    End Sub
 End Class
