@@ -394,7 +394,7 @@ Public Class frmStaffFTReviews
                     .txtStrategies.Text = dt.Rows(0)("Strategy") & ""
                     If Not IsDBNull(dt.Rows(0)("StrategyDate")) AndAlso IsDate(dt.Rows(0)("StrategyDate")) Then .lblStrategies.Text = "Strategies Used (as of " & Format(dt.Rows(0)("StrategyDate"), "d MMM yy") & ")"
 
-                    .chkResolved.Checked = dt.Rows(0)("CFCResolved")
+                    .chkResolved.Checked = Not IsDBNull(dt.Rows(0)("CFCResolved")) AndAlso dt.Rows(0)("CFCResolved")
 
                     .OK_Button.Enabled = Trim(.txtConcern.Text & .txtStrategies.Text & "") > ""
 
@@ -460,9 +460,9 @@ Public Class frmStaffFTReviews
                                 ' Replaces the typed value with its spelling in the list. IndexOf
                                 ' is 0-based and points at the slash, so +2 is the 1-based start
                                 ' of the code. For example, with list "/a/B/" and "A" typed,
-                                ' IndexOf("/A/") is 0 and Mid(list, 2, 1) gives "a". Only one
-                                ' character is kept.
-                                dgvReviews.CurrentCell.Value = Mid(currentlist, StrConv(currentlist, vbUpperCase).IndexOf("/" & StrConv(dgvReviews.CurrentCell.Value & "", vbUpperCase) & "/") + 2, 1)
+                                ' IndexOf("/A/") is 0 and Mid(list, 2, 1) gives "a". As many
+                                ' characters as were typed are kept: "ab" in "/AB/C/" gives "AB".
+                                dgvReviews.CurrentCell.Value = Mid(currentlist, StrConv(currentlist, vbUpperCase).IndexOf("/" & StrConv(dgvReviews.CurrentCell.Value & "", vbUpperCase) & "/") + 2, Len(dgvReviews.CurrentCell.Value & ""))
                             End If
                             Database.ExecuteQuery("Update HTRs set [" & f & "] = '" & Replace(dgvReviews.CurrentCell.Value & "", "'", "''") & "' where datesID = " & currentround & " AND Clsscode = '" & Replace(c, "'", "''") & "' AND STUDCODE ='" & Replace(currentstudent, "'", "''") & "'", Database.dcSchool, False)
                         Else

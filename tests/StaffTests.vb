@@ -276,6 +276,33 @@ Public Class StaffTests
         f.Close()
     End Sub
     <Fact>
+    Public Sub J61_ACauseForConcernWithNoResolvedFlagIsViewedAsUnresolved()
+        Pupils()
+        ReviewRound()
+        Exec("Update HTRs set CFCResolved = Null")
+        Menu.calDate.Value = Day
+        Dim f As frmStaffFTReviews = Open(25)
+        Dim g As DataGridView = f.dgvReviews
+        g.CurrentCell = g("CFC", 1)
+        Dim resolved As Boolean = True
+        Answering(DialogResult.OK, Sub() Raise(g, "OnCellClick", New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, 1)), Sub(d) resolved = CType(d, dlgCFC).chkResolved.Checked)
+        Assert.False(resolved)
+        f.Close()
+    End Sub
+    <Fact>
+    Public Sub J61_ATwoCharacterGradeFromTheListIsSavedWhole()
+        Pupils()
+        ReviewRound()
+        Exec("Insert into HTRFields (FieldName, Description, Width, Alignment, Type, Years, DisplayOrder, ListValues) values ('PG', 'Predicted grade', 60, 'Centre', 'E', '/7/', 2, '/A*/A/B/C/')")
+        Menu.calDate.Value = Day
+        Dim f As frmStaffFTReviews = Open(25)
+        f.chkLock.Checked = False
+        Dim g As DataGridView = f.dgvReviews
+        Put(g, g.Columns("PG").Index, 1, "a*", g.Columns("Subject").Index)
+        Assert.Equal("A*", Marks("Select PG from HTRs where STUDCODE = '1001' and CLSSCODE = '7Sc1'"))
+        f.Close()
+    End Sub
+    <Fact>
     Public Sub J61_HeadOfYearPicksAnotherFormInAWindowTooSmallForTheList()
         Pupils()
         Exec("Insert into RegistrationGroup (RegGroup, STFFCODE) values ('7B', 'UU')")
