@@ -58,11 +58,11 @@ Partial Public Class frmStudentsShow
                 FillListControlwithID(lstRecords, "Select SENRecordID, format(EventDate,'d MMM yy') + ': ' + RecordDetails from SENRecord where studcode = " & Database.ToSqLTextOLE(ucStudents.studcode, "String") &
                                       " and (sltlock is null or sltlock=false) order by EventDate,summary, SENRecordID ", Database.dcSchool, 1, lSEN)
             ElseIf r.Contains("SEN") Then
-                ' Plain SEN staff see only records whose main staff has none of the senior roles,
-                ' or has no role row.
-                FillListControlwithID(lstRecords, "Select SENRecordID, EventDate + ': ' + RecordDetails , staffroles.role from SENRecord  Left join staffroles on senrecord.mainstaff =staffroles.stffcode" &
+                ' Plain SEN staff see only unlocked records whose main staff has none of the senior
+                ' roles, or has no role row.
+                FillListControlwithID(lstRecords, "Select SENRecordID, EventDate + ': ' + RecordDetails from SENRecord" &
                                       " where studcode = " & Database.ToSqLTextOLE(ucStudents.studcode, "String") &
-                                      " and (staffroles.role is null or not (staffroles.role ='HOY' or staffroles.role ='DH' or staffroles.role ='HT' or staffroles.role ='SENCO' or staffroles.role ='PB'))" &
+                                      " and (sltlock is null or sltlock=false) and not exists (select * from staffroles where staffroles.stffcode = senrecord.mainstaff and (staffroles.role ='HOY' or staffroles.role ='DH' or staffroles.role ='HT' or staffroles.role ='SENCO' or staffroles.role ='PB'))" &
                                       " order by EventDate,summary, SENRecordID ", Database.dcSchool, 1, lSEN)
             End If
         Else 'Current staff member. 
