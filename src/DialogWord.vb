@@ -297,12 +297,12 @@ Public Class DialogWord
                             " & subject &' (' & reps.clsscode & ')',classes.clsscode,classes.subject from classes inner join reps on classes.clsscode=reps.clsscode where  classes.report=true order by classes.subject, classes.clsscode",
                                      dcSchool, 1, listIDs)
                             Case "F"
-                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( clsscode LIKE '[0-9]%' , 'Year ' & val(mid(reps.clsscode,1,2)) &' ' , ''   )  " &
+                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( clsscode LIKE '[0-9]%' , 'Year ' & val(mid(classes.clsscode,1,2)) &' ' , ''   )  " &
                             " & CLASSES.subject &' (' & clsscode & ')',classes.clsscode from (Classes inner join subjects on classes.subject=subjects.subject) " &
                             "inner join faculties on subjects.faculty=faculties.facultyname where [report] = true   AND faculties.headID = " & ToSqLTextOLE(stffcode, "String") & "  order by classes.clsscode",
                                      dcSchool, 1, listIDs)
                             Case "D"
-                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( clsscode LIKE '[0-9]%' , 'Year ' & val(mid(reps.clsscode,1,2)) &' ' , ''   )  " &
+                                FillListControlwithID(clbItems, "  Select distinct  classesid, iif( clsscode LIKE '[0-9]%' , 'Year ' & val(mid(classes.clsscode,1,2)) &' ' , ''   )  " &
                             " & CLASSES.subject &' (' & clsscode & ')',classes.clsscode from (Classes inner join subjects on classes.subject = subjects.subject) " &
                             "inner join departments on subjects.department=departments.departmentname where [report] = true AND departments.headID = " & ToSqLTextOLE(stffcode, "String") & " order by classes.clsscode",
                                      dcSchool, 1, listIDs)

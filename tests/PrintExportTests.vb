@@ -76,6 +76,24 @@ Public Class PrintExportTests
     End Sub
 
     <Fact>
+    Public Sub WordListsTheFacultyAndDepartmentHeadsReportClassesWithTheOneShownTicked()
+        TestDatabase.Fresh()
+        Database.stffcode = "ABC"
+        TestDatabase.Exec("Insert into faculties (facultyname, headid) values ('Science', 'ABC')")
+        TestDatabase.Exec("Insert into departments (departmentname, headid) values ('Maths', 'ABC')")
+        TestDatabase.Exec("Insert into subjects (subject, department, faculty) values ('Maths', 'Maths', 'Science')")
+        TestDatabase.Exec("Insert into classes (clsscode, subject, stffcode, report) values ('9Ma1', 'Maths', 'XYZ', 1), ('10Ma2', 'Maths', 'XYZ', 1)")
+        Using m As New frmMenu
+            m.Show()
+            For Each flag As String In {"F", "D"}
+                Dim d As DialogWord = Export(m, "frmStaffReports", "... to Word", flag:=flag)
+                Assert.Equal({"Year 10 Maths (10Ma2)", "Year 9 Maths (9Ma1)"}, d.clbItems.Items.Cast(Of String))
+                Assert.Equal({"Year 9 Maths (9Ma1)"}, d.clbItems.CheckedItems.Cast(Of String))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExcelPutsOutTheCausesForConcernThroughTheScreensOwnSheet()
         TestDatabase.Fresh()
         TestDatabase.Exec("Insert into students (studcode, surname, forename, registrationgroup, currentstudent) values ('00001', 'Smith', 'Ann', '9X', 1)")
