@@ -574,12 +574,13 @@ Public Class DialogWord
     End Sub
 
     ''' <summary>
-    ''' Activated fires every time the dialog regains focus, so this message repeats for as long as
-    ''' cmbWhat stays empty.
+    ''' Activated fires every time the dialog regains focus, so with cmbWhat empty the dialog closes
+    ''' after the message rather than showing it again.
     ''' </summary>
     Private Sub DialogWord_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         If cmbWhat.Items.Count = 0 Then
             MsgBox("There are no items to export or print. Exiting")
+            Close()
         End If
     End Sub
 
