@@ -261,16 +261,18 @@ Public Class DialogWord
             Case "frmStaffReviews"
                 SubForm.ExportChangeChoice(Me)
             Case "frmStudentsShow"
+                clbItems.Items.Clear()
 
                 Select Case cmbWhat.SelectedIndex
                     Case 0, 1, 2
                         For Each i As String In CType(MainForm, frmStudentsShow).UcStudents.lstStudents.Items
                             clbItems.Items.Add(i)
                         Next
-                        ' A student must be selected in lstStudents. A SelectedIndex of -1 makes
-                        ' SetItemChecked throw.
-                        clbItems.SetItemChecked(CType(MainForm, frmStudentsShow).UcStudents.lstStudents.SelectedIndex, True)
-                        lblChoice.Text = CType(MainForm, frmStudentsShow).UcStudents.lstStudents.SelectedItem
+                        ' The student selected in lstStudents is ticked; with none selected nothing is.
+                        If CType(MainForm, frmStudentsShow).UcStudents.lstStudents.SelectedIndex >= 0 Then
+                            clbItems.SetItemChecked(CType(MainForm, frmStudentsShow).UcStudents.lstStudents.SelectedIndex, True)
+                            lblChoice.Text = CType(MainForm, frmStudentsShow).UcStudents.lstStudents.SelectedItem
+                        End If
 
 
                 End Select

@@ -134,6 +134,18 @@ Public Class PrintExportTests
     End Sub
 
     <Fact>
+    Public Sub WordFromStudentDetailsWithNoStudentPickedListsEachStudentOnceAfterAnotherChoice()
+        TestDatabase.Fresh()
+        TestDatabase.Exec("Insert into students (studcode, surname, forename, registrationgroup, currentstudent) values ('00001', 'Smith', 'Ann', '7X', 1), ('00002', 'Jones', 'Bob', '7Y', 1)")
+        Using m As New frmMenu
+            m.Show()
+            Dim d As DialogWord = Export(m, "frmStudentsShow", "... to Word", Sub(x) x.cmbWhat.SelectedIndex = 1)
+            Assert.Equal(2, d.clbItems.Items.Count)
+            Assert.Empty(d.clbItems.CheckedItems)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintDrawsTheStaffTimetableOnThePickedPrinter()
         TestDatabase.Fresh()
         TestDatabase.Exec("Insert into staff (stffcode, surname, forename, teaching) values ('ABC', 'Brown', 'Cal', 1)")
