@@ -258,7 +258,7 @@ Public Class StaffTests
     Public Sub J61_TutorReviewFilledForAPupilAndACauseForConcernViewed()
         Pupils()
         ReviewRound()
-        Exec("Update HTRs set Effort = Null")
+        Exec("Update HTRs set Effort = Null, CFCResolved = Null")
         Menu.calDate.Value = Day
         Dim f As frmStaffFTReviews = Open(25)
         Assert.StartsWith("Round 1: ", f.lblReview.Text)
@@ -270,23 +270,14 @@ Public Class StaffTests
         Put(g, effort, 0, "9", subj)
         Assert.Equal("7Sc12,7En1", Marks("Select CLSSCODE, Effort from HTRs where STUDCODE = '1001' order by CLSSCODE desc"))
         g.CurrentCell = g("CFC", 1)
-        Dim concern As String = ""
-        Answering(DialogResult.OK, Sub() Raise(g, "OnCellClick", New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, 1)), Sub(d) concern = CType(d, dlgCFC).txtConcern.Text)
+        Dim concern As String = "", resolved As Boolean = True
+        Answering(DialogResult.OK, Sub() Raise(g, "OnCellClick", New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, 1)),
+                  Sub(d)
+                      concern = CType(d, dlgCFC).txtConcern.Text
+                      resolved = CType(d, dlgCFC).chkResolved.Checked
+                  End Sub)
         Assert.Equal("No homework", concern)
-        f.Close()
-    End Sub
-    <Fact>
-    Public Sub J61_ACauseForConcernWithNoResolvedFlagIsViewedAsUnresolved()
-        Pupils()
-        ReviewRound()
-        Exec("Update HTRs set CFCResolved = Null")
-        Menu.calDate.Value = Day
-        Dim f As frmStaffFTReviews = Open(25)
-        Dim g As DataGridView = f.dgvReviews
-        g.CurrentCell = g("CFC", 1)
-        Dim resolved As Boolean = True
-        Answering(DialogResult.OK, Sub() Raise(g, "OnCellClick", New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, 1)), Sub(d) resolved = CType(d, dlgCFC).chkResolved.Checked)
-        Assert.False(resolved)
+        Assert.False(resolved) ' a concern with no resolved flag is viewed as unresolved
         f.Close()
     End Sub
     <Fact>

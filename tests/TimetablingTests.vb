@@ -483,6 +483,12 @@ Public Class TimetablingTests
         Assert.Contains("Booked by CD", g(day0, 2).Value)
         Assert.Equal("You have made this booking", g.Controls.OfType(Of PictureBox).Last().Controls(0).Text)
 
+        ' Controlled Assessment on one's own booking shows the coming-soon notice and keeps it.
+        AnswerMessage("OK")
+        Choose(day0, 2)
+        Run(f, "ProcessBookings", mnu.MenuItems(2), EventArgs.Empty)
+        Assert.Equal(1, Bookings(slot & " and description='CD'"))
+
         Choose(day0, 2)
         Run(f, "ProcessBookings", mnu.MenuItems(1), EventArgs.Empty)
         Assert.Equal(0, Bookings(slot))
@@ -515,26 +521,6 @@ Public Class TimetablingTests
         Assert.Equal({"RCPT TO:<ab@school.test>"}, mail)
         Assert.Equal(1, Bookings("room='R1' and period=1 and [date]=#" & monday & "# and description='CD'"))
         Assert.Contains("Overbooked by CD", g(monday, 0).Value)
-        f.Close()
-    End Sub
-
-    <Fact>
-    Public Sub RoomBookingControlledAssessmentOnOwnBookingShowsTheNoticeAndKeepsIt()
-        BookingCalendar(False)
-        Dim f As SAForm = Open("frmRoomBooking")
-        Dim cmb As ComboBox = Ctl(f, "cmbRooms")
-        cmb.SelectedIndex = cmb.FindString("Room 1")
-        Dim g As DataGridView = Ctl(f, "dgvBookings")
-        Dim mnu As ContextMenu = Ctl(f, "mnuBook")
-        Dim day0 As String = g.Columns.Cast(Of DataGridViewColumn).First(Function(c) IsDate(c.Name)).Name
-        For Each item As Integer In {0, 2}
-            g.ClearSelection()
-            g.CurrentCell = g(day0, 2)
-            g.CurrentCell.Selected = True
-            If item = 2 Then AnswerMessage("OK")
-            Run(f, "ProcessBookings", mnu.MenuItems(item), EventArgs.Empty)
-        Next
-        Assert.Equal(1, Bookings("room='R1' and period=4 and description='CD'"))
         f.Close()
     End Sub
 
