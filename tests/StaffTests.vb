@@ -259,6 +259,7 @@ Public Class StaffTests
         Pupils()
         ReviewRound()
         Exec("Update HTRs set Effort = Null, CFCResolved = Null")
+        Exec("Insert into HTRFields (FieldName, Description, Width, Alignment, Type, Years, DisplayOrder, ListValues) values ('PG', 'Predicted grade', 60, 'Centre', 'E', '/7/', 2, '/A*/A/B/C/')")
         Menu.calDate.Value = Day
         Dim f As frmStaffFTReviews = Open(25)
         Assert.StartsWith("Round 1: ", f.lblReview.Text)
@@ -269,6 +270,8 @@ Public Class StaffTests
         Put(g, effort, 1, "2", subj)
         Put(g, effort, 0, "9", subj)
         Assert.Equal("7Sc12,7En1", Marks("Select CLSSCODE, Effort from HTRs where STUDCODE = '1001' order by CLSSCODE desc"))
+        Put(g, g.Columns("PG").Index, 1, "a*", subj) ' a two-character grade from the list is saved whole
+        Assert.Equal("A*", Marks("Select PG from HTRs where STUDCODE = '1001' and CLSSCODE = '7Sc1'"))
         g.CurrentCell = g("CFC", 1)
         Dim concern As String = "", resolved As Boolean = True
         Answering(DialogResult.OK, Sub() Raise(g, "OnCellClick", New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, 1)),
@@ -278,19 +281,6 @@ Public Class StaffTests
                   End Sub)
         Assert.Equal("No homework", concern)
         Assert.False(resolved) ' a concern with no resolved flag is viewed as unresolved
-        f.Close()
-    End Sub
-    <Fact>
-    Public Sub J61_ATwoCharacterGradeFromTheListIsSavedWhole()
-        Pupils()
-        ReviewRound()
-        Exec("Insert into HTRFields (FieldName, Description, Width, Alignment, Type, Years, DisplayOrder, ListValues) values ('PG', 'Predicted grade', 60, 'Centre', 'E', '/7/', 2, '/A*/A/B/C/')")
-        Menu.calDate.Value = Day
-        Dim f As frmStaffFTReviews = Open(25)
-        f.chkLock.Checked = False
-        Dim g As DataGridView = f.dgvReviews
-        Put(g, g.Columns("PG").Index, 1, "a*", g.Columns("Subject").Index)
-        Assert.Equal("A*", Marks("Select PG from HTRs where STUDCODE = '1001' and CLSSCODE = '7Sc1'"))
         f.Close()
     End Sub
     <Fact>
