@@ -354,10 +354,15 @@ Public Class frmAdminAssignClasses
 
     Private Sub clbClasses_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles clbClasses.Validated
         If rbMatched.Checked Then
+            Dim master As String = cmbMaster.Text
             cmbMaster.Items.Clear()
             For Each clbItem As String In clbClasses.CheckedItems
                 cmbMaster.Items.Add(clbItem)
             Next
+            ' The master chosen before stays selected, while still ticked, without redisplaying the grid.
+            RemoveHandler cmbMaster.SelectedIndexChanged, AddressOf cmbMaster_SelectedIndexChanged
+            cmbMaster.SelectedIndex = cmbMaster.FindStringExact(master)
+            AddHandler cmbMaster.SelectedIndexChanged, AddressOf cmbMaster_SelectedIndexChanged
         End If
     End Sub
 

@@ -178,10 +178,10 @@ Partial Public Class frmMenu
                 Else
                     Printer.chkRevealList.Text = "Show All Rooms"
                     Printer.gbItems.Text = "Rooms"
-                    ' This reads rbSGS through Printer.MainForm, so it relies on MainForm having
+                    ' This reads the chosen school through Printer.MainForm, so it relies on MainForm having
                     ' been set to the child a few lines above; moving that assignment below this
                     ' call would break the cast.
-                    FillListControl(Printer.clbItems, "SELECT  Rooms.Room, Templates.TemplateName, Templates.Columns, Templates.Rows, Templates.StartRow, Templates.StartCol FROM         Rooms INNER JOIN Templates ON Rooms.Template = Templates.TemplatesID where school = " & ToSqLTextOLE(IIf(DirectCast(Printer.MainForm, frmAdmissionsRoomTemplates).rbSGS.Checked, "SGS", "GRS"), "String") & "  order by Rooms.room ", dcAdmissions, 0)
+                    FillListControl(Printer.clbItems, "SELECT  Rooms.Room, Templates.TemplateName, Templates.Columns, Templates.Rows, Templates.StartRow, Templates.StartCol FROM         Rooms INNER JOIN Templates ON Rooms.Template = Templates.TemplatesID where school = " & ToSqLTextOLE(DirectCast(Printer.MainForm, frmAdmissionsRoomTemplates).currentschool, "String") & "  order by Rooms.room ", dcAdmissions, 0)
                     Printer.gbWhat.Visible = True
                     Printer.cmbWhat.SelectedIndex = 0
                     Printer.lblChoice.Text = DirectCast(Me.ActiveMdiChild, frmAdmissionsRoomTemplates).lstRooms.Text

@@ -238,7 +238,7 @@ Partial Public Class frmStudentsShow
             End If
 
             ' A locked record is shown as Private in red. Only HT and DH can see it.
-            If dt.Rows(0)("SLTLock") = True Then
+            If Not IsDBNull(dt.Rows(0)("SLTLock")) AndAlso dt.Rows(0)("SLTLock") = True Then
                 chkSLTLock.Checked = True
                 chkSLTLock.BackColor = Color.DarkRed
                 chkSLTLock.Text = "Private"

@@ -123,6 +123,9 @@ Public Class AdminTests
         f.butSave.PerformClick()
         Assert.Equal("S1|07MA1AB;S3|07MA1AB", Rows("select studcode, clsscode from reps order by studcode"))
         Assert.Equal("S3:10;S1:10;S2:00", shown())
+        f.rbMatched.Checked = True : f.cmbMaster.SelectedIndex = 1
+        f.clbClasses.Focus() : f.butSave.Focus() : Application.DoEvents() ' leaving the class list keeps the master
+        Assert.Equal(1, f.cmbMaster.SelectedIndex)
         CloseAll(m)
     End Sub
 

@@ -260,9 +260,11 @@ Public Class StudentsTests
     Public Sub J18_PlainSenStaffSeeEachPublicRecordOnceAndNoneOfASeniorMainStaff()
         Seed()
         TestDatabase.Exec("Insert into staffroles (stffcode,role) values ('T1','SEN'),('T2','TCHR'),('T2','TA'),('T3','HT'),('T3','TCHR')")
-        TestDatabase.Exec("Insert into senrecord (studcode,eventdate,recorddetails,mainstaff,sltlock) values ('00001','2025-01-02 00:00:00','Tutor note','T2',0),('00001','2025-01-03 00:00:00','Private note','T2',1),('00001','2025-01-04 00:00:00','Head note','T3',0),('00001','2025-01-05 00:00:00','Own note','T4',0)")
+        TestDatabase.Exec("Insert into senrecord (studcode,eventdate,recorddetails,mainstaff,sltlock) values ('00001','2025-01-02 00:00:00','Tutor note','T2',NULL),('00001','2025-01-03 00:00:00','Private note','T2',1),('00001','2025-01-04 00:00:00','Head note','T3',0),('00001','2025-01-05 00:00:00','Own note','T4',0)")
         Dim f = Open(tab:="tabSENEvents")
         Assert.Equal({"Tutor note", "Own note"}, f.lstRecords.Items.Cast(Of Object).Select(Function(x) x.ToString.Substring(x.ToString.LastIndexOf(": ") + 2)))
+        f.lstRecords.SelectedIndex = 0
+        Assert.Equal("Public", f.chkSLTLock.Text)
         f.Close()
     End Sub
 
