@@ -407,7 +407,7 @@ Public Class DialogWord
                         gbItems.Text = "FT Subject Reports"
                         clbItems.Items.Clear()
                         FillListControlwithID(clbItems,
-                                       "  Select distinct  classesid, iif( UCAS.clsscode LIKE '[0-9]%'  , 'Year ' + val(mid(UCAS.clsscode,1,2)) +' ' , ''   )    " &
+                                       "  Select distinct  classesid, iif( UCAS.clsscode LIKE '[0-9]%'  , 'Year ' & val(mid(UCAS.clsscode,1,2)) &' ' , ''   )    " &
                         "+ subject +' (' + UCAS.clsscode + ')',classes.clsscode " &
                         "from classes inner join UCAS " &
                         "on classes.clsscode=UCAS.clsscode " &
