@@ -51,11 +51,11 @@ Partial Public Class frmAdminCOLLECT
         dtGetTable = Database.GetDatabaseTable("select max([finishdate]) as lastdate, min([startdate]) as firstdate from terms group by COLLECTTerm" & _
                                   "  having COLLECTTerm = '" & Replace(cmbTerm.Text, "'", "''") & "' ", Database.dcSchool)
 
-        ' Names are XML-escaped; every other value below is written as it stands. The output stays
-        ' well formed only while those values hold no <, > or &.
+        ' Names (message, school, class and pupil) are XML-escaped; every other value below is
+        ' written as it stands. The output stays well formed only while those values hold no <, > or &.
         MyStreamWriter.WriteLine("<?xml version='1.0' encoding='ISO-8859-1'?>")
         MyStreamWriter.WriteLine("<Message>")
-        MyStreamWriter.WriteLine("<Name>" & txtMessageName.Text & "</Name>")
+        MyStreamWriter.WriteLine("<Name>" & System.Security.SecurityElement.Escape(txtMessageName.Text) & "</Name>")
 
         MyStreamWriter.WriteLine("<Header>")
         MyStreamWriter.WriteLine("<CollectionDetails>")
@@ -101,7 +101,7 @@ Partial Public Class frmAdminCOLLECT
         MyStreamWriter.WriteLine("</Header>")
         MyStreamWriter.WriteLine("<School>")
         MyStreamWriter.WriteLine("<SchoolCharacteristics>")
-        MyStreamWriter.WriteLine("<SchoolName>" & txtSchoolName.Text & "</SchoolName>")
+        MyStreamWriter.WriteLine("<SchoolName>" & System.Security.SecurityElement.Escape(txtSchoolName.Text) & "</SchoolName>")
         MyStreamWriter.WriteLine("<Phase>" & txtPhase.Text & "</Phase>")
         MyStreamWriter.WriteLine("<SchoolType>" & txtSchoolType.Text & "</SchoolType>")
         MyStreamWriter.WriteLine("<HighestNCyear>" & txtYearsTo.Text & "</HighestNCyear>")
@@ -155,7 +155,7 @@ Partial Public Class frmAdminCOLLECT
 
                 For iRow = 0 To grdClasses.Rows.Count - 1
                     MyStreamWriter.WriteLine("<Class>")
-                    MyStreamWriter.WriteLine("<ClassName>" & grdClasses.Rows(iRow).Cells(1).Value & "</ClassName>")
+                    MyStreamWriter.WriteLine("<ClassName>" & System.Security.SecurityElement.Escape(grdClasses.Rows(iRow).Cells(1).Value & "") & "</ClassName>")
                     MyStreamWriter.WriteLine("<Teachers>" & grdClasses.Rows(iRow).Cells(2).Value & "</Teachers>")
                     MyStreamWriter.WriteLine("<NonTeachers>" & grdClasses.Rows(iRow).Cells(3).Value & "</NonTeachers>")
                     MyStreamWriter.WriteLine("<YearGroup>" & grdClasses.Rows(iRow).Cells(4).Value & "</YearGroup>")
@@ -240,8 +240,8 @@ Partial Public Class frmAdminCOLLECT
 
                 ' Free-meal periods are included if they started on or after dtpFSMFrom and are
                 ' still open, or if they finished between dtpFSMFrom and dtpFSMTo inclusive. They
-                ' are written newest start first. An open period has a NULL FinishDate, which & ""
-                ' turns into an empty FSMendDate.
+                ' are written newest start first, their dates as yyyy-MM-dd. An open period has a
+                ' NULL FinishDate, which is written as an empty FSMendDate.
                 dtGetTable2 = Database.GetDatabaseTable("Select * from FSM where studcode ='" & Replace(dtGetTable.Rows(iRow).Item("STUDCODE") & "", "'", "''") & "' and ((StartDate >=" & _
                    Database.ToSqLTextOLE(dtpFSMFrom.Value, "Date") & " and FinishDate is null) or (FinishDate <= " & Database.ToSqLTextOLE(dtpFSMTo.Value, "Date") & _
                    " and FinishDate >= " & Database.ToSqLTextOLE(dtpFSMFrom.Value, "Date") & ")) " & _
@@ -251,8 +251,8 @@ Partial Public Class frmAdminCOLLECT
                     MyStreamWriter.WriteLine("<FSMeligibility>")
                     For iRows = 0 To dtGetTable2.Rows.Count - 1
                         MyStreamWriter.WriteLine("<FSMperiod>")
-                        MyStreamWriter.WriteLine("<FSMstartDate>" & UCase(dtGetTable2.Rows(iRows).Item("StartDate") & "") & "</FSMstartDate>")
-                        MyStreamWriter.WriteLine("<FSMendDate>" & UCase(dtGetTable2.Rows(iRows).Item("FinishDate") & "") & "</FSMendDate>")
+                        MyStreamWriter.WriteLine("<FSMstartDate>" & Format(dtGetTable2.Rows(iRows).Item("StartDate"), "yyyy-MM-dd") & "</FSMstartDate>")
+                        MyStreamWriter.WriteLine("<FSMendDate>" & If(IsDBNull(dtGetTable2.Rows(iRows).Item("FinishDate")), "", Format(dtGetTable2.Rows(iRows).Item("FinishDate"), "yyyy-MM-dd")) & "</FSMendDate>")
                         MyStreamWriter.WriteLine("<UKcountry>ENG</UKcountry>")
                         MyStreamWriter.WriteLine("</FSMperiod>")
                     Next iRows
