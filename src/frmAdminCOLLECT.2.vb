@@ -608,7 +608,7 @@ Partial Public Class frmAdminCOLLECT
                     MyStreamWriter.WriteLine("<PupilStatus>")
                     MyStreamWriter.WriteLine("<EntryDate>" & Format(dtGetTable.Rows(iRow).Item("EntryDate"), "yyyy-MM-dd") & "</EntryDate>")
                     MyStreamWriter.WriteLine("<LeavingDate>" & Format(dtGetTable.Rows(iRow).Item("LeavingDate"), "yyyy-MM-dd") & "</LeavingDate>")
-                    MyStreamWriter.WriteLine("<PartTime>" & dtGetTable.Rows(iRow).Item("PartTime") & "</PartTime>")
+                    MyStreamWriter.WriteLine("<PartTime>" & LCase(dtGetTable.Rows(iRow).Item("PartTime")) & "</PartTime>")
                     MyStreamWriter.WriteLine("<Boarder>" & dtGetTable.Rows(iRow).Item("Boarder") & "</Boarder>")
                     ' The leaving year is the stored NCyearActual minus one, so a stored 11 is
                     ' sent as 10.
@@ -623,14 +623,14 @@ Partial Public Class frmAdminCOLLECT
                             MyStreamWriter.WriteLine("<TermlyExclusion>")
                             MyStreamWriter.WriteLine("<Category>" & dtGetTable2.Rows(iRows).Item("Category") & "</Category>")
                             MyStreamWriter.WriteLine("<Reason>" & dtGetTable2.Rows(iRows).Item("reason") & "</Reason>")
-                            MyStreamWriter.WriteLine("<StartDate>" & dtGetTable2.Rows(iRows).Item("startdate") & "</StartDate>")
+                            MyStreamWriter.WriteLine("<StartDate>" & Format(dtGetTable2.Rows(iRows).Item("startdate"), "yyyy-MM-dd") & "</StartDate>")
                             MyStreamWriter.WriteLine("<Sessions>" & dtGetTable2.Rows(iRows).Item("sessions") & "</Sessions>")
                             If dtGetTable2.Rows(iRows).Item("incare") Then
                                 MyStreamWriter.WriteLine("<InCare>true</InCare>")
                             Else
                                 MyStreamWriter.WriteLine("<InCare>false</InCare>")
                             End If
-                            MyStreamWriter.WriteLine("<SENprovision>" & dtGetTable.Rows(iRow).Item("Sen stage") & "</SENprovision>")
+                            MyStreamWriter.WriteLine("<SENprovision>" & dtGetTable2.Rows(iRows).Item("SENprovision") & "</SENprovision>")
                             MyStreamWriter.WriteLine("</TermlyExclusion>")
                         Next iRows
                         MyStreamWriter.WriteLine("</Exclusions>")
@@ -656,7 +656,7 @@ Partial Public Class frmAdminCOLLECT
 
                         MyStreamWriter.WriteLine("<Attendance>")
                         MyStreamWriter.WriteLine("<TermlyAttendance>")
-                        If dtGetTable.Rows.Count = 0 Then
+                        If IsDBNull(dtGetTable.Rows(iRow).Item("SessionsPossible")) Then
                             MyStreamWriter.WriteLine("<SessionsPossible>0</SessionsPossible>")
                             MyStreamWriter.WriteLine("<SessionsAuthorised>0</SessionsAuthorised>")
                             MyStreamWriter.WriteLine("<SessionsUnauthorised>0</SessionsUnauthorised>")

@@ -195,7 +195,7 @@ Public Class AdminTests
             Dim m As frmMenu = Menu()
             Pupil("S1", "Ann Able", "7A")
             Pupil("L1", "Lee Left", "7A", "#2024-01-15#") : Pupil("L2", "Old Gone", "7A", "#2023-07-20#")
-            TestDatabase.Exec("Insert into exclusions (studcode, startdate, category, reason, sessions, incare, senprovision) values ('L1',#2024-01-20#,'FIXD','PA',2,false,'N'),('L1',#2023-12-20#,'PERM','BU',1,false,'N'),('S1',#2024-04-04#,'PERM','DA',4,false,'N')")
+            TestDatabase.Exec("Insert into exclusions (studcode, startdate, category, reason, sessions, incare, senprovision) values ('L1',#2024-01-20#,'FIXD','PA',2,false,'K'),('L1',#2023-12-20#,'PERM','BU',1,false,'N'),('S1',#2024-04-04#,'PERM','DA',4,false,'N')")
             Dim f As frmAdminCOLLECT = Open(m, "frmAdminCOLLECT")
             f.txtYear.Text = "2024" : f.cmbTerm.Text = "SPR"
             f.dtpExFrom.Value = New Date(2024, 1, 1) : f.dtpExTo.Value = New Date(2024, 4, 3)
@@ -207,6 +207,10 @@ Public Class AdminTests
             Assert.Contains("<UPN>UL1</UPN>", leavers)
             Assert.DoesNotContain("UL2", xml)
             Assert.Contains("<Category>FIXD</Category>", leavers)
+            Assert.Contains("<StartDate>2024-01-20</StartDate>", leavers)
+            Assert.Contains("<SENprovision>K</SENprovision>", leavers)
+            Assert.Contains("<PartTime>false</PartTime>", leavers)
+            Assert.Contains("<SessionsPossible>0</SessionsPossible>", leavers)
             Assert.DoesNotContain("<Category>PERM</Category>", xml)
             CloseAll(m)
         Finally
