@@ -108,7 +108,7 @@ Public Class frmSetupCTFExport
     sw.WriteLine("<SourceSchool>")
     sw.WriteLine("<LEA>" & dt.Rows(0)("lea") & "</LEA>")
     sw.WriteLine("<Estab>" & dt.Rows(0)("Schoolnumber") & "</Estab>")
-    sw.WriteLine("<SchoolName>" & dt.Rows(0)("SchoolName") & "</SchoolName>")
+    sw.WriteLine("<SchoolName>" & System.Security.SecurityElement.Escape(dt.Rows(0)("SchoolName") & "") & "</SchoolName>")
     ' The academic year starts in September, so March 2024 gives 2023 and October 2024 gives 2024.
     sw.WriteLine("<AcademicYear>" & IIf(Now.Month >= 9, Now.Year, Now.Year - 1) & "</AcademicYear>")
     sw.WriteLine("</SourceSchool>")
@@ -158,31 +158,31 @@ Public Class frmSetupCTFExport
             Continue For
         End Select
         sw.WriteLine("<Pupil>")
-        sw.WriteLine("<UPN>" & dtStudent.Rows(0)("UPN") & "</UPN>")
-        sw.WriteLine("<UniqueLearnerNumber>" & dtStudent.Rows(0)("ULN") & "</UniqueLearnerNumber>")
-        sw.WriteLine("<UCI>" & dtStudent.Rows(0)("UCI") & "</UCI>")
-        sw.WriteLine("<Surname>" & dtStudent.Rows(0)("Surname") & "</Surname>")
-        sw.WriteLine("<Forename>" & dtStudent.Rows(0)("Forename") & "</Forename>")
+        sw.WriteLine("<UPN>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("UPN") & "") & "</UPN>")
+        sw.WriteLine("<UniqueLearnerNumber>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("ULN") & "") & "</UniqueLearnerNumber>")
+        sw.WriteLine("<UCI>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("UCI") & "") & "</UCI>")
+        sw.WriteLine("<Surname>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Surname") & "") & "</Surname>")
+        sw.WriteLine("<Forename>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Forename") & "") & "</Forename>")
         ' The file uses a year-month-day date, while the grid shows a readable date.
         sw.WriteLine("<DOB>" & Format(dtStudent.Rows(0)("DOB"), "yyyy-MM-dd") & "</DOB>")
-        sw.WriteLine("<Gender>" & dtStudent.Rows(0)("Gender") & "</Gender>")
+        sw.WriteLine("<Gender>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Gender") & "") & "</Gender>")
 
         sw.WriteLine("<BasicDetails>")
-        sw.WriteLine("<FormerUPN>" & dtStudent.Rows(0)("FormerUPN") & "</FormerUPN>")
-        sw.WriteLine("<PreferredSurname>" & dtStudent.Rows(0)("PreferredSurname") & "</PreferredSurname>")
-        sw.WriteLine("<FormerSurname>" & dtStudent.Rows(0)("FormerSurname") & "</FormerSurname>")
-        sw.WriteLine("<PreferredForename>" & dtStudent.Rows(0)("PreferredForename") & "</PreferredForename>")
-        sw.WriteLine("<MiddleNames>" & dtStudent.Rows(0)("MiddleNames") & "</MiddleNames>")
+        sw.WriteLine("<FormerUPN>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("FormerUPN") & "") & "</FormerUPN>")
+        sw.WriteLine("<PreferredSurname>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("PreferredSurname") & "") & "</PreferredSurname>")
+        sw.WriteLine("<FormerSurname>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("FormerSurname") & "") & "</FormerSurname>")
+        sw.WriteLine("<PreferredForename>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("PreferredForename") & "") & "</PreferredForename>")
+        sw.WriteLine("<MiddleNames>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("MiddleNames") & "") & "</MiddleNames>")
 
-        sw.WriteLine("<NCyearActual>" & dtStudent.Rows(0)("NCyearActual") & "</NCyearActual>")
-        sw.WriteLine("<Ethnicity>" & dtStudent.Rows(0)("Ethnicity") & "</Ethnicity>")
-        sw.WriteLine("<EthnicitySource>" & dtStudent.Rows(0)("EthnicitySource") & "</EthnicitySource>")
+        sw.WriteLine("<NCyearActual>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("NCyearActual") & "") & "</NCyearActual>")
+        sw.WriteLine("<Ethnicity>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Ethnicity") & "") & "</Ethnicity>")
+        sw.WriteLine("<EthnicitySource>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("EthnicitySource") & "") & "</EthnicitySource>")
 
         sw.WriteLine("<Languages>")
         sw.WriteLine("<Type>")
         ' Only the first language is exported.
         sw.WriteLine("<LanguageType>First Language</LanguageType>")
-        sw.WriteLine("<Language>" & dtStudent.Rows(0)("FirstLanguage") & "</Language>")
+        sw.WriteLine("<Language>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("FirstLanguage") & "") & "</Language>")
         sw.WriteLine("</Type>")
         sw.WriteLine("</Languages>")
 
@@ -192,7 +192,7 @@ Public Class frmSetupCTFExport
         sw.WriteLine("<Disability>NCOL</Disability>")
         sw.WriteLine("</Disabilities>")
 
-        sw.WriteLine("<EnrolStatus>" & dtStudent.Rows(0)("EnrolStatus") & "</EnrolStatus>")
+        sw.WriteLine("<EnrolStatus>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("EnrolStatus") & "") & "</EnrolStatus>")
 
         sw.WriteLine("</BasicDetails>")
 
@@ -218,7 +218,7 @@ Public Class frmSetupCTFExport
 
         sw.WriteLine("<LookedAfter>")
         sw.WriteLine("<InCare>" & dtStudent.Rows(0)("InCare") & "</InCare>")
-        sw.WriteLine("<CareAuthority>" & dtStudent.Rows(0)("CareAuthority") & "</CareAuthority>")
+        sw.WriteLine("<CareAuthority>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("CareAuthority") & "") & "</CareAuthority>")
         sw.WriteLine("</LookedAfter>")
 
         ' SEN history is written only for stages S, A and P. Any other stage writes no SEN section
@@ -227,19 +227,19 @@ Public Class frmSetupCTFExport
           sw.WriteLine("<SENhistory>")
           sw.WriteLine("<SEN>")
           sw.WriteLine("<StartDate>" & dtStudent.Rows(0)("SENStartDate") & "</StartDate>")
-          sw.WriteLine("<SENprovision>" & dtStudent.Rows(0)("SENStage") & "</SENprovision>")
+          sw.WriteLine("<SENprovision>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("SENStage") & "") & "</SENprovision>")
           sw.WriteLine("</SEN>")
           sw.WriteLine("<SENneeds>")
           sw.WriteLine("<SENneed>")
           sw.WriteLine("<SENtypeRank>1</SENtypeRank>")
-          sw.WriteLine("<SENtype>" & dtStudent.Rows(0)("Provision1") & "</SENtype>")
+          sw.WriteLine("<SENtype>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Provision1") & "") & "</SENtype>")
           sw.WriteLine("</SENneed>")
           ' The first need is always written with rank 1, and a second need with rank 2 is added
           ' only when Provision2 holds text.
           If dtStudent.Rows(0)("Provision2") & "" > "" Then
             sw.WriteLine("<SENneed>")
             sw.WriteLine("<SENtypeRank>2</SENtypeRank>")
-            sw.WriteLine("<SENtype>" & dtStudent.Rows(0)("Provision2") & "</SENtype>")
+            sw.WriteLine("<SENtype>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Provision2") & "") & "</SENtype>")
 
             sw.WriteLine("</SENneed>")
           End If
@@ -249,12 +249,13 @@ Public Class frmSetupCTFExport
 
         sw.WriteLine("<Address>")
         sw.WriteLine("<BS7666Address>")
-        sw.WriteLine("<SAON>" & dtStudent.Rows(0)("House") & "</SAON>")
-        sw.WriteLine("<PAON>" & dtStudent.Rows(0)("Streetno") & "</PAON>")
-        sw.WriteLine("<Street>" & dtStudent.Rows(0)("Road") & "</Street>")
+        sw.WriteLine("<SAON>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("House") & "") & "</SAON>")
+        sw.WriteLine("<PAON>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Streetno") & "") & "</PAON>")
+        sw.WriteLine("<Street>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Road") & "") & "</Street>")
+        sw.WriteLine("<PostTown>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Town") & "") & "</PostTown>")
         sw.WriteLine("</BS7666Address>")
-        sw.WriteLine("<County>" & dtStudent.Rows(0)("County") & "</County>")
-        sw.WriteLine("<PostCode>" & dtStudent.Rows(0)("Postcode") & "</PostCode>")
+        sw.WriteLine("<County>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("County") & "") & "</County>")
+        sw.WriteLine("<PostCode>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Postcode") & "") & "</PostCode>")
         sw.WriteLine("</Address>")
 
         ' Phones is written only when at least one number exists, so no empty wrapper appears.
@@ -264,25 +265,25 @@ Public Class frmSetupCTFExport
           If dtStudent.Rows(0)("phoneno") & "" > "" Then
             sw.WriteLine("<Phone>")
             sw.WriteLine("<TelephoneType>H</TelephoneType>")
-            sw.WriteLine("<PhoneNo>" & dtStudent.Rows(0)("PhoneNo") & "</PhoneNo>")
+            sw.WriteLine("<PhoneNo>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("PhoneNo") & "") & "</PhoneNo>")
             sw.WriteLine("</Phone>")
           End If
           If dtStudent.Rows(0)("Fax") & "" > "" Then
             sw.WriteLine("<Phone>")
             sw.WriteLine("<TelephoneType>F</TelephoneType>")
-            sw.WriteLine("<PhoneNo>" & dtStudent.Rows(0)("Fax") & "</PhoneNo>")
+            sw.WriteLine("<PhoneNo>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Fax") & "") & "</PhoneNo>")
             sw.WriteLine("</Phone>")
           End If
           If dtStudent.Rows(0)("Mobile") & "" > "" Then
             sw.WriteLine("<Phone>")
             sw.WriteLine("<TelephoneType>M</TelephoneType>")
-            sw.WriteLine("<PhoneNo>" & dtStudent.Rows(0)("Mobile") & "</PhoneNo>")
+            sw.WriteLine("<PhoneNo>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Mobile") & "") & "</PhoneNo>")
             sw.WriteLine("</Phone>")
           End If
           sw.WriteLine("</Phones>")
         End If
 
-        sw.WriteLine("<Email>" & dtStudent.Rows(0)("Email") & "</Email>")
+        sw.WriteLine("<Email>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("Email") & "") & "</Email>")
 
         ' Now contact information
         dt = GetDatabaseTable("Select * from Contacts where STUDCODE =" & ToSqLTextOLE(oStudCode, "String") & " ORDER BY Priority ", dcSchool)
@@ -291,12 +292,12 @@ Public Class frmSetupCTFExport
           For n As Integer = 0 To dt.Rows.Count - 1
             sw.WriteLine("<Contact>")
             sw.WriteLine("<Order>" & dt.Rows(n)("Priority") & "</Order>")
-            sw.WriteLine("<Title>" & dt.Rows(n)("Title") & "</Title>")
-            sw.WriteLine("<Surname>" & dt.Rows(n)("Surname") & "</Surname>")
-            sw.WriteLine("<Forename>" & dt.Rows(n)("Forename") & "</Forename>")
-            sw.WriteLine("<MiddleNames>" & dt.Rows(n)("MiddleNames") & "</MiddleNames>")
-            sw.WriteLine("<Gender>" & dt.Rows(n)("Gender") & "</Gender>")
-            sw.WriteLine("<Relationship>" & dt.Rows(n)("Relationship") & "</Relationship>")
+            sw.WriteLine("<Title>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Title") & "") & "</Title>")
+            sw.WriteLine("<Surname>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Surname") & "") & "</Surname>")
+            sw.WriteLine("<Forename>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Forename") & "") & "</Forename>")
+            sw.WriteLine("<MiddleNames>" & System.Security.SecurityElement.Escape(dt.Rows(n)("MiddleNames") & "") & "</MiddleNames>")
+            sw.WriteLine("<Gender>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Gender") & "") & "</Gender>")
+            sw.WriteLine("<Relationship>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Relationship") & "") & "</Relationship>")
             sw.WriteLine("<Responsibility>" & dt.Rows(n)("Parental") & "</Responsibility>")
             sw.WriteLine("<Address>")
             ' Appending "" turns null fields into empty text. A contact whose address fields are
@@ -306,12 +307,12 @@ Public Class frmSetupCTFExport
             Else
               sw.WriteLine("<BS7666Address>")
 
-              sw.WriteLine("<SAON>" & dt.Rows(n)("Address1") & "</SAON>")
-              sw.WriteLine("<PAON>" & dt.Rows(n)("Address2") & "</PAON>")
-              sw.WriteLine("<Street>" & dt.Rows(n)("Address3") & "</Street>")
-              sw.WriteLine("<PostTown>" & dt.Rows(n)("Town") & "</PostTown>")
-              sw.WriteLine("<County>" & dt.Rows(n)("County") & "</County>")
-              sw.WriteLine("<PostCode>" & dt.Rows(n)("Postcode") & "</PostCode>")
+              sw.WriteLine("<SAON>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Address1") & "") & "</SAON>")
+              sw.WriteLine("<PAON>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Address2") & "") & "</PAON>")
+              sw.WriteLine("<Street>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Address3") & "") & "</Street>")
+              sw.WriteLine("<PostTown>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Town") & "") & "</PostTown>")
+              sw.WriteLine("<County>" & System.Security.SecurityElement.Escape(dt.Rows(n)("County") & "") & "</County>")
+              sw.WriteLine("<PostCode>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Postcode") & "") & "</PostCode>")
               sw.WriteLine("</BS7666Address>")
             End If
             sw.WriteLine("</Address>")
@@ -321,18 +322,18 @@ Public Class frmSetupCTFExport
               If dt.Rows(n)("Phone") & "" > "" Then
                 sw.WriteLine("<Phone>")
                 sw.WriteLine("<TelephoneType>H</TelephoneType>")
-                sw.WriteLine("<PhoneNo>" & dt.Rows(n)("Phone") & "</PhoneNo>")
+                sw.WriteLine("<PhoneNo>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Phone") & "") & "</PhoneNo>")
                 sw.WriteLine("</Phone>")
               End If
               If dt.Rows(n)("Mobile") & "" > "" Then
                 sw.WriteLine("<Phone>")
                 sw.WriteLine("<TelephoneType>M</TelephoneType>")
-                sw.WriteLine("<PhoneNo>" & dt.Rows(n)("Mobile") & "</PhoneNo>")
+                sw.WriteLine("<PhoneNo>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Mobile") & "") & "</PhoneNo>")
                 sw.WriteLine("</Phone>")
               End If
               sw.WriteLine("</Phones>")
             End If
-            sw.WriteLine("<Email>" & dt.Rows(n)("Email") & "</Email>")
+            sw.WriteLine("<Email>" & System.Security.SecurityElement.Escape(dt.Rows(n)("Email") & "") & "</Email>")
             sw.WriteLine("</Contact>")
           Next
           sw.WriteLine("</Contacts>")
