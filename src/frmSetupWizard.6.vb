@@ -324,6 +324,7 @@ Partial Public Class frmSetupWizard
             Exit Sub
         End If
 
+        If chklb.SelectedIndex < 0 Then Exit Sub
 
         If MsgBox("Are you sure you want to remove the record " & chklb.Text & "?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Record Deletion") = MsgBoxResult.Yes Then
             Dim d = chklb.SelectedIndex()
