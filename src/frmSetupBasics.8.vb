@@ -177,6 +177,7 @@ Partial Public Class frmSetupBasics
     End Sub
     Private Sub butDayRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDayRemove.Click
         Dim dgvr As DataGridViewRow = dgvDays.CurrentRow
+        If dgvr Is Nothing Then Exit Sub
         If MsgBox("Are you sure you wish to remove   " & dgvr.Cells("day").Value, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Day Removal") = MsgBoxResult.Yes Then
             ' If this is the last day of its week, the week is deleted too. The week lookup must
             ' run before the day is deleted, because afterwards no row would match.

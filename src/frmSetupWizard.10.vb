@@ -303,6 +303,7 @@ Partial Public Class frmSetupWizard
 
             End If
         Else
+            If dgvDays.CurrentRow Is Nothing Then Exit Sub
             With dgvDays.CurrentRow
                 If .Index >= 0 Then
                     If (MsgBox("Are you sure you wish to remove   " & .Cells("day").Value, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "Day Removal")) = MsgBoxResult.Yes Then
