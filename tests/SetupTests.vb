@@ -169,6 +169,8 @@ Public Class SetupTests
     Public Sub J26_StaffRecordEditedCreatedThroughTableInputAndDeletedAndTheWizardCloses()
         Dim f = Open(Of frmSetupWizard)("frmSetupWizard", "Insert into staff (stffcode,forename,surname) values ('T1','Tom','One'),('T2','Amy','Two')")
         f.tabWizard.SelectedTab = f.tbStaff
+        f.clbStaffRecords.SelectedIndex = -1
+        f.butStaffDelete.PerformClick()
         f.clbStaffRecords.SelectedIndex = 1
         Dim box = Function(tag As String) f.pnlStaffFields.Controls.Cast(Of Control).First(Function(c) Not TypeOf c Is Label AndAlso c.Tag = tag)
         Assert.Equal("Amy", box("Forename").Text)
@@ -265,6 +267,8 @@ Public Class SetupTests
                   End Sub)
         f.butDayAdd.PerformClick()
         Assert.Equal("11Mo1o1 21Tu2o1 31We3o1 41Th4o1 51Fr5o1 62Mo1o2 72Tu2o2 82We3o2 92Th4o2", Days())
+        f.dgvDays.CurrentCell = Nothing
+        f.butDayRemove.PerformClick()
         f.dgvDays.CurrentCell = f.dgvDays(1, 8)
         f.butDayRemove.PerformClick()
         f.tabWizard.SelectedTab = f.tbHouses
@@ -448,6 +452,8 @@ Public Class SetupTests
         Leave(f.txtWeek, "Z")
         Assert.Equal("Monday 1 Wednesday Z", Rows("Select * from days where dayid in (1,3) order by dayid", Function(r) r("Day") & " " & r("Week")))
         Assert.Equal("Wednesday Z", f.dgvDays.CurrentRow.Cells("Day").Value)
+        f.dgvDays.CurrentCell = Nothing
+        f.butDayRemove.PerformClick()
         f.tbSetup.SelectedTab = f.tbTerms
         f.dtpFrom.Value = New Date(2025, 9, 1)
         f.dtpTo.Value = New Date(2025, 9, 2)
@@ -506,7 +512,7 @@ Public Class SetupTests
         Dim f = Open(Of frmSetupCTFExport)("frmSetupCTFExport", "Update currentschool set lea = 383, schoolnumber = 4999, schoolname = 'Our School'",
                                             "Insert into schoollist (lea,leaname,estab,schoolname) values (383,'Leeds',4001,'Leeds High'),(380,'Bradford',4100,'Brad Acad')",
                                             "Insert into students (studcode,forename,surname,registrationgroup,currentstudent,dob,upn,senstage,provision1) values ('1','Ann','Smith','7A',1,'2012-03-04 00:00:00','A1','S','SpLD'),('2','Ben','Jones','7A',1,'2012-05-06 00:00:00','B2',null,null),('3','Cy','Lee','7B',1,'2012-01-01 00:00:00','C3',null,null)",
-                                            "Insert into fsm (studcode,startdate,finishdate) values ('1','2024-09-01 00:00:00','2025-07-18 00:00:00')", "Update students set fsmreviewdate = '2025-09-01 00:00:00' where studcode = '1'", "Insert into contacts (studcode,priority,surname,relationship) values ('1',1,'Smith','MOTHER')")
+                                            "Insert into fsm (studcode,startdate,finishdate) values ('1','2024-09-01 00:00:00','2025-07-18 00:00:00')", "Update students set fsmreviewdate = '2025-09-01 00:00:00', road = 'Mill & Dam', town = 'Leeds' where studcode = '1'", "Insert into contacts (studcode,priority,surname,relationship) values ('1',1,'Smith','MOTHER')")
         f.cmbLA.SelectedIndex = f.cmbLA.FindString("383")
         f.cmbSchool.SelectedIndex = f.cmbSchool.FindString("4001")
         With f.UcStudents.clbStudents
@@ -523,6 +529,7 @@ Public Class SetupTests
         Assert.Equal("383 4001", x.SelectSingleNode("/CTfile/Header/DestSchool/LEA").InnerText & " " & x.SelectSingleNode("/CTfile/Header/DestSchool/Estab").InnerText)
         Assert.Equal({"B2", "A1"}, x.SelectNodes("//Pupil/UPN").Cast(Of Xml.XmlNode).Select(Function(n) n.InnerText))
         Assert.Equal("S MOTHER 1", x.SelectSingleNode("//Pupil[UPN='A1']/SENhistory/SEN/SENprovision").InnerText & " " & x.SelectSingleNode("//Pupil[UPN='A1']/Contacts/Contact/Relationship").InnerText & " " & x.SelectNodes("//FSMinstance").Count)
+        Assert.Equal("Mill & Dam Leeds", x.SelectSingleNode("//Pupil[UPN='A1']/Address/BS7666Address/Street").InnerText & " " & x.SelectSingleNode("//Pupil[UPN='A1']/Address/BS7666Address/PostTown").InnerText)
         Assert.Equal("2025-09-01 2024-09-01 2025-07-18", String.Join(" ", {"FSMreviewDate", "FSMinstance/FSMstartDate", "FSMinstance/FSMendDate"}.Select(Function(n) x.SelectSingleNode("//Pupil[UPN='A1']/FSMhistory/" & n).InnerText)))
         Done(f)
     End Sub
