@@ -74,7 +74,8 @@ Public Class DialogWord
     End Sub
 
     Private Sub MyPrintDocument_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
-
+        ' Each job starts again from the first school date of the range.
+        If Not daylist Is Nothing AndAlso daylist.Rows.Count > 0 Then cd = daylist.Rows(0)(0)
     End Sub
     Private Sub MyPrintDocument_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
 
@@ -82,7 +83,8 @@ Public Class DialogWord
     ''' <summary>
     ''' The counter is raised before drawing, so the first call draws page 1. HasMorePages stays
     ''' True while CurrentPageNr &lt; CountOfPages. With CountOfPages = 5, calls 1 to 4 ask for
-    ''' another page and the fifth call ends the job.
+    ''' another page and the fifth call ends the job. The room booking layout instead asks for
+    ''' another page while days up to d2 remain.
     ''' </summary>
     Private Sub MyPrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         ' Display units keep the bitmap drawn at 0,0 at the size DrawMyPage built it,
@@ -92,7 +94,7 @@ Public Class DialogWord
         CurrentPageNr = CurrentPageNr + 1
         e.Graphics.DrawImage(DrawMyPage(CurrentPageNr, PrintAreaHeight, PrintAreaWidth), 0, 0)
         'Are there more Pages to print?
-        If CurrentPageNr < CountOfPages Then
+        If If(frmSource = "frmRoomBooking", cd <= d2, CurrentPageNr < CountOfPages) Then
             'yes -> with HasMorePages = True a new call of PrintPage will Initiated
             e.HasMorePages = True
         Else
@@ -147,10 +149,10 @@ Public Class DialogWord
                 ' most 7 days fit per page. cd is a field and is not reset here, so the next page
                 ' carries on from the day after the last one drawn.
                 Do While x <= img.Width - 100 And cd <= d2
-                    ' The left join keeps lessons that have no booking, because the Date and Room
-                    ' tests also accept nulls. The room comes from clbItems.Text, the selected
+                    ' The left join keeps every lesson, booked or not, because the Date and Room
+                    ' tests sit in the joined query. The room comes from clbItems.Text, the selected
                     ' entry's text.
-                    ddtBookings = GetDatabaseTable("select lessons.* from lessons left join booking on lessons.lesson = booking.period where ([Date]= " & ToSqLTextOLE(cd, "Date") & " or [Date] is null) AND (Room = " & ToSqLTextOLE(clbItems.Text, "String") & " OR Room Is Null) order by lessons.lesson", dcSchool)
+                    ddtBookings = GetDatabaseTable("select lessons.* from lessons left join (select * from booking where [Date]= " & ToSqLTextOLE(cd, "Date") & " AND Room = " & ToSqLTextOLE(clbItems.Text, "String") & ") as b on lessons.lesson = b.period order by lessons.lesson", dcSchool)
                     For y = 0 To ddtBookings.Rows.Count
                         r = New Rectangle(x, y * 50, 100, 50)
                         gr.DrawRectangle(whitePen, r)
