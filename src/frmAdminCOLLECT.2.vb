@@ -509,13 +509,13 @@ Partial Public Class frmAdminCOLLECT
         End If
 
         ' Spring leavers are pupils no longer current whose leaving date falls from 1 September of
-        ' the year before txtYear to 31 August of txtYear, both ends inclusive. Rows with a NULL
-        ' TERM or Year are allowed so leavers with no attendance row are kept. The date strings
-        ' are built in day/month/year order.
+        ' the year before txtYear to 31 August of txtYear, both ends inclusive. Only this term's
+        ' attendance row is joined, so leavers with no such row (or rows of other terms only) are
+        ' kept. The date strings are built in day/month/year order.
         If cmbTerm.Text = "SPR" Then
 
-            sSQL = "SELECT  students.*,Attendances.* FROM students LEFT JOIN Attendances ON students.STUDCODE = Attendances.STUDCODE where currentstudent = false  and (TERM = '" & Replace(cmbTerm.Text, "'", "''") & "' or " & _
-            "TERM is null) and ([Year] = " & Val(txtYear.Text) & " or [Year] is null) and leavingdate >= " & Database.ToSqLTextOLE("1/9/" & Val(txtYear.Text) - 1, "Date") & " " & _
+            sSQL = "SELECT  students.*,q1.* FROM students LEFT JOIN (SELECT Attendances.* From Attendances WHERE TERM = '" & Replace(cmbTerm.Text, "'", "''") & "' and " & _
+            "[Year] = " & Val(txtYear.Text) & ") as q1 ON students.STUDCODE = q1.STUDCODE where currentstudent = false and leavingdate >= " & Database.ToSqLTextOLE("1/9/" & Val(txtYear.Text) - 1, "Date") & " " & _
  " and leavingdate <= " & Database.ToSqLTextOLE("31/8/" & Val(txtYear.Text), "Date") & " order by registrationgroup,surname,forename,middlenames"
         Else
             ' In other terms, leavers are those whose leaving date is on or after the

@@ -195,6 +195,7 @@ Public Class AdminTests
             Dim m As frmMenu = Menu()
             Pupil("S1", "Ann Able", "7A")
             Pupil("L1", "Lee Left", "7A", "#2024-01-15#") : Pupil("L2", "Old Gone", "7A", "#2023-07-20#")
+            TestDatabase.Exec("Insert into attendances (studcode, [year], term, sessionspossible) values ('L1',2024,'AUT',120)") ' another term's row only
             TestDatabase.Exec("Insert into exclusions (studcode, startdate, category, reason, sessions, incare, senprovision) values ('L1',#2024-01-20#,'FIXD','PA',2,false,'K'),('L1',#2023-12-20#,'PERM','BU',1,false,'N'),('S1',#2024-04-04#,'PERM','DA',4,false,'N')")
             Dim f As frmAdminCOLLECT = Open(m, "frmAdminCOLLECT")
             f.txtYear.Text = "2024" : f.cmbTerm.Text = "SPR"
