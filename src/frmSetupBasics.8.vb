@@ -199,6 +199,7 @@ Partial Public Class frmSetupBasics
         If dgvTimetableDates.SelectedRows.Count = 0 Then
 
             Dim dgvr As DataGridViewRow = dgvTimetableDates.CurrentRow
+            If dgvr Is Nothing Then Exit Sub
 
             If MsgBox("Are you sure you wish to remove " & Format(DateValue(dgvr.Cells("SchoolDate").Value), "dddd dd MMMM yyyy"), MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "School Date Removal") = MsgBoxResult.Yes Then
                 ExecuteQuery("Delete  from timetabledates where schooldate=" & ToSqLTextOLE(dgvr.Cells("SchoolDate").Value, "Date"), Database.dcSchool, False)

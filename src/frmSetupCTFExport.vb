@@ -226,7 +226,7 @@ Public Class frmSetupCTFExport
         If dtStudent.Rows(0)("SENStage") & "" = "S" Or dtStudent.Rows(0)("SENStage") & "" = "A" Or dtStudent.Rows(0)("SENStage") & "" = "P" Then
           sw.WriteLine("<SENhistory>")
           sw.WriteLine("<SEN>")
-          sw.WriteLine("<StartDate>" & dtStudent.Rows(0)("SENStartDate") & "</StartDate>")
+          sw.WriteLine("<StartDate>" & String.Format("{0:yyyy-MM-dd}", dtStudent.Rows(0)("SENStartDate")) & "</StartDate>")
           sw.WriteLine("<SENprovision>" & System.Security.SecurityElement.Escape(dtStudent.Rows(0)("SENStage") & "") & "</SENprovision>")
           sw.WriteLine("</SEN>")
           sw.WriteLine("<SENneeds>")

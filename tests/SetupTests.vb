@@ -458,6 +458,8 @@ Public Class SetupTests
         f.dtpFrom.Value = New Date(2025, 9, 1)
         f.dtpTo.Value = New Date(2025, 9, 2)
         f.butAddTermDays.PerformClick()
+        f.dgvTimetableDates.CurrentCell = Nothing : f.dgvTimetableDates.ClearSelection()
+        f.butDateRemove.PerformClick()
         Edit(f.dgvTimetableDates, 4, 0, False)
         Assert.Equal("01AM 02AM 02PM", Rows("Select * from timetabledates order by schooldate, sessions", Function(r) Format(r("SchoolDate"), "dd") & r("Sessions")))
         f.tbSetup.SelectedTab = f.tbColours
@@ -512,7 +514,7 @@ Public Class SetupTests
         Dim f = Open(Of frmSetupCTFExport)("frmSetupCTFExport", "Update currentschool set lea = 383, schoolnumber = 4999, schoolname = 'Our School'",
                                             "Insert into schoollist (lea,leaname,estab,schoolname) values (383,'Leeds',4001,'Leeds High'),(380,'Bradford',4100,'Brad Acad')",
                                             "Insert into students (studcode,forename,surname,registrationgroup,currentstudent,dob,upn,senstage,provision1) values ('1','Ann','Smith','7A',1,'2012-03-04 00:00:00','A1','S','SpLD'),('2','Ben','Jones','7A',1,'2012-05-06 00:00:00','B2',null,null),('3','Cy','Lee','7B',1,'2012-01-01 00:00:00','C3',null,null)",
-                                            "Insert into fsm (studcode,startdate,finishdate) values ('1','2024-09-01 00:00:00','2025-07-18 00:00:00')", "Update students set fsmreviewdate = '2025-09-01 00:00:00', road = 'Mill & Dam', town = 'Leeds' where studcode = '1'", "Insert into contacts (studcode,priority,surname,relationship) values ('1',1,'Smith','MOTHER')")
+                                            "Insert into fsm (studcode,startdate,finishdate) values ('1','2024-09-01 00:00:00','2025-07-18 00:00:00')", "Update students set fsmreviewdate = '2025-09-01 00:00:00', senstartdate = '2024-09-02 00:00:00', road = 'Mill & Dam', town = 'Leeds' where studcode = '1'", "Insert into contacts (studcode,priority,surname,relationship) values ('1',1,'Smith','MOTHER')")
         f.cmbLA.SelectedIndex = f.cmbLA.FindString("383")
         f.cmbSchool.SelectedIndex = f.cmbSchool.FindString("4001")
         With f.UcStudents.clbStudents
@@ -528,7 +530,7 @@ Public Class SetupTests
         x.Load(file)
         Assert.Equal("383 4001", x.SelectSingleNode("/CTfile/Header/DestSchool/LEA").InnerText & " " & x.SelectSingleNode("/CTfile/Header/DestSchool/Estab").InnerText)
         Assert.Equal({"B2", "A1"}, x.SelectNodes("//Pupil/UPN").Cast(Of Xml.XmlNode).Select(Function(n) n.InnerText))
-        Assert.Equal("S MOTHER 1", x.SelectSingleNode("//Pupil[UPN='A1']/SENhistory/SEN/SENprovision").InnerText & " " & x.SelectSingleNode("//Pupil[UPN='A1']/Contacts/Contact/Relationship").InnerText & " " & x.SelectNodes("//FSMinstance").Count)
+        Assert.Equal("2024-09-02 S MOTHER 1", x.SelectSingleNode("//Pupil[UPN='A1']/SENhistory/SEN/StartDate").InnerText & " " & x.SelectSingleNode("//Pupil[UPN='A1']/SENhistory/SEN/SENprovision").InnerText & " " & x.SelectSingleNode("//Pupil[UPN='A1']/Contacts/Contact/Relationship").InnerText & " " & x.SelectNodes("//FSMinstance").Count)
         Assert.Equal("Mill & Dam Leeds", x.SelectSingleNode("//Pupil[UPN='A1']/Address/BS7666Address/Street").InnerText & " " & x.SelectSingleNode("//Pupil[UPN='A1']/Address/BS7666Address/PostTown").InnerText)
         Assert.Equal("2025-09-01 2024-09-01 2025-07-18", String.Join(" ", {"FSMreviewDate", "FSMinstance/FSMstartDate", "FSMinstance/FSMendDate"}.Select(Function(n) x.SelectSingleNode("//Pupil[UPN='A1']/FSMhistory/" & n).InnerText)))
         Done(f)
