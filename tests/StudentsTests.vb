@@ -27,6 +27,8 @@ Public Class StudentsTests
     ''' <summary>Three pupils (Anna and Ben Smith, Cara Jones), Anna's class in room R1 on the working day, her mother.</summary>
     Private Shared Sub Seed()
         TestDatabase.Fresh()
+        Database.Licenced = True
+        Database.LicenceDate = Today.AddDays(30) ' else the menu's status timer closes the expired demo, and the runner, within seconds
         If Not Menu().Visible Then Menu().Show()
         Database.stffcode = "T1"
         For Each s As String In {
