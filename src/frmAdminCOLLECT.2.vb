@@ -252,7 +252,7 @@ Partial Public Class frmAdminCOLLECT
                     For iRows = 0 To dtGetTable2.Rows.Count - 1
                         MyStreamWriter.WriteLine("<FSMperiod>")
                         MyStreamWriter.WriteLine("<FSMstartDate>" & Format(dtGetTable2.Rows(iRows).Item("StartDate"), "yyyy-MM-dd") & "</FSMstartDate>")
-                        MyStreamWriter.WriteLine("<FSMendDate>" & If(IsDBNull(dtGetTable2.Rows(iRows).Item("FinishDate")), "", Format(dtGetTable2.Rows(iRows).Item("FinishDate"), "yyyy-MM-dd")) & "</FSMendDate>")
+                        MyStreamWriter.WriteLine("<FSMendDate>" & String.Format("{0:yyyy-MM-dd}", dtGetTable2.Rows(iRows).Item("FinishDate")) & "</FSMendDate>")
                         MyStreamWriter.WriteLine("<UKcountry>ENG</UKcountry>")
                         MyStreamWriter.WriteLine("</FSMperiod>")
                     Next iRows
